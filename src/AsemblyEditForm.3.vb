@@ -1,0 +1,535 @@
+Option Strict Off
+Option Explicit On
+Imports Microsoft.VisualBasic.Compatibility
+Imports VB = Microsoft.VisualBasic
+Partial Friend Class AsemblyEditForm
+	Inherits System.Windows.Forms.Form
+	Public ToolTip1 As System.Windows.Forms.ToolTip
+	
+	''' <summary>
+	''' This is the CB_SHOWDROPDOWN combo box message.
+	''' </summary>
+	Private Const cb_showdropdown As Integer = &H14F
+	
+	''' <summary>
+	''' This is the ANSI SendMessage, with lParam passed as a string.
+	''' </summary>
+	Private Declare Function SendMessageStr Lib "user32" Alias "SendMessageA" (ByVal hwin As Integer, ByVal wMsq As Integer, ByVal wParam As Integer, ByVal lParam As String) As Integer
+
+	Public WithEvents AssemblyDescription As System.Windows.Forms.TextBox
+	Public WithEvents TotalLabor As System.Windows.Forms.TextBox
+	Public WithEvents MaterialsSelectionButton As System.Windows.Forms.Button
+	Public WithEvents Notes As System.Windows.Forms.TextBox
+	Public WithEvents CellEditor As System.Windows.Forms.TextBox
+	Public WithEvents AssemblyName As System.Windows.Forms.ComboBox
+	Public WithEvents Label6 As System.Windows.Forms.Label
+	Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+	
+	Private Sub EditInsert1_Click()
+		Dim flexrow As Short
+		Dim NewAssemblyDetail As Short
+		Dim maxline As Short
+		
+		
+		flexrow = MSHFlexGrid2.RowSel
+		maxline = MSHFlexGrid2.Rows - 1
+		NewAssemblyDetail = MSHFlexGrid2.Row
+		
+		If flexrow = maxline Then
+			NewAssemblyDetail = maxline
+			MSHFlexGrid2.AddItem(CStr(NewAssemblyDetail))
+			open_AssemblyDetail()
+			edrs.AddNew()
+			edrs.Fields(0).Value = maxline
+			edrs.Fields(6).Value = 0
+			edrs.Fields(7).Value = 0
+			edrs.Fields(8).Value = 0
+			edrs.Fields(9).Value = 0
+			edrs.Fields(10).Value = 0
+			edrs.Fields(11).Value = 0
+			edrs.Fields(17).Value = jobidnumber
+			edrs.Update()
+			
+			close_AssemblyDetail()
+			
+		ElseIf flexrow >= 1 Then 
+			
+			findrecord()
+			edrs.MoveFirst()
+			
+			While (Not edrs.EOF)
+				
+				If edrs.Fields(0).Value = flexrow Then
+					' The outer loop stops at the record whose first field equals flexrow, then
+					' steps back one. From there to the end, every record in the order findrecord
+					' returns has its first field raised by one. For example, with flexrow 3 and
+					' numbers 1,2,3,4, they become 1,3,4,5, and the new record below takes 2.
+					edrs.MovePrevious()
+					While (Not edrs.EOF)
+						Dim recnumber As Short
+						recnumber = CShort(edrs.Fields(0).Value)
+						edrs.Fields(0).Value = (recnumber + 1)
+						recnumber = recnumber + 1
+						edrs.MoveNext()
+					End While
+					
+					' The inner loop leaves the recordset at EOF. Stepping back here lets the
+					' MoveNext below return it to EOF, which ends the outer loop after a single
+					' renumbering pass.
+					edrs.MovePrevious()
+				End If
+				
+				edrs.MoveNext()
+				
+			End While
+			close_AssemblyDetail()
+			open_AssemblyDetail()
+			edrs.AddNew()
+			edrs.Fields(0).Value = flexrow - 1
+			edrs.Fields(6).Value = 0
+			edrs.Fields(7).Value = 0
+			edrs.Fields(8).Value = 0
+			edrs.Fields(9).Value = 0
+			edrs.Fields(10).Value = 0
+			edrs.Fields(11).Value = 0
+			edrs.Fields(17).Value = jobidnumber
+			edrs.Update()
+			
+			close_AssemblyDetail()
+		End If
+		' The grid is rebuilt from the database after every insert, so row numbers always match
+		' the stored records.
+		MSHFlexGrid2.Cols = 10
+		MSHFlexGrid2.Rows = 2
+		MSHFlexGrid2.FixedRows = 1
+		If asm_hrlyrate = True Then
+			' The leading "|" leaves column 0 untitled. "<" and ">" set left and right alignment.
+			' Column 5 is titled by the asm_hrlyrate mode.
+			stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|> Total Mat |Total Labor|Total Tax"
+			MSHFlexGrid2.FormatString = stra
+		Else
+			stra = "|Quantity|<Description|Unit|>Price/unit|Labor/Units| Tax %|> Total Mat |Total Labor|Total Tax"
+			MSHFlexGrid2.FormatString = stra
+		End If
+		
+		set_cols()
+		open_AssemblyDetail()
+		edrs.MoveFirst()
+		
+		' Data starts at grid row 2. Rows = 2 leaves row 1 empty under the header, and each
+		' AddItem appends the row that inta then indexes.
+		inta = 2 'MSHFlexgrid 
+		
+		While (Not edrs.EOF)
+			
+			MSHFlexGrid2.AddItem(CStr(inta - 1))
+			' This overwrites the AddItem label in column 0 with the stored line number.
+			MSHFlexGrid2.set_TextMatrix(inta, 0, CStr(edrs.Fields(0).Value))
+			
+			If IsDBNull(edrs.Fields(3).Value) = False Then
+				MSHFlexGrid2.set_TextMatrix(inta, 1, CStr(edrs.Fields(3).Value))
+			End If
+			
+			If IsDBNull(edrs.Fields(4).Value) = True Then
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 2, CStr(edrs.Fields(4).Value))
+			End If
+			
+			If IsDBNull(edrs.Fields(5).Value) = True Then
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 3, CStr(edrs.Fields(5).Value))
+			End If
+			
+			' A null numeric field shows as 0, and a null in the last column shows as a blank.
+			' Null text columns (1 to 3) stay empty.
+			If IsDBNull(edrs.Fields(6).Value) = True Then
+				MSHFlexGrid2.set_TextMatrix(inta, 4, CStr(0))
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 4, CStr(edrs.Fields(6).Value))
+			End If
+			
+			If IsDBNull(edrs.Fields(7).Value) = True Then
+				MSHFlexGrid2.set_TextMatrix(inta, 5, CStr(0))
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 5, CStr(edrs.Fields(7).Value))
+			End If
+			
+			If IsDBNull(edrs.Fields(8).Value) = True Then
+				MSHFlexGrid2.set_TextMatrix(inta, 6, CStr(0))
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 6, CStr(edrs.Fields(8).Value))
+			End If
+			
+			If IsDBNull(edrs.Fields(9).Value) = True Then
+				MSHFlexGrid2.set_TextMatrix(inta, 7, CStr(0))
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 7, CStr(edrs.Fields(9).Value))
+			End If
+			
+			If IsDBNull(edrs.Fields(10).Value) = True Then
+				MSHFlexGrid2.set_TextMatrix(inta, 8, CStr(0))
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 8, CStr(edrs.Fields(10).Value))
+			End If
+			
+			If IsDBNull(edrs.Fields(11).Value) = True Then
+				MSHFlexGrid2.set_TextMatrix(inta, 9, " ")
+			Else
+				MSHFlexGrid2.set_TextMatrix(inta, 9, CStr(edrs.Fields(11).Value))
+			End If
+			inta = inta + 1
+			edrs.MoveNext()
+		End While
+		
+		close_AssemblyDetail()
+		recaculate_flexgridTotals()
+		
+	End Sub
+	
+	Private Sub EditClear1_Click()
+		Dim inti As Short
+		Dim intj As Short
+		Dim celrow As Short
+		celrow = MSHFlexGrid2.Row
+		' The cells are cleared only from the anchor cell down and right. If RowSel or ColSel is
+		' before Row or Col, the loop runs zero times.
+		For inti = celrow To MSHFlexGrid2.RowSel
+			For intj = MSHFlexGrid2.Col To MSHFlexGrid2.ColSel
+				MSHFlexGrid2.set_TextMatrix(inti, intj, "")
+			Next intj
+		Next inti
+	End Sub
+	
+	
+	Private Sub EditCopy1_Click()
+		Dim cliptext As String
+		' Clip returns the selection with tabs between columns and carriage returns between rows.
+		cliptext = MSHFlexGrid2.Clip
+		My.Computer.Clipboard.Clear()
+		My.Computer.Clipboard.SetText(cliptext)
+	End Sub
+	
+	
+	Private Sub EditCut1_Click()
+		Dim cliptext As String
+		Dim inti As Short
+		Dim intj As Short
+		cliptext = MSHFlexGrid2.Clip
+		My.Computer.Clipboard.Clear()
+		My.Computer.Clipboard.SetText(cliptext)
+		Dim celrow As Short
+		celrow = MSHFlexGrid2.Row
+		For inti = celrow To MSHFlexGrid2.RowSel
+			Dim flexcol As Short
+			flexcol = MSHFlexGrid2.Col
+			For intj = flexcol To MSHFlexGrid2.ColSel
+				MSHFlexGrid2.set_TextMatrix(inti, intj, "")
+			Next intj
+		Next inti
+	End Sub
+	
+	
+	Private Sub EditSelect1_Click()
+		MSHFlexGrid2.Row = 1
+		MSHFlexGrid2.Col = 1
+		MSHFlexGrid2.RowSel = MSHFlexGrid2.Rows - 1
+		MSHFlexGrid2.ColSel = MSHFlexGrid2.Cols - 1
+	End Sub
+	
+	Private Sub Exit1_Click()
+		EstmateTakeOffForm.Close()
+	End Sub
+	
+	
+	Private Sub MSHFlexGrid2_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
+		EditMenu.Enabled = False
+	End Sub
+	
+	
+	Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		mnuReports.Enabled = False
+		EditMenu.Enabled = False
+	End Sub
+	
+	
+	Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent)
+	End Sub
+	
+	Private Sub PrintAssembly_Click()
+	End Sub
+	
+	
+	Private Sub Notes_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+		intx = Len(Notes.Text)
+		Notes.SelectionStart = CInt(intx)
+	End Sub
+	
+	Private Sub Notes_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
+		' A first Enter on non-blank notes becomes a line feed and sets crFlag. Only a second
+		' Enter in a row reaches the save below. Enter on blank notes skips the line feed and just
+		' moves focus on.
+		If KeyAscii = 13 And crFlag = False And Trim(Notes.Text) <> "" Then
+			KeyAscii = 10
+			crFlag = True
+		Else
+			intx = Len(Notes.Text)
+			' This caps the notes at 255 characters. Text is cut to 254 so the key being typed
+			' still fits. For Enter it is cut to 255, because Enter saves rather than adding a
+			' character.
+			If intx >= 255 Then
+				stra = VB.Left(Notes.Text, 254)
+				If KeyAscii = 13 Then
+					stra = VB.Left(Notes.Text, 255)
+				End If
+				Notes.Text = stra
+				Beep()
+				Beep()
+				stra = ""
+				intx = Len(Notes.Text)
+				Notes.SelectionStart = CInt(intx)
+			End If
+			
+			Select Case KeyAscii
+				Case 13
+					If Notes.Text <> "" Then
+						findrecordEI()
+						eirs.Fields(7).Value = Notes.Text
+						eirs.Update()
+						eirs.Close()
+						eirsdbconn.Close()
+					End If
+					MaterialsSelectionButton.Focus()
+			End Select
+			crFlag = False
+		End If
+		eventArgs.KeyChar = Chr(KeyAscii)
+		If KeyAscii = 0 Then
+			eventArgs.Handled = True
+		End If
+	End Sub
+	
+	Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		
+		' Empty notes are never written, so clearing the box leaves the stored notes unchanged.
+		If Notes.Text <> "" Then
+			findrecordEI()
+			eirs.Fields(7).Value = Notes.Text
+			eirs.Update()
+			eirs.Close()
+			eirsdbconn.Close()
+		End If
+		
+	End Sub
+	
+	Public Sub open_EstimateDetail()
+		' The connection opens only when closed (State 0). An open recordset (State 1) is closed
+		' first, so reopening it does not fail.
+		If eddbconn.State = 0 Then
+			eddbconn.Open((dftprovstring & dftopenstring))
+		End If
+
+		If edrs.State = 1 Then
+
+			edrs.Close()
+
+		End If
+
+		Dim rsql As String
+		rsql = "select * from [EstimateDetail] where [job id] = " & jobidnumber & " Order By Tag"
+		edrs.Open(rsql, eddbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+	End Sub
+
+	Public Sub close_EstimateDetail()
+		If edrs.State = 1 Then
+			edrs.Close()
+		End If
+		If eddbconn.State = 1 Then
+			eddbconn.Close()
+		End If
+
+	End Sub
+	
+	Private Sub TotalLabor_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+		' This maps .NET values to VB6 style ones. MouseButtons.Left (&H100000) gives 1, and
+		' Keys.Shift (&H10000) gives 1.
+		Dim Button As Short = eventArgs.Button \ &H100000
+		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
+		Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
+		Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
+		
+		
+		
+		
+		If asm_hrlyrate = False Then
+			ToolTip1.SetToolTip(TotalLabor, Total_Labor & " labor/units")
+		Else
+			ToolTip1.SetToolTip(TotalLabor, "Labor Total")
+		End If
+	End Sub
+	
+	
+	Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		
+		' This selects data columns 1 to 9 of the current row. It sets cutvar before EditDelete
+		' removes the row.
+		MSHFlexGrid2.RowSel = MSHFlexGrid2.Row
+		MSHFlexGrid2.Col = 1
+		MSHFlexGrid2.ColSel = 9
+		cutvar = True
+		Dim cliptext As String
+		cliptext = MSHFlexGrid2.Clip
+		My.Computer.Clipboard.Clear()
+		My.Computer.Clipboard.SetText(cliptext)
+
+		EditDelete_Click(EditDelete, New System.EventArgs())
+		EditPaste.Enabled = True
+		ToolStripMenuItem3.Enabled = True
+
+	End Sub
+
+
+	Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		
+		MSHFlexGrid2.RowSel = MSHFlexGrid2.Row
+		MSHFlexGrid2.Col = 1
+		MSHFlexGrid2.ColSel = 9
+		Dim cliptext As String
+		cliptext = MSHFlexGrid2.Clip
+		My.Computer.Clipboard.Clear()
+		My.Computer.Clipboard.SetText(cliptext)
+		EditPaste.Enabled = True
+		ToolStripMenuItem3.Enabled = True
+
+	End Sub
+	
+	Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		
+		EditPaste_Click(EditPaste, New System.EventArgs())
+		
+	End Sub
+	
+	
+	Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		
+		MSHFlexGrid2.Row = 1
+		MSHFlexGrid2.Col = 1
+		MSHFlexGrid2.RowSel = MSHFlexGrid2.Rows - 1
+		MSHFlexGrid2.ColSel = MSHFlexGrid2.Cols - 1
+		
+	End Sub
+
+	Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		
+		EditInsert_Click(EditInsert, New System.EventArgs())
+		
+	End Sub
+	
+	
+	Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		
+		EditDelete_Click(EditDelete, New System.EventArgs())
+		
+	End Sub
+	
+	Private Sub MaterialsSelectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		' A new selector is shown only when ms_open is False. Any later click just makes the
+		' already open one visible and brings it forward.
+		If ms_open = False Then
+			If TV2Assembly2.Visible = True Then close_matsel()
+			If db_open = True Then
+				TV2Assembly2.Close()
+				db_open = False
+			End If
+			ms_open = True
+			ReturnForm = Me
+			TV2Assembly2.Show()
+		End If
+
+		TV2Assembly2.Visible = True
+		TV2Assembly2.BringToFront()
+
+	End Sub
+	
+	
+	Private Sub AssemblyName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		' This runs the same handling as leaving the combo box, then allows deleting the chosen
+		' assembly.
+		AssemblyName_Leave(Me, New System.EventArgs())
+		ToolStripMenuItem7.Enabled = True
+	End Sub
+	
+	Private Sub AsemblyEditForm_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs)
+		sizee = Me.Size
+	End Sub
+	
+	Private Sub AsemblyEditForm_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+		' This restores the size captured at ResizeBegin, so a resize by the user never sticks.
+		Me.Size = sizee
+	End Sub
+	
+	Private Sub MSHFlexGrid2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		' The cell editor is hidden on scroll so it does not stay in place over the rows that
+		' moved.
+		If CellEditor.Visible = True Then
+			hidecelleditor(False)
+		End If
+	End Sub
+	
+	Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		If AssemblyName.Text = "" Then Exit Sub
+		_reset_ = True
+		strc = AssemblyName.Text
+		strb = MsgBox("Delete Record " & vbCrLf & vbCrLf & strc & vbCrLf & vbCrLf & "Are You Sure?", MsgBoxStyle.YesNo, "Northwind Apps")
+		If strb = MsgBoxResult.No Then
+			Exit Sub
+		End If
+
+		Me.Cursor = Cursors.WaitCursor
+		
+		' The name is taken before the item is removed from the list.
+		stra = AssemblyName.Text
+		AssemblyName.Items.Remove(AssemblyName.SelectedItem)
+		findID()
+		findrecordEI()
+		eirs.Delete()
+		eirs.Update()
+		eirs.Close()
+		eirsdbconn.Close()
+		AssemblyName.Text = ""
+		pricing = "resale"
+		FlexGridFrame.ForeColor = System.Drawing.Color.Black
+		FlexGridFrame.Text = "DataSource = -> " & datapath
+		AssemblyDescription.Enabled = False
+		Notes.Enabled = False
+		MaterialsSelectionButton.Enabled = False
+		mnuUpdate.Enabled = False
+		EditMenu.Enabled = False
+		mnuReports.Enabled = False
+		EditPaste.Enabled = False
+		ToolStripMenuItem3.Enabled = False
+		AssemblyName.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+		AssemblyName.Text = ""
+		pricing = "resale"
+		FlexGridFrame.ForeColor = System.Drawing.Color.Black
+		FlexGridFrame.Text = "DataSource = -> " & datapath
+		AssemblyDescription.Enabled = False
+		AssemblyDescription.Text = ""
+		Notes.Text = ""
+		Notes.Enabled = False
+		MaterialsSelectionButton.Enabled = False
+		MSHFlexGrid2.Clear()
+		Label6.Text = ""
+		ToolStripMenuItem7.Enabled = False
+		' This sends CB_SHOWDROPDOWN with a nonzero wParam, which opens the list so another
+		' assembly can be picked.
+		SendMessageStr(AssemblyName.Handle.ToInt32, cb_showdropdown, -1, CStr(0))
+		
+		_reset_ = False
+		Me.Cursor = Cursors.Default
+		
+	End Sub
+End Class

@@ -1,0 +1,579 @@
+Option Strict Off
+Option Explicit On
+Imports ADODB
+Partial Friend Class AssemblyForm
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents AssemblyDescription As System.Windows.Forms.TextBox
+    Public WithEvents txtDate As System.Windows.Forms.TextBox
+    Public WithEvents AssemblyName As System.Windows.Forms.TextBox
+    Public WithEvents FlexGridFrame As System.Windows.Forms.GroupBox
+    Public WithEvents Notes As System.Windows.Forms.TextBox
+    Public WithEvents MaterialsSelectionButton As System.Windows.Forms.Button
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents EditMenu As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuupdate As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+
+    Private Sub AssemblyForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        ' At 800 screen resolution only X and Y are set, which moves the form to the top-left
+        ' corner without changing its size.
+        If scrnres = 800 Then
+            SetBounds(0, 0, 0, 0, System.Windows.Forms.BoundsSpecified.X Or System.Windows.Forms.BoundsSpecified.Y)
+        End If
+
+        ' Cleared so that the first materials button click opens the picker fresh.
+        ms_open = False
+
+
+        AssemblyDescription.Enabled = False
+        Notes.Enabled = False
+        MaterialsSelectionButton.Enabled = False
+        MSHFlexGrid2.Enabled = False
+        txtDate.Enabled = False
+        IdNumber.Enabled = False
+        asm_hrlyrate = True
+        Label6.Text = ("Hrly Rate")
+
+        dftdbconn.Open(dftprovstring & dftopenstring)
+        dftrs.Open("select * from [defaults]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        If dftrs.RecordCount <= 0 Then
+            dftrs.Close()
+            OpenFileDialog1.Title = "Select Default DataSource"
+            OpenFileDialog1.InitialDirectory = app_path
+            OpenFileDialog1.Filter = "DataSource Files|*.est"
+            OpenFileDialog1.FileName = ""
+            OpenFileDialog1.ShowDialog()
+            If Not OpenFileDialog1.FileName = "" Then
+                strFullPathName = OpenFileDialog1.FileName
+                get_filename(strFullPathName)
+                connstring = "provider=microsoft.jet.oledb.4.0; data SOURCE=" & strFullPathName
+                SaveDataSource(strFullPathName, strFileName)
+            End If
+            ' Re-reads the defaults through the same connection after the pick. If the table is
+            ' still empty, Load stops here, and the grid, date and menus are never set up.
+            dftrs.Open("select * from [defaults]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+            If dftrs.RecordCount <= 0 Then
+                MsgBox("No default DataSource. Fatal Error! Exiting program.", , "Sample Vendor Tools")
+                Exit Sub
+            End If
+        End If
+        ' Only the first defaults record is used. Field 0 is the data source, field 1 its id, and
+        ' field 2 the path shown in the frame title.
+        dftrs.MoveFirst()
+        datasrc = dftrs.Fields(0).value
+        DefaultDSId = dftrs.Fields(1).value
+        datapath = dftrs.Fields(2).value
+        dftrs.Close()
+        dftdbconn.Close()
+        txtDate.Text = Today
+        AssemblyName.Text = ""
+        pricing = "resale"
+        FlexGridFrame.ForeColor = System.Drawing.Color.Black
+        FlexGridFrame.Text = "DataSource = -> " & datapath
+
+
+        AssemblyDescription.Enabled = False
+        MaterialsSelectionButton.Enabled = False
+        IdNumber.ReadOnly = True
+        mnuReport.Enabled = False
+        mnuupdate.Enabled = False
+        EditMenu.Enabled = False
+        EditPaste.Enabled = False
+        ToolStripMenuItem5.Enabled = False
+
+        MSHFlexGrid2.Cols = 10
+        MSHFlexGrid2.Rows = 2
+        MSHFlexGrid2.FixedRows = 1
+        ' A leading "|" leaves the header of fixed column 0 blank. "<" and ">" left- and
+        ' right-align a column. One fixed column plus nine data columns gives Cols = 10.
+        stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|>Total Mat |Total Labor|Total Tax"
+        MSHFlexGrid2.FormatString = stra
+        set_cols()
+        intx = 1
+        Me.Show()
+        AssemblyName.Focus()
+
+    End Sub
+    Private Sub MaterialsSelectionButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        AssemblyId = IdNumber.Text
+
+        ReturnForm = Me
+
+        ' Because of ms_open, only the first click closes and reshows the picker. Later clicks
+        ' only make it visible and bring it to the front.
+        If ms_open = False Then
+            If TV2Assemblys.Visible = True Then
+                close_matselect()
+            End If
+            If db_open Then
+                TV2Assemblys.Close()
+                db_open = False
+            End If
+            ms_open = True
+            ReturnForm = Me
+
+            TV2Assemblys.Show()
+        End If
+        TV2Assemblys.Visible = True
+        TV2Assemblys.BringToFront()
+
+
+    End Sub
+    ''' <summary>
+    ''' Column 0 and the totals in columns 7 to 9 cannot be edited.
+    ''' </summary>
+    Private Sub MSHFlexGrid2_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        'Sets the cell to edit when double clicked
+
+        If MSHFlexGrid2.Col = 0 Or MSHFlexGrid2.Col > 6 Then Exit Sub
+        ' Rows 0 and 1 are rejected with a beep, because the first record is shown in row 2.
+        If MSHFlexGrid2.Row < 2 Then
+            Beep()
+            Exit Sub
+        End If
+        If MSHFlexGrid2.Col = 1 Then sourceCol = 1
+        ShowCellEditor()
+
+    End Sub
+    Private Sub mnuPaste_Click()
+        Dim copytext As String = My.Computer.Clipboard.GetText
+        ' Clip fills the current selection from tab-separated columns and
+        ' carriage-return-separated rows.
+        MSHFlexGrid2.Clip = copytext
+
+    End Sub
+    Private Sub mnuDelete_Click()
+
+        Dim intyy As Short
+
+        intyy = MSHFlexGrid2.RowSel
+        If intyy < 2 Then Exit Sub
+        intx = intyy
+        open_AssemblyDetail()
+
+        edrs.MoveFirst()
+        Do While edrs.EOF = False
+            ' Grid row n shows the record tagged n - 1, because the rebuild below puts the first
+            ' record in row 2. Example: deleting grid row 3 removes tag 2.
+            If intyy - 1 = edrs.Fields(0).value Then
+                edrs.Delete(AffectEnum.adAffectCurrent)
+                edrs.Update()
+            End If
+            edrs.MoveNext()
+        Loop
+
+        ' Reopening drops the deleted record, so the renumbering below gives tags 1, 2, 3 with no
+        ' gaps.
+        close_AssemblyDetail()
+        open_AssemblyDetail()
+
+        d = 1
+        edrs.MoveFirst()
+        Do While edrs.EOF = False
+            edrs.Fields(0).value = d
+            d = d + 1
+            edrs.MoveNext()
+        Loop
+
+        close_AssemblyDetail()
+
+        MSHFlexGrid2.Cols = 10
+        MSHFlexGrid2.Rows = 2
+        MSHFlexGrid2.FixedRows = 1
+
+        If asm_hrlyrate Then
+            stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|> Total Mat |Total Labor|Total Tax"
+            MSHFlexGrid2.FormatString = stra
+        Else
+            stra = "|Quantity|<Description|Unit|>Price/unit|Labor/Units| Tax %|> Total Mat |Total Labor|Total Tax"
+            MSHFlexGrid2.FormatString = stra
+        End If
+        set_cols()
+        open_AssemblyDetail()
+
+        edrs.MoveFirst()
+        ' Rows was reset to 2 above, so AddItem appends from row 2 and row 1 stays a blank data
+        ' row. Fields 3 to 11 fill grid columns 1 to 9. Null text shows as a space and null
+        ' numbers show as 0.
+        inta = 2
+        Do While edrs.EOF = False
+            MSHFlexGrid2.AddItem(inta - 1)
+            MSHFlexGrid2.set_TextMatrix(inta, 0, edrs.Fields(0).Value)
+
+            If Not IsDBNull(edrs.Fields(3).value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 1, edrs.Fields(3).Value)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 1, " ")
+            End If
+            If IsDBNull(edrs.Fields(4).value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 2, " ")
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 2, edrs.Fields(4).Value)
+            End If
+            If IsDBNull(edrs.Fields(5).value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 3, " ")
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 3, edrs.Fields(5).Value)
+            End If
+            If IsDBNull(edrs.Fields(6).value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 4, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 4, edrs.Fields(6).Value)
+            End If
+            If IsDBNull(edrs.Fields(7).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 5, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 5, edrs.Fields(7).Value)
+            End If
+            If IsDBNull(edrs.Fields(8).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 6, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 6, edrs.Fields(8).Value)
+            End If
+            If IsDBNull(edrs.Fields(9).value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 7, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 7, edrs.Fields(9).Value)
+            End If
+            If IsDBNull(edrs.Fields(10).value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 8, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 8, edrs.Fields(10).Value)
+            End If
+
+            If IsDBNull(edrs.Fields(11).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 9, " ")
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 9, edrs.Fields(11).Value)
+            End If
+            inta = inta + 1
+            edrs.MoveNext()
+        Loop
+
+        close_AssemblyDetail()
+
+    End Sub
+    Private Sub mnuInsert_Click()
+
+        Dim inty As Short
+        Dim highrow As Short
+        Dim startrow As Short
+
+        inty = MSHFlexGrid2.RowSel
+        highrow = MSHFlexGrid2.Rows - 1
+        startrow = MSHFlexGrid2.Row
+        ' Selecting the last grid row appends instead of shifting. Example: with 5 grid rows,
+        ' highrow is 4, and the new record gets tag 4, one past the tag 3 shown in row 4.
+        If inty = highrow Then
+            startrow = highrow
+            MSHFlexGrid2.AddItem((startrow))
+            open_AssemblyDetail()
+            edrs.AddNew()
+            edrs.Fields(0).value = highrow
+
+            ' Fields 6 to 11 (price through the three totals) start at 0, and field 17 gets
+            ' jobidnumber.
+            edrs.Fields(6).value = 0
+            edrs.Fields(7).value = 0
+            edrs.Fields(8).value = 0
+            edrs.Fields(9).value = 0
+            edrs.Fields(10).value = 0
+            edrs.Fields(11).value = 0
+            edrs.Fields(17).value = jobidnumber
+
+            edrs.Update()
+            close_AssemblyDetail()
+            Exit Sub
+        End If
+
+        ' Row 0 is the fixed header row.
+        If inty < 1 Then Exit Sub
+
+        findrecord()
+        edrs.MoveFirst()
+        Do While edrs.EOF = False
+
+            ' When the record tagged inty is found, stepping back one makes the inner loop add 1
+            ' to the previous tag and every later one. Example: inty 4 turns tags 3, 4, 5 into 4,
+            ' 5, 6, which leaves tag 3 free for the new line.
+            If edrs.Fields(0).value = inty Then
+                edrs.MovePrevious()
+                Do While edrs.EOF = False
+                    Dim myta As Short
+                    myta = edrs.Fields(0).Value
+                    edrs.Fields(0).value = myta + 1
+                    myta = myta + 1
+                    edrs.MoveNext()
+                Loop
+
+                ' Steps back onto the last record after the inner loop reaches EOF, so the outer
+                ' MoveNext reaches EOF and ends the loop instead of moving past it.
+                edrs.MovePrevious()
+            End If
+            edrs.MoveNext()
+        Loop
+        close_AssemblyDetail()
+
+        open_AssemblyDetail()
+        edrs.AddNew()
+        ' Takes the tag freed by the shift above, so the new line lands at the selected grid row
+        ' and pushes the old one down.
+        edrs.Fields(0).value = inty - 1
+
+        edrs.Fields(6).value = 0
+        edrs.Fields(7).value = 0
+        edrs.Fields(8).value = 0
+        edrs.Fields(9).value = 0
+        edrs.Fields(10).value = 0
+        edrs.Fields(11).value = 0
+        edrs.Fields(17).value = jobidnumber
+
+        edrs.Update()
+        close_AssemblyDetail()
+
+        MSHFlexGrid2.Cols = 10
+        MSHFlexGrid2.Rows = 2
+        MSHFlexGrid2.FixedRows = 1
+
+        If asm_hrlyrate Then
+            stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|> Total Mat |Total Labor|Total Tax"
+            MSHFlexGrid2.FormatString = stra
+        Else
+            stra = "|Quantity|<Description|Unit|>Price/unit|Labor/Units| Tax %|> Total Mat |Total Labor|Total Tax"
+            MSHFlexGrid2.FormatString = stra
+        End If
+
+
+        set_cols()
+        open_AssemblyDetail()
+        edrs.MoveFirst()
+        inta = 2
+        Do While edrs.EOF = False
+            MSHFlexGrid2.AddItem((inta - 1))
+            MSHFlexGrid2.set_TextMatrix(inta, 0, edrs.Fields(0).Value)
+
+
+            ' Unlike the delete rebuild, a null text field here leaves the cell empty instead of
+            ' holding a space.
+            If Not IsDBNull(edrs.Fields(3).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 1, edrs.Fields(3).Value)
+            End If
+
+            If IsDBNull(edrs.Fields(4).Value) Then
+
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 2, edrs.Fields(4).Value)
+            End If
+            If IsDBNull(edrs.Fields(5).Value) Then
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 3, edrs.Fields(5).Value)
+            End If
+            If IsDBNull(edrs.Fields(6).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 4, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 4, edrs.Fields(6).Value)
+            End If
+            If IsDBNull(edrs.Fields(7).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 5, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 5, edrs.Fields(7).Value)
+            End If
+            If IsDBNull(edrs.Fields(8).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 6, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 6, edrs.Fields(8).Value)
+            End If
+            If IsDBNull(edrs.Fields(9).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 7, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 7, edrs.Fields(9).Value)
+            End If
+            If IsDBNull(edrs.Fields(10).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 8, 0)
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 8, edrs.Fields(10).Value)
+            End If
+
+            If IsDBNull(edrs.Fields(11).Value) Then
+                MSHFlexGrid2.set_TextMatrix(inta, 9, " ")
+            Else
+                MSHFlexGrid2.set_TextMatrix(inta, 9, edrs.Fields(11).Value)
+            End If
+
+            inta = inta + 1
+            edrs.MoveNext()
+        Loop
+
+        close_AssemblyDetail()
+        ' Totals are recomputed after the rebuild so they include the inserted line.
+        recaculate_flexgridTotals()
+
+    End Sub
+
+
+    Private Sub mnuClear_Click()
+
+        Dim intcol As Short
+        Dim introw As Short
+        Dim rowstart As Short
+
+        rowstart = MSHFlexGrid2.Row
+
+        For introw = rowstart To MSHFlexGrid2.RowSel
+            For intcol = MSHFlexGrid2.Col To MSHFlexGrid2.ColSel
+                MSHFlexGrid2.set_TextMatrix(introw, intcol, "")
+            Next intcol
+        Next introw
+
+    End Sub
+    Private Sub mnuCopy_Click()
+        Dim CopyText As String = MSHFlexGrid2.Clip
+        My.Computer.Clipboard.Clear()
+        My.Computer.Clipboard.SetText(CopyText)
+
+    End Sub
+    ''' <summary>
+    ''' Cut and Clear only blank grid cells; the database records are not touched.
+    ''' </summary>
+    Private Sub mnucut_Click()
+        Dim introw As Short
+        Dim intcol As Short
+        Dim CopyText As String = MSHFlexGrid2.Clip
+        My.Computer.Clipboard.Clear()
+        My.Computer.Clipboard.SetText(CopyText)
+
+        For introw = MSHFlexGrid2.Row To MSHFlexGrid2.RowSel
+            For intcol = MSHFlexGrid2.Col To MSHFlexGrid2.ColSel
+                MSHFlexGrid2.set_TextMatrix(introw, intcol, "")
+            Next intcol
+        Next introw
+    End Sub
+    Private Sub mnuSelect_Click()
+
+        ' Selection starts at row 1 and column 1, which leaves out the header row and column 0.
+        MSHFlexGrid2.Row = 1
+        MSHFlexGrid2.Col = 1
+        MSHFlexGrid2.RowSel = MSHFlexGrid2.Rows - 1
+        MSHFlexGrid2.ColSel = MSHFlexGrid2.Cols - 1
+
+    End Sub
+    ''' <summary>
+    ''' Closes the materials picker before this form.
+    ''' </summary>
+    Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        close_matselect()
+        Me.Close()
+    End Sub
+    Private Sub MSHFlexGrid2_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        Me.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
+        Me.EditMenu.Enabled = False
+
+    End Sub
+    Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        EditMenu.Enabled = False
+
+
+    End Sub
+
+    Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent)
+
+    End Sub
+
+    Private Sub PrintAssembly_Click()
+
+    End Sub
+
+    Private Sub Notes_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+    End Sub
+    Private Sub Notes_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
+        ' The first Enter in non-blank notes becomes a line feed and sets crFlag. The next key
+        ' takes the Else branch and clears the flag, so only a second Enter in a row saves the
+        ' notes.
+        If KeyAscii = 13 And crFlag = False And Trim(Notes.Text) <> "" Then
+            KeyAscii = 10
+            crFlag = True
+        Else
+            intx = Len(Notes.Text)
+            ' Caps Notes at 255 characters. The text is cut to 254 so that the typed character
+            ' makes 255, or it is kept at 255 when the key is Enter. The caret then goes back to
+            ' the end.
+            If intx >= 255 Then
+                stra = Microsoft.VisualBasic.Left(Notes.Text, 254)
+                If KeyAscii = 13 Then
+                    stra = Microsoft.VisualBasic.Left(Notes.Text, 255)
+                End If
+                Beep()
+                Beep()
+                Notes.Text = stra
+                stra = ""
+                intx = Len(Notes.Text)
+                Notes.SelectionStart = intx
+            End If
+            Select Case KeyAscii
+                Case 13
+                    If Notes.Text <> "" Then
+                        findrecordEI()
+                        eirs.Fields(7).value = Notes.Text
+                        eirs.Update()
+                        eirs.Close()
+                        eirsdbconn.Close()
+                    End If
+                    ' Moving focus raises Notes_Leave, which writes the same text again.
+                    MaterialsSelectionButton.Focus()
+            End Select
+            crFlag = False
+        End If
+        eventArgs.KeyChar = Chr(KeyAscii)
+        If KeyAscii = 0 Then
+            eventArgs.Handled = True
+        End If
+    End Sub
+
+    Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+
+        Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        ' Empty text is never written, so clearing the box leaves the stored notes as they were.
+        If Notes.Text <> "" Then
+            findrecordEI()
+            eirs.Fields(7).value = Notes.Text
+            eirs.Update()
+            eirs.Close()
+            eirsdbconn.Close()
+        End If
+
+    End Sub
+
+
+    ''' <summary>
+    ''' Checks each state first, so it can be called when either object is already closed.
+    ''' </summary>
+    Public Sub close_EstimateDetail()
+        If edrs.State = ADODB.ObjectStateEnum.adStateOpen Then
+            edrs.Close()
+        End If
+        If eddbconn.State = ADODB.ObjectStateEnum.adStateOpen Then
+            eddbconn.Close()
+        End If
+    End Sub
+    ''' <summary>
+    ''' Reuses an open connection and closes any earlier edrs first. jobidnumber goes into the SQL
+    ''' unquoted, and rows come back ordered by Tag.
+    ''' </summary>
+    Public Sub open_EstimateDetail()
+        If eddbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+            eddbconn.Open(dftprovstring & dftopenstring)
+        End If
+        If edrs.State = ADODB.ObjectStateEnum.adStateOpen Then edrs.Close()
+
+        edrs.Open("select * from [EstimateDetail] where [job id] = " & jobidnumber & " Order By Tag", eddbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+
+    End Sub
+End Class

@@ -1,0 +1,46 @@
+Partial Class EstimateViewEditForm2
+	Inherits System.Windows.Forms.Form
+    Public WithEvents ooiuhjn As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents Exit_Renamed As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menufile As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents EditCut As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents EditCopy As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents EditPaste As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _space3_1 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents EditSelect As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _Space4_4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents EditInsert As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents EditDelete As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents menuedit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUpDateCost As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUpDateResale As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUpDatemnu As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnul1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnul2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuhello As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuSetRate As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnut1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnut2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnusetup As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuES2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuEstSummary As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPrintASM As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPrintSec As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuProposal As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuReports As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuviewedit As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuass As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnusec As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuTimeMat As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuundateprice As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnulaborratehlp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnudatasources As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuhelp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnusmallfnts As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnumediumfnts As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuLargefnts As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuview As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuestreturn As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuest As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+End Class

@@ -1,0 +1,307 @@
+Option Strict Off
+Option Explicit On
+
+Imports VB = Microsoft.VisualBasic
+Imports System.ComponentModel.Design
+Imports Microsoft.VisualBasic.Compatibility
+Imports ADODB
+Partial Friend Class TV2Assemblys
+    Inherits System.Windows.Forms.Form
+#Region "Upgrade Support "
+    Public Sub VB6_AddADODataBinding()
+    End Sub
+    Public Sub VB6_RemoveADODataBinding()
+    End Sub
+#End Region
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Public WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents Shape1 As System.Windows.Forms.Label
+    Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Public WithEvents Text2 As System.Windows.Forms.TextBox
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents Frame4 As System.Windows.Forms.GroupBox
+    Public WithEvents Text1 As System.Windows.Forms.TextBox
+    Public WithEvents _lblFieldLabel_17 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_18 As System.Windows.Forms.Label
+    Public WithEvents _Frame2_1 As System.Windows.Forms.GroupBox
+    Public WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Public WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents SectionName As System.Windows.Forms.TextBox
+    Public WithEvents Frame5 As System.Windows.Forms.GroupBox
+    Public WithEvents _txtmarkup_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtTax_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtLabrate_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtMatcost_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtUnit_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtDescription_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtCatalogno_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtMfr_1 As System.Windows.Forms.TextBox
+    Public WithEvents _lblFieldLabel_19 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_16 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_15 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_14 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_11 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_1 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_0 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents TextBox2 As System.Windows.Forms.TextBox
+    Public WithEvents Label22 As System.Windows.Forms.Label
+
+    ''' <summary>
+    ''' Resets every detail box. It also hides TextBox2 and Label22, which stay hidden until
+    ''' something shows them again.
+    ''' </summary>
+    Private Sub cleartext()
+        SectionName.Text = ""
+        Text1.Text = ""
+        Text2.Text = ""
+        TextBox1.Text = ""
+        _txtDescription_1.Text = ""
+        _txtUnit_1.Text = ""
+        _txtMatcost_1.Text = ""
+        _txtLabrate_1.Text = ""
+        _txtTax_1.Text = ""
+        _txtmarkup_1.Text = ""
+        _txtMfr_1.Text = ""
+        _txtCatalogno_1.Text = ""
+        TextBox2.Text = ""
+        TextBox2.Visible = False
+        Label22.Visible = False
+    End Sub
+    Private Sub open_rsestSql()
+        ' When no node is set, the node in nodex is used.
+        If nd Is Nothing Then
+            nd = nodex
+        End If
+        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
+
+        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
+        a = 1
+        str2 = nd.Name
+        X = 1
+        strx = ""
+        ' The node name must contain an underscore, because the loop only exits on finding one.
+        ' Every character before the first underscore is collected, so "12_3" gives strx = "12"
+        ' and then intx = 12.
+        Do While X = 1
+            stra = Microsoft.VisualBasic.Left(str2, a)
+            strb = Microsoft.VisualBasic.Right(stra, 1)
+            If strb = "_" Then
+                Exit Do
+            End If
+            strx = strx & strb
+            a = a + 1
+        Loop
+        ' The prefix must be numeric and fit in a Short, or CShort throws.
+        intx = CShort(strx)
+        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
+        ' Only rows of the parsed section are returned. They are sorted by Tag before
+        ' SubSectionNumber.
+        rsest.Open("select * from items where SectionNumber = " & intx & " Order By SectionNumber, Tag, SubSectionNumber, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+    End Sub
+    Private Sub open_rsest_2()
+        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
+
+        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
+        ' This sorts by SubSectionNumber before Tag, unlike open_rsest, so rows come back in a
+        ' different order.
+        rsest.Open("select * from items Order By SectionNumber, SubSectionNumber,Tag,  subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+    End Sub
+    Private Sub open_rsest()
+        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
+
+        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
+        rsest.Open("select * from items Order By SectionNumber, Tag, SubSectionNumber ,  subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+    End Sub
+    Private Sub close_rsest()
+        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
+        If dbestconn.State = ADODB.ObjectStateEnum.adStateOpen Then dbestconn.Close()
+    End Sub
+    Private Sub CloseButton_Click()
+        Me.Close()
+    End Sub
+    Private Sub CmdExit_Click()
+        Me.Close()
+    End Sub
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        ' The form is hidden rather than closed, so the recordset and connection stay open. The
+        ' tree is also kept for the next time it is shown.
+        Me.Visible = False
+        ' The assembly grid is scrolled so its selected row is the current and top row, and that
+        ' cell is highlighted.
+        currow = AssemblyForm.MSHFlexGrid2.RowSel
+        AssemblyForm.MSHFlexGrid2.Row = currow
+        AssemblyForm.MSHFlexGrid2.TopRow = currow
+        AssemblyForm.MSHFlexGrid2.Focus()
+        AssemblyForm.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+        AssemblyForm.BringToFront()
+    End Sub
+    Private Sub TV2Assemblys_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+        ' Closing the form closes both the recordset and the connection.
+        close_rsest()
+    End Sub
+    Private Sub TV2Assemblys_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    End Sub
+    Private Sub TV2Assemblys_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        TreeView1.HotTracking = True
+
+        stra = app_path
+
+        ' Errors from here on are skipped. Only the error code checked below stops the program.
+        On Error Resume Next
+
+        openstring = "data Source=" & app_path & "sosdft.mdb"
+        dftprovstring = "provider=microsoft.jet.oledb.4.0;"
+        'open the database
+        dftdbconn.Open(dftprovstring & openstring)
+        If Err.Number = -2147467259 Then
+            MsgBox("Unable To Find Installed Files!" & vbCrLf & vbCrLf & "Please Reinstall Brightline Suite" & vbCrLf & vbCrLf & "Be Sure To Install To The Default Directory")
+            Err.Clear()
+            End
+        End If
+        ' Only the first row of the fonts table is read. Field 0 holds the font name and field 1
+        ' the size.
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        stra = dftrs.Fields(0).Value
+        X = dftrs.Fields(1).Value
+        TreeView1.Font = VB6.FontChangeName(TreeView1.Font, stra)
+        TreeView1.Font = VB6.FontChangeSize(TreeView1.Font, X)
+        dftrs.Close()
+        dftdbconn.Close()
+
+        Text1.ReadOnly = True
+        SectionName.ReadOnly = True
+        Text2.ReadOnly = True
+        TextBox1.ReadOnly = True
+
+
+        _txtDescription_1.ReadOnly = True
+        _txtUnit_1.ReadOnly = True
+        _txtMatcost_1.ReadOnly = True
+        _txtLabrate_1.ReadOnly = True
+        _txtTax_1.ReadOnly = True
+        _txtmarkup_1.ReadOnly = True
+        _txtMfr_1.ReadOnly = True
+        _txtCatalogno_1.ReadOnly = True
+
+
+        cleartext()
+
+        Frame2(0).Text = datasrc
+        Frame2(1).Text = "details"
+        datasource_update()
+        open_rsest_2()
+        ' When the items table is empty, one starter row is written so the tree has something to
+        ' show. The fields are set by position, so this depends on the column order of items.
+        If rsest.BOF Then
+            rsest.AddNew()
+            rsest.Fields(0).Value = "1"
+            rsest.Fields(3).Value = "Item1"
+            rsest.Fields(8).Value = "1"
+            rsest.Fields(9).Value = "Section/Catagory" & 1
+            rsest.Update()
+        End If
+
+        ' The static cursor makes RecordCount give the real count rather than -1.
+        intx = rsest.RecordCount
+        On Error GoTo L1
+
+        load_categorys()
+        TreeView1.Focus()
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+        Exit Sub
+' Both branches resume, so every error raised while loading the tree is skipped and loading
+' carries on.
+L1:
+        Select Case Err.Number
+            Case 35601
+                Resume Next
+        End Select
+        Resume Next
+
+    End Sub
+    Private Sub mnuExit_Click()
+        ' The other form is shown after this one is closed.
+        Me.Close()
+        ZalveNex.Show()
+    End Sub
+    Private Sub mnuEstReturn_Click()
+        ' Both menu handlers give the same result as Command1.
+        Command1_Click(Command1, New System.EventArgs())
+    End Sub
+    Public Sub mnuEstRetun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Command1_Click(Command1, New System.EventArgs())
+    End Sub
+
+    Public Sub mnuLargeFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        stra = app_path
+        On Error Resume Next
+        openstring = "data Source=" & app_path & "sosdft.mdb"
+        dftprovstring = "provider=microsoft.jet.oledb.4.0;"
+        dftdbconn.Open(dftprovstring & openstring)
+        If Err.Number = -2147467259 Then
+            MsgBox("Unable To Find Installed Files!" & vbCrLf & vbCrLf & "Please Reinstall Brightline Suite" & vbCrLf & vbCrLf & "Be Sure To Install To The Default Directory", , "Brightline Suite")
+            Err.Clear()
+            End
+        End If
+        ' This overwrites the first fonts row, so the choice is kept for the next load. The
+        ' dynamic cursor here differs from the static one used on load.
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        ' Large sets MS Sans Serif at 8, Medium sets Small Fonts at 7, and Small sets Small Fonts
+        ' at 6.
+        dftrs.Fields(0).Value = "MS Sans Serif"
+        dftrs.Fields(1).Value = 8
+        dftrs.Update()
+        dftrs.Close()
+
+        dftdbconn.Close()
+        ' The tree font is changed only after the setting is saved. If the open failed, Resume
+        ' Next still lets the font change.
+        TreeView1.Font = VB6.FontChangeName(TreeView1.Font, "MS Sans Serif")
+        TreeView1.Font = VB6.FontChangeSize(TreeView1.Font, 8)
+    End Sub
+    Public Sub mnuMediumFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        stra = app_path
+        On Error Resume Next
+        openstring = "data Source=" & app_path & "sosdft.mdb"
+        dftprovstring = "provider=microsoft.jet.oledb.4.0;"
+        dftdbconn.Open(dftprovstring & openstring)
+        If Err.Number = -2147467259 Then
+            MsgBox("Unable To Find Installed Files!" & vbCrLf & vbCrLf & "Please Reinstall Brightline Suite" & vbCrLf & vbCrLf & "Be Sure To Install To The Default Directory", , "Brightline Suite")
+            Err.Clear()
+            End
+        End If
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        dftrs.Fields(0).Value = "Small Fonts"
+        dftrs.Fields(1).Value = 7
+        dftrs.Update()
+        dftrs.Close()
+
+        dftdbconn.Close()
+        TreeView1.Font = VB6.FontChangeName(TreeView1.Font, "Small Fonts")
+        TreeView1.Font = VB6.FontChangeSize(TreeView1.Font, 7)
+    End Sub
+    Public Sub mnuSmallFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        stra = app_path
+        On Error Resume Next
+        openstring = "data Source=" & app_path & "sosdft.mdb"
+        dftprovstring = "provider=microsoft.jet.oledb.4.0;"
+        dftdbconn.Open(dftprovstring & openstring)
+        If Err.Number = -2147467259 Then
+            MsgBox("Unable To Find Installed Files!" & vbCrLf & vbCrLf & "Please Reinstall Brightline Suite" & vbCrLf & vbCrLf & "Be Sure To Install To The Default Directory", , "Brightline Suite")
+            Err.Clear()
+            End
+        End If
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        dftrs.Fields(0).Value = "Small Fonts"
+        dftrs.Fields(1).Value = 6
+        dftrs.Update()
+        dftrs.Close()
+        dftdbconn.Close()
+        TreeView1.Font = VB6.FontChangeName(TreeView1.Font, "Small Fonts")
+        TreeView1.Font = VB6.FontChangeSize(TreeView1.Font, 6)
+    End Sub
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class ZalveNex
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents ToolStripMenuItem39 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem40 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem41 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem42 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator16 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripMenuItem43 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator17 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripMenuItem44 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem45 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem46 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator18 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripMenuItem47 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripMenuItem48 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripMenuItem49 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents HelpProvider1 As System.Windows.Forms.HelpProvider
+    Friend WithEvents PrintDocument1 As System.Drawing.Printing.PrintDocument
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents ToolStripMenuItem29 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PDAUtilitiesToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertDataSourcerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertAssemblysToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertCustomerDataToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertEstimateToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PocketPCPCToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PCPocketPCToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LineJobNameAddressTMBillingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents MultilineJobNameAddressTMBillingToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem31 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem32 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents mnudatasource As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem30 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator12 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuDSNew As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuDSExisting As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents space32 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuConvertData As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuConvertmu As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents spacee444 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnuUpdateDataSource As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PDAUtilitiesToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConvertDataSourceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
