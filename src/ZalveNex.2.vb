@@ -27,7 +27,7 @@ Partial Friend Class ZalveNex
         'in rectOfDesktop
         r = GetWindowRect(hwndOfDesktop, rectOfDesktop)
 
-        theBottom = rectOfDesktop.x2 - rectOfDesktop.x1
+        theBottom = rectOfDesktop.Right - rectOfDesktop.Left
 
         Return theBottom
     End Function

@@ -6,13 +6,6 @@ Imports System.IO
 Partial Friend Class ZalveNex
     Inherits System.Windows.Forms.Form
 
-    Private Structure RECT
-        Dim x1 As Integer
-        Dim y1 As Integer
-        Dim x2 As Integer
-        Dim y2 As Integer
-    End Structure
-
     ''' <summary>
     ''' Clearing FileName before ShowDialog is what lets a cancelled dialog be detected. Otherwise a
     ''' previous selection would still be there and would be saved again.
