@@ -24,6 +24,10 @@ Partial Friend Class AsemblyEditForm
 	Public WithEvents AssemblyName As System.Windows.Forms.ComboBox
 	Public WithEvents Label6 As System.Windows.Forms.Label
 	Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+	''' <summary>
+	''' True while Delete Assembly empties the form, so the combo box changes it makes load nothing.
+	''' </summary>
+	Dim _reset_ As Boolean
 	
 	Private Sub EditInsert1_Click()
 		Dim flexrow As Short
@@ -531,5 +535,266 @@ Partial Friend Class AsemblyEditForm
 		_reset_ = False
 		Me.Cursor = Cursors.Default
 		
+	End Sub
+	''' <summary>
+	''' Opens edrs, through eddbconn, on the lines of the assembly being edited: the AssemblyDetail
+	''' rows whose [job id] is IdNumber, ordered by Tag. The id goes in as a parameter.
+	''' </summary>
+	Sub open_AssemblyDetail()
+		If eddbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+			eddbconn.Open(dftprovstring & dftopenstring)
+		End If
+		If edrs.State = ADODB.ObjectStateEnum.adStateOpen Then edrs.Close()
+		Dim cmd As New ADODB.Command
+		cmd.ActiveConnection = eddbconn
+		cmd.CommandText = "select * from [AssemblyDetail] where [job id] = ? Order By Tag"
+		cmd.Parameters.Append(cmd.CreateParameter("job id", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(IdNumber)))
+		edrs.Open(cmd, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+	End Sub
+	
+	''' <summary>
+	''' The detail records of this form are the assembly's lines, so findrecord leaves edrs open on
+	''' them.
+	''' </summary>
+	Sub findrecord()
+		open_AssemblyDetail()
+	End Sub
+	
+	''' <summary>
+	''' Opens eirs, through eirsdbconn, on the AssemblyInfo row of the assembly being edited (column 0
+	''' holds its id, IdNumber). The callers read or write it, then close eirs and eirsdbconn.
+	''' </summary>
+	Sub findrecordEI()
+		If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+			eirsdbconn.Open(dftprovstring & dftopenstring)
+		End If
+		If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
+		eirs.Open("select * from [AssemblyInfo]", eirsdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+		Do Until eirs.EOF
+			If eirs.Fields(0).Value = IdNumber Then Exit Do
+			eirs.MoveNext()
+		Loop 
+	End Sub
+	
+	''' <summary>
+	''' Adds up grid columns 7, 8 and 9 (data rows 2 on) into TotalMaterials, TotalLabor and
+	''' TotalTax, and all three into txtTotal. In time mode column 8 holds labor units: their sum is
+	''' kept in Total_Labor (shown by the TotalLabor tooltip) and priced at asm_labor_rate.
+	''' </summary>
+	Sub recaculate_flexgridTotals()
+		Dim totmat, totlab, tottax As Double
+		Dim r As Integer
+		For r = 2 To MSHFlexGrid2.Rows - 1
+			If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 7)) Then totmat = totmat + CDbl(MSHFlexGrid2.get_TextMatrix(r, 7))
+			If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 8)) Then totlab = totlab + CDbl(MSHFlexGrid2.get_TextMatrix(r, 8))
+			If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 9)) Then tottax = tottax + CDbl(MSHFlexGrid2.get_TextMatrix(r, 9))
+		Next r
+		If asm_hrlyrate = False Then
+			Total_Labor = CStr(totlab)
+			totlab = totlab * Val(asm_labor_rate)
+		End If
+		TotalMaterials.Text = FormatCurrency(totmat, 2)
+		TotalLabor.Text = FormatCurrency(totlab, 2)
+		TotalTax.Text = FormatCurrency(tottax, 2)
+		txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
+	End Sub
+	
+	''' <summary>
+	''' ColWidth values are in twips; the description column is the widest.
+	''' </summary>
+	Sub set_cols()
+		MSHFlexGrid2.set_ColWidth(0, 600)
+		MSHFlexGrid2.set_ColWidth(1, 750)
+		MSHFlexGrid2.set_ColWidth(2, 3700)
+		MSHFlexGrid2.set_ColWidth(3, 525)
+		MSHFlexGrid2.set_ColWidth(4, 975)
+		MSHFlexGrid2.set_ColWidth(5, 850)
+		MSHFlexGrid2.set_ColWidth(6, 700)
+		MSHFlexGrid2.set_ColWidth(7, 1080)
+		MSHFlexGrid2.set_ColWidth(8, 1080)
+		MSHFlexGrid2.set_ColWidth(9, 1080)
+	End Sub
+	
+	''' <summary>
+	''' Works out the totals of the current edrs line. Field 9 is quantity times price, field 10 is
+	''' quantity times the labor field, and field 11 is tax, which with TaxCode TML also covers the
+	''' labor. In time mode the labor field holds units, priced at asm_labor_rate for the tax. The
+	''' line with key k is on grid row k + 1. A line with no quantity is left as is.
+	''' </summary>
+	Public Sub recalculate_EstDetailTotals()
+		If Not IsDBNull(edrs.Fields(3).Value) Then
+			edrs.Fields(9).Value = edrs.Fields(3).Value * edrs.Fields(6).Value
+			edrs.Fields(10).Value = edrs.Fields(3).Value * edrs.Fields(7).Value
+			Dim labortotal As Double
+			If asm_hrlyrate = False Then
+				labortotal = edrs.Fields(3).Value * (edrs.Fields(7).Value * Val(asm_labor_rate))
+			Else
+				labortotal = edrs.Fields(3).Value * (edrs.Fields(7).Value)
+			End If
+			If TaxCode = "TML" Then
+				edrs.Fields(11).Value = edrs.Fields(3).Value * edrs.Fields(6).Value * edrs.Fields(8).Value / 100 + (labortotal) * edrs.Fields(8).Value / 100
+			Else
+				edrs.Fields(11).Value = edrs.Fields(3).Value * edrs.Fields(6).Value * edrs.Fields(8).Value / 100
+			End If
+			MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 7, edrs.Fields(9).Value)
+			MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 8, edrs.Fields(10).Value)
+			MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 9, edrs.Fields(11).Value)
+			edrs.Update()
+		End If
+	End Sub
+	
+	''' <summary>
+	''' Closes this form's materials picker (TV2Assembly2) if it is showing, so the next Material
+	''' Selection opens it fresh.
+	''' </summary>
+	Sub close_matsel()
+		If TV2Assembly2.Visible = True Then TV2Assembly2.Close()
+		ms_open = False
+	End Sub
+	
+	''' <summary>
+	''' Hides the cell editor. With save True its text is first put into the grid cell it covers.
+	''' </summary>
+	Sub hidecelleditor(ByVal save As Boolean)
+		If save Then
+			MSHFlexGrid2.set_TextMatrix(MSHFlexGrid2.Row, MSHFlexGrid2.Col, CellEditor.Text)
+		End If
+		CellEditor.Visible = False
+	End Sub
+	
+	''' <summary>
+	''' Pastes the row that Copy or Cut put on the clipboard (grid columns 1 to 9, tab-separated) over
+	''' the current grid row and its AssemblyDetail record. Quantity, description, unit, price, labor
+	''' and tax go to fields 3 to 8 (blank text and a blank quantity are stored as Null, other blank
+	''' numbers as 0), then the line and grid totals are worked out again.
+	''' </summary>
+	Public Sub EditPaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Dim cliptext As String
+		Dim cells() As String
+		Dim pasterow, k As Short
+		pasterow = MSHFlexGrid2.Row
+		If pasterow < 2 Then Exit Sub
+		If Not My.Computer.Clipboard.ContainsText Then Exit Sub
+		cliptext = Replace(Replace(My.Computer.Clipboard.GetText, vbCr, ""), vbLf, "")
+		cells = Split(cliptext, vbTab)
+		If UBound(cells) < 5 Then Exit Sub
+		open_AssemblyDetail()
+		Do Until edrs.EOF
+			If edrs.Fields(0).Value = pasterow - 1 Then
+				For k = 0 To 5
+					If k = 1 Or k = 2 Then
+						If Trim(cells(k)) = "" Then
+							edrs.Fields(k + 3).Value = System.DBNull.Value
+						Else
+							edrs.Fields(k + 3).Value = cells(k)
+						End If
+					ElseIf IsNumeric(cells(k)) Then
+						edrs.Fields(k + 3).Value = CDbl(cells(k))
+					ElseIf k = 0 Then
+						edrs.Fields(k + 3).Value = System.DBNull.Value
+					Else
+						edrs.Fields(k + 3).Value = 0
+					End If
+					MSHFlexGrid2.set_TextMatrix(pasterow, k + 1, cells(k))
+				Next k
+				edrs.Update()
+				recalculate_EstDetailTotals()
+				Exit Do
+			End If
+			edrs.MoveNext()
+		Loop 
+		close_AssemblyDetail()
+		recaculate_flexgridTotals()
+	End Sub
+	
+	''' <summary>
+	''' Loads the assembly named in AssemblyName: its id (IdNumber), description, notes and labor mode
+	''' from AssemblyInfo (fields 2, 7, 9 and 10), its lines from AssemblyDetail into the grid, and
+	''' turns on what Delete Assembly (ToolStripMenuItem7_Click) turns off. It does nothing while
+	''' that delete runs, or for a blank or unknown name.
+	''' </summary>
+	Private Sub AssemblyName_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+		Dim k As Short
+		If _reset_ Then Exit Sub
+		If Trim(AssemblyName.Text) = "" Then Exit Sub
+		stra = AssemblyName.Text
+		findID()
+		findrecordEI()
+		If eirs.EOF Then
+			eirs.Close()
+			eirsdbconn.Close()
+			Exit Sub
+		End If
+		If IsDBNull(eirs.Fields(2).Value) Then
+			AssemblyDescription.Text = ""
+		Else
+			AssemblyDescription.Text = eirs.Fields(2).Value
+		End If
+		If IsDBNull(eirs.Fields(7).Value) Then
+			Notes.Text = ""
+		Else
+			Notes.Text = eirs.Fields(7).Value
+		End If
+		' Field 9 is "hrly" for an hourly labor rate; any other mode prices labor units at the
+		' rate in field 10.
+		asm_hrlyrate = True
+		If Not IsDBNull(eirs.Fields(9).Value) Then
+			If eirs.Fields(9).Value <> "hrly" Then
+				asm_hrlyrate = False
+				If IsDBNull(eirs.Fields(10).Value) Then
+					asm_labor_rate = ""
+				Else
+					asm_labor_rate = eirs.Fields(10).Value
+				End If
+			End If
+		End If
+		eirs.Close()
+		eirsdbconn.Close()
+		If asm_hrlyrate Then
+			Label6.Text = "Hrly Rate"
+		Else
+			Label6.Text = "Periods Of Time  @  " & asm_labor_rate & "/hr"
+		End If
+		AssemblyName.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		AssemblyDescription.Enabled = True
+		Notes.Enabled = True
+		MaterialsSelectionButton.Enabled = True
+		mnuUpdate.Enabled = True
+		EditMenu.Enabled = True
+		mnuReports.Enabled = True
+		pricing = "resale"
+		FlexGridFrame.ForeColor = System.Drawing.Color.Black
+		FlexGridFrame.Text = "DataSource = -> " & datapath
+		MSHFlexGrid2.Cols = 10
+		MSHFlexGrid2.Rows = 2
+		MSHFlexGrid2.FixedRows = 1
+		If asm_hrlyrate Then
+			stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|> Total Mat |Total Labor|Total Tax"
+		Else
+			stra = "|Quantity|<Description|Unit|>Price/unit|Labor/Units| Tax %|> Total Mat |Total Labor|Total Tax"
+		End If
+		MSHFlexGrid2.FormatString = stra
+		set_cols()
+		open_AssemblyDetail()
+		' As in the other rebuilds, fields 3 to 11 fill columns 1 to 9 from row 2 on; a Null shows as
+		' 0 in the number columns 4 to 8 and as a blank elsewhere.
+		inta = 2
+		Do Until edrs.EOF
+			MSHFlexGrid2.AddItem(CStr(inta - 1))
+			MSHFlexGrid2.set_TextMatrix(inta, 0, edrs.Fields(0).Value)
+			For k = 1 To 9
+				If Not IsDBNull(edrs.Fields(k + 2).Value) Then
+					MSHFlexGrid2.set_TextMatrix(inta, k, edrs.Fields(k + 2).Value)
+				ElseIf k >= 4 And k <= 8 Then
+					MSHFlexGrid2.set_TextMatrix(inta, k, 0)
+				Else
+					MSHFlexGrid2.set_TextMatrix(inta, k, " ")
+				End If
+			Next k
+			inta = inta + 1
+			edrs.MoveNext()
+		Loop 
+		close_AssemblyDetail()
+		recaculate_flexgridTotals()
 	End Sub
 End Class

@@ -16,7 +16,7 @@ Partial Friend Class AssemblyForm
     Public WithEvents mnuReport As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
 
-    Private Sub AssemblyForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub AssemblyForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         ' At 800 screen resolution only X and Y are set, which moves the form to the top-left
         ' corner without changing its size.
         If scrnres = 800 Then
@@ -575,5 +575,103 @@ Partial Friend Class AssemblyForm
 
         edrs.Open("select * from [EstimateDetail] where [job id] = " & jobidnumber & " Order By Tag", eddbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
+    End Sub
+    ''' <summary>
+    ''' Opens edrs, through eddbconn, on this assembly's lines: the AssemblyDetail rows whose [job id]
+    ''' is the id in IdNumber, ordered by Tag. The id goes in as a parameter.
+    ''' </summary>
+    Sub open_AssemblyDetail()
+        If eddbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+            eddbconn.Open(dftprovstring & dftopenstring)
+        End If
+        If edrs.State = ADODB.ObjectStateEnum.adStateOpen Then edrs.Close()
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = eddbconn
+        cmd.CommandText = "select * from [AssemblyDetail] where [job id] = ? Order By Tag"
+        cmd.Parameters.Append(cmd.CreateParameter("job id", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, Val(IdNumber.Text)))
+        edrs.Open(cmd, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+    End Sub
+    ''' <summary>
+    ''' The detail records of this form are the assembly's lines, so open_ and findrecord both leave
+    ''' edrs open on them.
+    ''' </summary>
+    Sub open_()
+        open_AssemblyDetail()
+    End Sub
+    Sub findrecord()
+        open_AssemblyDetail()
+    End Sub
+    ''' <summary>
+    ''' Opens eirs, through eirsdbconn, on the AssemblyInfo row of this assembly (column 0 holds the id
+    ''' shown in IdNumber). The callers write its Notes (field 7), Update it and close both.
+    ''' </summary>
+    Sub findrecordEI()
+        If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+            eirsdbconn.Open(dftprovstring & dftopenstring)
+        End If
+        If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
+        eirs.Open("select * from [AssemblyInfo]", eirsdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        Do Until eirs.EOF
+            If eirs.Fields(0).Value = Val(IdNumber.Text) Then Exit Do
+            eirs.MoveNext()
+        Loop
+    End Sub
+    ''' <summary>
+    ''' Adds up grid columns 7, 8 and 9 (data rows 2 on) into TotalMaterials, TotalLabor and
+    ''' TotalTax, and all three into txtTotal. In time mode column 8 holds labor units: their sum is
+    ''' kept in Total_Labor and priced at asm_labor_rate.
+    ''' </summary>
+    Sub recaculate_flexgridTotals()
+        Dim totmat, totlab, tottax As Double
+        Dim r As Integer
+        For r = 2 To MSHFlexGrid2.Rows - 1
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 7)) Then totmat = totmat + CDbl(MSHFlexGrid2.get_TextMatrix(r, 7))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 8)) Then totlab = totlab + CDbl(MSHFlexGrid2.get_TextMatrix(r, 8))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 9)) Then tottax = tottax + CDbl(MSHFlexGrid2.get_TextMatrix(r, 9))
+        Next r
+        If asm_hrlyrate = False Then
+            Total_Labor = CStr(totlab)
+            totlab = totlab * Val(asm_labor_rate)
+        End If
+        TotalMaterials.Text = FormatCurrency(totmat, 2)
+        TotalLabor.Text = FormatCurrency(totlab, 2)
+        TotalTax.Text = FormatCurrency(tottax, 2)
+        txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
+    End Sub
+    ''' <summary>
+    ''' ColWidth values are in twips; the description column is the widest.
+    ''' </summary>
+    Sub set_cols()
+        MSHFlexGrid2.set_ColWidth(0, 600)
+        MSHFlexGrid2.set_ColWidth(1, 750)
+        MSHFlexGrid2.set_ColWidth(2, 3700)
+        MSHFlexGrid2.set_ColWidth(3, 525)
+        MSHFlexGrid2.set_ColWidth(4, 975)
+        MSHFlexGrid2.set_ColWidth(5, 850)
+        MSHFlexGrid2.set_ColWidth(6, 700)
+        MSHFlexGrid2.set_ColWidth(7, 1080)
+        MSHFlexGrid2.set_ColWidth(8, 1080)
+        MSHFlexGrid2.set_ColWidth(9, 1080)
+    End Sub
+    ''' <summary>
+    ''' Closes this form's materials picker (TV2Assemblys) if it is showing, so the next Material
+    ''' Selection opens it fresh.
+    ''' </summary>
+    Sub close_matselect()
+        If TV2Assemblys.Visible = True Then TV2Assemblys.Close()
+        ms_open = False
+    End Sub
+    ''' <summary>
+    ''' Lays CellEditor (which shares FlexGridFrame with the grid) over the current cell, holding the
+    ''' cell's text, and gives it the focus. The grid gives the cell position in twips.
+    ''' </summary>
+    Sub ShowCellEditor()
+        cellRow = MSHFlexGrid2.Row
+        CellEditor.SetBounds(MSHFlexGrid2.Left + Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(MSHFlexGrid2.CellLeft), MSHFlexGrid2.Top + Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsY(MSHFlexGrid2.CellTop), Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(MSHFlexGrid2.CellWidth), Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsY(MSHFlexGrid2.CellHeight))
+        CellEditor.Text = MSHFlexGrid2.get_TextMatrix(MSHFlexGrid2.Row, MSHFlexGrid2.Col)
+        CellEditor.Visible = True
+        CellEditor.BringToFront()
+        CellEditor.Focus()
+        CellEditor.SelectAll()
     End Sub
 End Class

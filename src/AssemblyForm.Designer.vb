@@ -1,6 +1,70 @@
 Partial Class AssemblyForm
     Inherits System.Windows.Forms.Form
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents TotalMaterials As System.Windows.Forms.TextBox
+    Friend WithEvents TotalLabor As System.Windows.Forms.TextBox
+    Friend WithEvents TotalTax As System.Windows.Forms.TextBox
+    Friend WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Frame5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Frame9 As System.Windows.Forms.GroupBox
+    Friend WithEvents Frame8 As System.Windows.Forms.GroupBox
+    Friend WithEvents Frame7 As System.Windows.Forms.GroupBox
+    Friend WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Text3 As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuStrip2 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MaterialsSelectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CellEditor As System.Windows.Forms.TextBox
+    Friend WithEvents Frame6 As System.Windows.Forms.GroupBox
+    Friend WithEvents Command2 As System.Windows.Forms.Button
+    Friend WithEvents txtTotal As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents spacer2 As Microsoft.VisualBasic.Compatibility.VB6.ToolStripMenuItemArray
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuloadnewds As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents spacew As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents EditCopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _spacer2_2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EditSelect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents spacer As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents EditInsert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuupdatecost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuResale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents setup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnul1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnul2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuhello As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnusetrate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAssemblyReport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuhelp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuass As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents LoadNewDataSourceToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ExitToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.
     'Do not modify it using the code editor.

@@ -360,4 +360,42 @@ Partial Friend Class EstSecForm
         End If
         edrs.Open("select * from [SectionDetail]" & " where [job id] = " & SecDetailId & " Order By Tag", eddbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockPessimistic)
     End Sub
+
+    ''' <summary>
+    ''' Closes this form's materials picker, so the next Materials Selection loads it afresh from
+    ''' the section's price list.
+    ''' </summary>
+    Sub mat_close()
+        If ms_open = True Or TV2Sections.Visible = True Then TV2Sections.Close()
+        ms_open = False
+    End Sub
+
+    ''' <summary>
+    ''' Sums grid columns 7, 8 and 9 from row 2 on into the total boxes. In time mode column 8
+    ''' holds labor units, so its sum is priced at sec_labor_rate. With no lines the boxes stay
+    ''' blank.
+    ''' </summary>
+    Sub recaculate_flexgridTotals()
+        Dim totmat As Double
+        Dim totlab As Double
+        Dim tottax As Double
+        Dim r As Integer
+        If MSHFlexGrid2.Rows <= 2 Then
+            TotalMaterials.Text = ""
+            TotalLabor.Text = ""
+            TotalTax.Text = ""
+            txtTotal.Text = ""
+            Exit Sub
+        End If
+        For r = 2 To MSHFlexGrid2.Rows - 1
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 7)) Then totmat = totmat + CDbl(MSHFlexGrid2.get_TextMatrix(r, 7))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 8)) Then totlab = totlab + CDbl(MSHFlexGrid2.get_TextMatrix(r, 8))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 9)) Then tottax = tottax + CDbl(MSHFlexGrid2.get_TextMatrix(r, 9))
+        Next
+        If sec_hrlyrate = False And IsNumeric(sec_labor_rate) Then totlab = totlab * CDbl(sec_labor_rate)
+        TotalMaterials.Text = FormatCurrency(totmat, 2)
+        TotalLabor.Text = FormatCurrency(totlab, 2)
+        TotalTax.Text = FormatCurrency(tottax, 2)
+        txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
+    End Sub
 End Class

@@ -1,6 +1,42 @@
 Partial Class EstSecForm
     Inherits System.Windows.Forms.Form
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents FilemnuSectionform As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnunewdatasource As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents spacespace As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents MatSelmnu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents space201 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Returnmnu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents space101 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuLoadDataSource As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents spacer6777 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Exitmnu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Editmnu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents editCut As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents editcopy As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents editpaste As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents space1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents editselect As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents space2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents editinsert As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents editdelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUpdate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUpdateCost As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUpdateResale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnusetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCalc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMathCalc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuVDCalc As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuServiceCalc As System.Windows.Forms.ToolStripMenuItem
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.

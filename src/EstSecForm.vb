@@ -73,16 +73,16 @@ Partial Class EstSecForm
     ''' </summary>
     Private Sub set_cols()
         'this just sets the colsizes in the flexgrid once so i can live life in peace
-        MSHFlexGrid2.ColWidth(0) = 600
-        MSHFlexGrid2.ColWidth(1) = 750
-        MSHFlexGrid2.ColWidth(2) = 3700
-        MSHFlexGrid2.ColWidth(3) = 525
-        MSHFlexGrid2.ColWidth(4) = 975
-        MSHFlexGrid2.ColWidth(5) = 850
-        MSHFlexGrid2.ColWidth(6) = 700
+        MSHFlexGrid2.set_ColWidth(0, 600)
+        MSHFlexGrid2.set_ColWidth(1, 750)
+        MSHFlexGrid2.set_ColWidth(2, 3700)
+        MSHFlexGrid2.set_ColWidth(3, 525)
+        MSHFlexGrid2.set_ColWidth(4, 975)
+        MSHFlexGrid2.set_ColWidth(5, 850)
+        MSHFlexGrid2.set_ColWidth(6, 700)
         ' Columns 7 to 9 share one width of 1080 twips, which is 0.75 inch.
-        MSHFlexGrid2.ColWidth(7) = 1080
-        MSHFlexGrid2.ColWidth(8) = 1080
-        MSHFlexGrid2.ColWidth(9) = 1080
+        MSHFlexGrid2.set_ColWidth(7, 1080)
+        MSHFlexGrid2.set_ColWidth(8, 1080)
+        MSHFlexGrid2.set_ColWidth(9, 1080)
     End Sub
 End Class

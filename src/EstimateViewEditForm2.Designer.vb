@@ -1,5 +1,11 @@
 Partial Class EstimateViewEditForm2
     Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
 #Region "Windows Form Designer generated code "
     Public WithEvents Frame6 As System.Windows.Forms.GroupBox
     Public WithEvents AddSecButton As System.Windows.Forms.Button

@@ -9,6 +9,7 @@ Partial Friend Class EstimateViewEditForm2
     Inherits System.Windows.Forms.Form
 
     Public WithEvents ToolStripMenuItem23 As System.Windows.Forms.ToolStripMenuItem
+    Dim cellRow As Integer
 
     ''' <summary>
     ''' Deletes the selected grid lines and any linked assembly or section records. It then
@@ -516,5 +517,75 @@ leaveEstAsmInfofromEstimateDetail:
         EditDelete_Click(EditDelete, New System.EventArgs())
         EditPaste.Enabled = True
         ToolStripMenuItem23.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' ColWidth values are in twips; the description column is the widest.
+    ''' </summary>
+    Sub set_cols()
+        MSHFlexGrid2.set_ColWidth(0, 600)
+        MSHFlexGrid2.set_ColWidth(1, 750)
+        MSHFlexGrid2.set_ColWidth(2, 3700)
+        MSHFlexGrid2.set_ColWidth(3, 525)
+        MSHFlexGrid2.set_ColWidth(4, 975)
+        MSHFlexGrid2.set_ColWidth(5, 850)
+        MSHFlexGrid2.set_ColWidth(6, 700)
+        MSHFlexGrid2.set_ColWidth(7, 1080)
+        MSHFlexGrid2.set_ColWidth(8, 1080)
+        MSHFlexGrid2.set_ColWidth(9, 1080)
+    End Sub
+
+    ''' <summary>
+    ''' Opens edrs, updatable, on the job's detail lines in Tag order, for the renumbering in
+    ''' EditInsert_Click.
+    ''' </summary>
+    Sub findrecord()
+        open_EstimateDetail()
+    End Sub
+
+    ''' <summary>
+    ''' Sums grid columns 7, 8 and 9 from row 2 on into the total boxes. In time mode column 8
+    ''' holds labor units, so its sum is priced at labor_rate. With no lines the boxes stay blank.
+    ''' The sum is kept as the job's EstTotal (EstimateInfo field 7), which the proposal reads.
+    ''' </summary>
+    Sub recaculate_flexgridTotals()
+        Dim totmat As Double
+        Dim totlab As Double
+        Dim tottax As Double
+        Dim r As Integer
+        If MSHFlexGrid2.Rows <= 2 Then
+            TotalMaterials.Text = ""
+            TotalLabor.Text = ""
+            TotalTax.Text = ""
+            txtTotal.Text = ""
+            Exit Sub
+        End If
+        For r = 2 To MSHFlexGrid2.Rows - 1
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 7)) Then totmat = totmat + CDbl(MSHFlexGrid2.get_TextMatrix(r, 7))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 8)) Then totlab = totlab + CDbl(MSHFlexGrid2.get_TextMatrix(r, 8))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 9)) Then tottax = tottax + CDbl(MSHFlexGrid2.get_TextMatrix(r, 9))
+        Next
+        If hrlyrate = False And IsNumeric(labor_rate) Then totlab = totlab * CDbl(labor_rate)
+        TotalMaterials.Text = FormatCurrency(totmat, 2)
+        TotalLabor.Text = FormatCurrency(totlab, 2)
+        TotalTax.Text = FormatCurrency(tottax, 2)
+        txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
+        If jobidnumber <> 0 Then
+            If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+                eirsdbconn.Open(dftprovstring & dftopenstring)
+            End If
+            If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
+            Dim cmd As New ADODB.Command
+            cmd.ActiveConnection = eirsdbconn
+            cmd.CommandText = "select * from [EstimateInfo] where [JobId#] = ?"
+            cmd.Parameters.Append(cmd.CreateParameter("JobId", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(jobidnumber)))
+            eirs.Open(cmd, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+            If Not eirs.BOF Then
+                eirs.Fields(7).Value = totmat + totlab + tottax
+                eirs.Update()
+            End If
+            eirs.Close()
+            eirsdbconn.Close()
+        End If
     End Sub
 End Class

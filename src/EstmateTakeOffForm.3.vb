@@ -398,4 +398,277 @@ Err_Renamed:
         HelpForm.Show()
     End Sub
 
+    ''' <summary>
+    ''' The detail lines of the job, as open_EstimateDetail opens them.
+    ''' </summary>
+    Sub open_()
+        open_EstimateDetail()
+    End Sub
+
+    ''' <summary>
+    ''' Opens eirs on this job's EstimateInfo row. Callers change its fields, then Update and close
+    ''' it (eirs.Close or close_ei).
+    ''' </summary>
+    Sub findrecordEI()
+        If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+            eirsdbconn.Open(dftprovstring & dftopenstring)
+        End If
+        If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
+        Dim cmd As New ADODB.Command
+        cmd.ActiveConnection = eirsdbconn
+        cmd.CommandText = "select * from [EstimateInfo] where [JobId#] = ?"
+        cmd.Parameters.Append(cmd.CreateParameter("JobId", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(jobidnumber)))
+        eirs.Open(cmd, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+    End Sub
+
+    ''' <summary>
+    ''' Sums grid columns 7, 8 and 9 from row 2 on into the total boxes. In time mode column 8
+    ''' holds labor units, so its sum is priced at labor_rate. With no lines the boxes stay blank,
+    ''' which keeps the update and report menus off. The sum is kept as the job's EstTotal
+    ''' (EstimateInfo field 7), which the proposal reads.
+    ''' </summary>
+    Sub recaculate_flexgridTotals()
+        Dim totmat As Double
+        Dim totlab As Double
+        Dim tottax As Double
+        Dim r As Integer
+        If MSHFlexGrid2.Rows <= 2 Then
+            TotalMaterials.Text = ""
+            TotalLabor.Text = ""
+            TotalTax.Text = ""
+            txtTotal.Text = ""
+            Exit Sub
+        End If
+        For r = 2 To MSHFlexGrid2.Rows - 1
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 7)) Then totmat = totmat + CDbl(MSHFlexGrid2.get_TextMatrix(r, 7))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 8)) Then totlab = totlab + CDbl(MSHFlexGrid2.get_TextMatrix(r, 8))
+            If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 9)) Then tottax = tottax + CDbl(MSHFlexGrid2.get_TextMatrix(r, 9))
+        Next
+        If hrlyrate = False And IsNumeric(labor_rate) Then totlab = totlab * CDbl(labor_rate)
+        TotalMaterials.Text = FormatCurrency(totmat, 2)
+        TotalLabor.Text = FormatCurrency(totlab, 2)
+        TotalTax.Text = FormatCurrency(tottax, 2)
+        txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
+        If jobidnumber <> 0 Then
+            findrecordEI()
+            If Not eirs.BOF Then
+                eirs.Fields(7).Value = totmat + totlab + tottax
+                eirs.Update()
+            End If
+            eirs.Close()
+            close_ei()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Recalculates line totals as EstSecForm does, with the job's labor mode and rate. Field 9 is
+    ''' quantity times price, field 10 quantity times the labor field, field 11 tax; a rate given
+    ''' with Specify A Tax Rate (specify_tax) replaces the line's tax %. Called per line while
+    ''' edrs is open; with edrs closed (the tax menus) every line of the job is recalculated.
+    ''' </summary>
+    Public Sub recalculate_EstDetailTotals()
+        If edrs.State = ADODB.ObjectStateEnum.adStateClosed Then
+            open_EstimateDetail()
+            Do Until edrs.EOF
+                recalculate_EstDetailTotals()
+                edrs.MoveNext()
+            Loop
+            close_EstimateDetail()
+            Exit Sub
+        End If
+        If Not IsDBNull(edrs.Fields(3).Value) Then
+            edrs.Fields(9).Value = edrs.Fields(3).Value * edrs.Fields(6).Value
+            edrs.Fields(10).Value = edrs.Fields(3).Value * edrs.Fields(7).Value
+            Dim labortotal As String
+            Dim taxpercent As Object = edrs.Fields(8).Value
+            If specify_tax = True And IsNumeric(tax_rate) Then taxpercent = CDbl(tax_rate)
+            If hrlyrate = False Then
+                labortotal = edrs.Fields(3).Value * (edrs.Fields(7).Value * labor_rate)
+            Else
+                labortotal = edrs.Fields(3).Value * (edrs.Fields(7).Value)
+            End If
+            If TaxCode = "TML" Then
+                edrs.Fields(11).Value = edrs.Fields(3).Value * edrs.Fields(6).Value * taxpercent / 100 + (labortotal) * taxpercent / 100
+            Else
+                edrs.Fields(11).Value = edrs.Fields(3).Value * edrs.Fields(6).Value * taxpercent / 100
+            End If
+            ' The line with key k is on grid row k + 1.
+            MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 7, edrs.Fields(9).Value)
+            MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 8, edrs.Fields(10).Value)
+            MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 9, edrs.Fields(11).Value)
+            edrs.Update()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Closes this form's materials picker, so the next Materials Selection loads it afresh.
+    ''' </summary>
+    Sub matselect_close()
+        If ms_open = True Or TV2MaterialsSelection.Visible = True Then TV2MaterialsSelection.Close()
+        ms_open = False
+    End Sub
+
+    Private Sub MaterialsSelectionButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        ReturnForm = Me
+        ' Only the first click (ms_open False) closes and reshows the picker. Later clicks only
+        ' make it visible and bring it to the front.
+        If ms_open = False Then
+            If TV2MaterialsSelection.Visible = True Then
+                matselect_close()
+            End If
+            If db_open Then
+                TV2MaterialsSelection.Close()
+                db_open = False
+            End If
+            ms_open = True
+            TV2MaterialsSelection.Show()
+        End If
+        TV2MaterialsSelection.Visible = True
+        TV2MaterialsSelection.BringToFront()
+    End Sub
+
+    ''' <summary>
+    ''' Entering the grid turns the Edit menu on once there is an estimate, and marks the current
+    ''' cell.
+    ''' </summary>
+    Private Sub MSHFlexGrid2_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        If jobidnumber = 0 Then Exit Sub
+        EditMenu.Enabled = True
+        MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+    End Sub
+
+    ''' <summary>
+    ''' Hides the cell editor. With save True its text is first put into the current cell.
+    ''' </summary>
+    Sub hidecelleditor(ByVal save As Boolean)
+        If save = True Then
+            MSHFlexGrid2.set_TextMatrix(MSHFlexGrid2.Row, MSHFlexGrid2.Col, CellEditor.Text)
+        End If
+        CellEditor.Visible = False
+    End Sub
+
+    ''' <summary>
+    ''' Pastes the line that Copy or Cut put on the clipboard (columns 1 to 9, tab-separated) over
+    ''' the current line, in the grid and in its EstimateDetail record, then recalculates it.
+    ''' Assembly and section lines are refused like in Copy and Cut.
+    ''' </summary>
+    Public Sub EditPaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim pastetext() As String
+        Dim c As Integer
+        If jobidnumber = 0 Then Exit Sub
+        If Not My.Computer.Clipboard.ContainsText Then Exit Sub
+        cellRow = MSHFlexGrid2.Row
+        If cellRow < 2 Then
+            Beep()
+            Exit Sub
+        End If
+        stra = MSHFlexGrid2.get_TextMatrix(cellRow, 2)
+        If InStr(stra, "ASM:") Or InStr(stra, "SEC:") Then
+            My.Computer.Audio.PlaySystemSound(System.Media.SystemSounds.Hand)
+            Exit Sub
+        End If
+        pastetext = Split(Replace(Replace(My.Computer.Clipboard.GetText, vbCr, ""), vbLf, ""), vbTab)
+        If UBound(pastetext) < 8 Then Exit Sub
+        open_EstimateDetail()
+        Do Until edrs.EOF
+            If edrs.Fields(0).Value = cellRow - 1 Then
+                ' Columns 1 to 6 go to fields 3 to 8: quantity, description, unit, price, labor, tax %.
+                For c = 1 To 6
+                    stra = Trim(pastetext(c - 1))
+                    If c = 2 Or c = 3 Then
+                        If stra = "" Then
+                            edrs.Fields(c + 2).Value = System.DBNull.Value
+                        Else
+                            edrs.Fields(c + 2).Value = stra
+                        End If
+                    ElseIf IsNumeric(stra) Then
+                        edrs.Fields(c + 2).Value = CDbl(stra)
+                    ElseIf c = 1 Then
+                        edrs.Fields(c + 2).Value = System.DBNull.Value
+                    Else
+                        edrs.Fields(c + 2).Value = 0
+                    End If
+                    MSHFlexGrid2.set_TextMatrix(cellRow, c, pastetext(c - 1))
+                Next
+                edrs.Update()
+                recalculate_EstDetailTotals()
+                Exit Do
+            End If
+            edrs.MoveNext()
+        Loop
+        close_EstimateDetail()
+        recaculate_flexgridTotals()
+        MSHFlexGrid2.Row = cellRow
+        MSHFlexGrid2.Focus()
+    End Sub
+
+    ''' <summary>
+    ''' Adds a customer by name to CustomerInfo and selects it in CustomerName, which goes on to
+    ''' create the estimate (CustomerName_SelectedIndexChanged). A name already in the list is
+    ''' only selected.
+    ''' </summary>
+    Public Sub NewCustomerButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Dim newname As String
+        Dim idx As Integer
+        newname = Trim(InputBox("Enter The New Customer's Name", "New Customer"))
+        If newname = "" Then Exit Sub
+        If Len(newname) > 30 Then newname = Strings.Left(newname, 30)
+        CustomerName.Visible = True
+        CustomerName.Enabled = True
+        idx = CustomerName.FindStringExact(newname)
+        If idx < 0 Then
+            If cidbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+                cidbconn.Open(dftprovstring & dftopenstring)
+            End If
+            If cirs.State = ADODB.ObjectStateEnum.adStateOpen Then cirs.Close()
+            cirs.Open("select * from [CustomerInfo]", cidbconn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+            cirs.AddNew()
+            cirs.Fields(0).Value = newname
+            cirs.Update()
+            cirs.Close()
+            cidbconn.Close()
+            idx = CustomerName.Items.Add(newname)
+        End If
+        CustomerName.SelectedIndex = idx
+    End Sub
+
+    ''' <summary>
+    ''' Adds the EstimateInfo row of a new estimate for the chosen customer (CNS) and makes its
+    ''' JobId# the current jobidnumber. cancelled is set True when no row was made.
+    ''' </summary>
+    Sub CreateEst()
+        On Error GoTo L0
+        CNS = CustomerName.Text
+        If Trim(CNS) = "" Then
+            cancelled = True
+            Exit Sub
+        End If
+        If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
+            eirsdbconn.Open(dftprovstring & dftopenstring)
+        End If
+        If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
+        eirs.Open("select * from [EstimateInfo]", eirsdbconn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+        eirs.AddNew()
+        eirs.Fields(0).Value = CNS
+        eirs.Fields(2).Value = Today
+        eirs.Fields(5).Value = DefaultDSId
+        eirs.Fields(7).Value = 0
+        ' A new estimate starts in hourly labor mode (mnuNew_Click sets hrlyrate).
+        eirs.Fields(11).Value = "hrly"
+        eirs.Update()
+        ' JobId# is an AutoNumber, readable once the new row is saved.
+        jobidnumber = eirs.Fields(1).Value
+        eirs.Close()
+        eirsdbconn.Close()
+        JobId.Text = CStr(jobidnumber)
+        txtDate.Text = Today
+        Exit Sub
+L0:
+        Err.Clear()
+        If eirs.State = 1 Then eirs.Close()
+        If eirsdbconn.State = 1 Then eirsdbconn.Close()
+        jobidnumber = 0
+        cancelled = True
+    End Sub
+
 End Class

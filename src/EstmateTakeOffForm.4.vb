@@ -64,7 +64,7 @@ L0:
     Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         cellRow = MSHFlexGrid2.Row
         cellCol = MSHFlexGrid2.Col
-        stra = MSHFlexGrid2.TextMatrix(cellRow, 2)
+        stra = MSHFlexGrid2.get_TextMatrix(cellRow, 2)
         ' InStr returns a position, so any occurrence of the marker in column 2 blocks the cut
         ' with a beep.
         If InStr(stra, "ASM:") Then
@@ -92,7 +92,7 @@ L0:
     Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         cellRow = MSHFlexGrid2.Row
         cellCol = MSHFlexGrid2.Col
-        stra = MSHFlexGrid2.TextMatrix(cellRow, 2)
+        stra = MSHFlexGrid2.get_TextMatrix(cellRow, 2)
         If InStr(stra, "ASM:") Then
             My.Computer.Audio.PlaySystemSound(Media.SystemSounds.Hand)
             Exit Sub
@@ -405,7 +405,7 @@ SOM:
         MSHFlexGrid2.AddItem(CStr(crow - 1))
         ' Column 2 receives the "ASM: " text. The cut and copy handlers test for it to refuse
         ' these rows.
-        MSHFlexGrid2.TextMatrix(crow, 2) = strx
+        MSHFlexGrid2.set_TextMatrix(crow, 2, strx)
 
         ' An open detail form is closed first so Show brings up a new one for this assembly
         ' instead of reactivating the old one.

@@ -52,6 +52,14 @@ Partial Class EstmateTakeOffForm
         JobName_LostFocus(Me, New System.EventArgs)
     End Sub
 
+    ''' <summary>
+    ''' Without a name this opens edrs, updatable, on the job's detail lines in Tag order, as
+    ''' EditInsert_Click needs for renumbering.
+    ''' </summary>
+    Public Sub findrecord()
+        open_EstimateDetail()
+    End Sub
+
     Public Sub findrecord(ByVal _name As String)
 
 

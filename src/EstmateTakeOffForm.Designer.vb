@@ -1,5 +1,11 @@
 Partial Class EstmateTakeOffForm
     Inherits System.Windows.Forms.Form
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
 #Region "Windows Form Designer generated code "
     Public WithEvents EditCustomerButton As System.Windows.Forms.Button
     Public WithEvents JobId As System.Windows.Forms.TextBox

@@ -8,6 +8,7 @@ Partial Friend Class EstmateTakeOffForm
 Inherits System.Windows.Forms.Form
 
     Public WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Dim cellRow As Integer
 
     Public Sub EditDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditDelete.Click
 

@@ -563,4 +563,13 @@ nextcategory: Loop
         Command1_Click(Command1, New System.EventArgs())
 
     End Sub
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Me.Visible = False
+        currow = AsemblyEditForm.MSHFlexGrid2.RowSel
+        AsemblyEditForm.MSHFlexGrid2.Row = currow
+        AsemblyEditForm.MSHFlexGrid2.TopRow = currow
+        AsemblyEditForm.MSHFlexGrid2.Focus()
+        AsemblyEditForm.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+        AsemblyEditForm.BringToFront()
+    End Sub
 End Class

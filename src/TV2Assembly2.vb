@@ -24,6 +24,23 @@ Partial Friend Class TV2Assembly2
     Public WithEvents SectionName As System.Windows.Forms.TextBox
 #End Region
 
+    Private Sub cleartext()
+        SectionName.Text = ""
+        Text1.Text = ""
+        Text2.Text = ""
+        TextBox1.Text = ""
+        txtDescription(1).Text = ""
+        txtUnit(1).Text = ""
+        txtMatcost(1).Text = ""
+        txtLabrate(1).Text = ""
+        txtTax(1).Text = ""
+        txtmarkup(1).Text = ""
+        txtMfr(1).Text = ""
+        txtCatalogno(1).Text = ""
+        Me.TextBox2.Text = ""
+        TextBox2.Visible = False
+        Label22.Visible = False
+    End Sub
     Private Sub check_subcategory(ByVal tree_node As TreeNode)                  '07/12/09
         On Error GoTo err_handler
         nodex1 = tree_node

@@ -324,11 +324,11 @@ RouteError:
         ' "~" becomes node_key, e.g. "category~3_Lighting" gives "3_Lighting".
         Do While c '' character string search backwards from the [~] part of the name until a [~] is neared
 301:        inty = inty + 1
-            strb = Right(stra, inty)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, inty)
+            strx = Strings.Left(strb, 1)
             If strx = "~" Then
                 c = 0
-                strc = Right(stra, inta - 1)
+                strc = Strings.Right(stra, inta - 1)
             End If
 302:        inta = inta + 1
         Loop
@@ -358,11 +358,11 @@ RouteError:
         strc = ""
         Do While c '' characterized a delimiting var in this case = "_"
             intz = intz + 1
-            strb = Right(stra, intz)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, intz)
+            strx = Strings.Left(strb, 1)
             If strx = "_" Then
                 c = 0
-                strc = Right(stra, inta - 1)
+                strc = Strings.Right(stra, inta - 1)
             End If
 352:        inta = inta + 1
         Loop
@@ -370,18 +370,18 @@ RouteError:
         subsectionName = strc
         ' With the example key, inta is 10 after the loop, so Left(key, 21 - 10 + 1) keeps
         ' "3_Lighting_2".
-        stra = Left(stra, intx - inta + 1)
+        stra = Strings.Left(stra, intx - inta + 1)
 
         inty = 0
         c = 1
         b = 1
         Do While c
             inty = inty + 1
-            strb = Right(stra, inty)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, inty)
+            strx = Strings.Left(strb, 1)
             If strx = "_" Then
                 c = 0
-                strc = Right(stra, b - 1)
+                strc = Strings.Right(stra, b - 1)
             End If
 303:        a = a + 1
             b = b + 1
@@ -397,8 +397,8 @@ RouteError:
         strc = ""
         Do While c
             inty = inty + 1
-            strb = Left(stra, inty)
-            strx = Right(strb, 1)
+            strb = Strings.Left(stra, inty)
+            strx = Strings.Right(strb, 1)
             If strx = "_" Then
                 c = 0
             Else : strc = strc & strx
@@ -408,15 +408,15 @@ RouteError:
 
         ' inty is the position of the first "_", so this keeps everything after the section
         ' number, e.g. "Lighting_2_Fixtures".
-        strx = Right(stra, intx - inty)
+        strx = Strings.Right(stra, intx - inty)
 
         c = 1
         intz = 0
         str1 = ""
         Do While c
             intz = intz + 1
-            strb = Left(strx, intz)
-            str2 = Right(strb, 1)
+            strb = Strings.Left(strx, intz)
+            str2 = Strings.Right(strb, 1)
             If str2 = "_" Then
                 c = 0
             Else : str1 = str1 & str2
@@ -459,8 +459,8 @@ RouteError:
         ' Collects the characters before the first "_" of the key as the section number, e.g.
         ' "12_Wiring" gives "12".
         Do While inty
-            stra = Left(str2, inta)
-            strb = Right(stra, 1)
+            stra = Strings.Left(str2, inta)
+            strb = Strings.Right(stra, 1)
             If strb = "_" Then
                 inty = 0
             Else

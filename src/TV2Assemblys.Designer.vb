@@ -1,6 +1,11 @@
 Partial Class TV2Assemblys
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
+	<System.Diagnostics.DebuggerNonUserCode()> _
+	Public Sub New()
+		MyBase.New()
+		InitializeComponent()
+	End Sub
 	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TV2Assemblys))
@@ -705,5 +710,26 @@ Partial Class TV2Assemblys
         Me.PerformLayout()
 
     End Sub
+	Private components As System.ComponentModel.IContainer
+	Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+	Friend WithEvents Frame1 As System.Windows.Forms.GroupBox
+	Public WithEvents Frame2 As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+	Public WithEvents lblFieldLabel As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+	Public WithEvents txtCatalogno As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtDescription As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtLabrate As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtMatcost As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtMfr As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtSectionName As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtTax As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtUnit As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Public WithEvents txtmarkup As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+	Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+	Friend WithEvents mnuest As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents mnuEstRetun As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents mnuSmallFnts As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents mnuMediumFnts As System.Windows.Forms.ToolStripMenuItem
+	Friend WithEvents mnuLargeFnts As System.Windows.Forms.ToolStripMenuItem
 #End Region
 End Class

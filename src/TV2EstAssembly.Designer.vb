@@ -1,6 +1,11 @@
 Partial Friend Class TV2EstAssembly
     Inherits System.Windows.Forms.Form
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -728,4 +733,39 @@ Partial Friend Class TV2EstAssembly
         Me.PerformLayout()
 
     End Sub
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents _Frame2_1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Frame5 As System.Windows.Forms.GroupBox
+    Friend WithEvents _txtMfr_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtCatalogno_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtDescription_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtUnit_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtMatcost_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtLabrate_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtTax_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtmarkup_1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_0 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_1 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_11 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_14 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_15 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_16 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_19 As System.Windows.Forms.Label
+    Friend WithEvents Frame4 As System.Windows.Forms.GroupBox
+    Friend WithEvents _lblFieldLabel_17 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_18 As System.Windows.Forms.Label
+    Friend WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Public WithEvents lblFieldLabel As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+    Public WithEvents txtSectionName As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuEst As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEstAsm As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSmallFnts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMediumFnts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLargeFnts As System.Windows.Forms.ToolStripMenuItem
 End Class

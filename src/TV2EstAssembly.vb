@@ -80,8 +80,8 @@ Partial Friend Class TV2EstAssembly
         ' For "12_Electrical" this collects "12", which CShort turns into 12. A name whose prefix
         ' is not numeric makes CShort fail.
         Do Until x <> 1
-            stra = Left(str2, a)
-            strb = Right(stra, 1)
+            stra = Strings.Left(str2, a)
+            strb = Strings.Right(stra, 1)
             If strb <> "_" Then
                 strx = strx & strb
             Else
@@ -348,8 +348,8 @@ L1:
         strc = ""
         Do Until c = 0
             x = x + 1
-            strb = Left(stra, x)
-            strx = Right(strb, 1)
+            strb = Strings.Left(stra, x)
+            strx = Strings.Right(strb, 1)
             If strx = "_" Then
                 c = 0
             Else
@@ -358,7 +358,7 @@ L1:
         Loop
         inta = Len(strc)
         x = intx - (inta + 1)
-        strx = Right(stra, x)
+        strx = Strings.Right(stra, x)
         stra = strc + "_" + strx
 
         Call open_rsest()
@@ -392,11 +392,11 @@ L1:
         ' giving subsectionName "Forms" and leaving a = 7.
         Do Until c = 0
             x = x + 1
-            strb = Right(stra, x)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, x)
+            strx = Strings.Left(strb, 1)
             If strx = "_" Then
                 c = 0
-                strc = Right(stra, a - 1)
+                strc = Strings.Right(stra, a - 1)
             End If
             a = a + 1
         Loop
@@ -404,17 +404,17 @@ L1:
 
         ' Keeps Left(18 - 7 + 1) = 12 characters, "3_Concrete_2", so the next scan reads "2" as
         ' subsectionNumber.
-        stra = Left(stra, intx - a + 1)
+        stra = Strings.Left(stra, intx - a + 1)
         x = 0
         c = 1
         a = 1
         Do Until c = 0
             x = x + 1
-            strb = Right(stra, x)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, x)
+            strx = Strings.Left(strb, 1)
             If strx = "_" Then
                 c = 0
-                strc = Right(stra, a - 1)
+                strc = Strings.Right(stra, a - 1)
             End If
             a = a + 1
         Loop
@@ -426,8 +426,8 @@ L1:
         strc = ""
         Do Until c = 0
             x = x + 1
-            strb = Left(stra, x)
-            strx = Right(strb, 1)
+            strb = Strings.Left(stra, x)
+            strx = Strings.Right(strb, 1)
             If strx = "_" Then
                 c = 0
             Else
@@ -438,15 +438,15 @@ L1:
         Section_Number = strc
         ' Drops the section number and its "_", leaving "Concrete_2_Forms" so that the loop below
         ' reads "Concrete".
-        strx = Right(stra, intx - x)
+        strx = Strings.Right(stra, intx - x)
 
         c = 1
         x = 0
         str1 = ""
         Do Until c = 0
             x = x + 1
-            strb = Left(strx, x)
-            str2 = Right(strb, 1)
+            strb = Strings.Left(strx, x)
+            str2 = Strings.Right(strb, 1)
             If str2 = "_" Then
                 c = 0
             Else
@@ -496,8 +496,8 @@ L1:
         strc = ""
         Do Until c = 0
             x = x + 1
-            strb = Left(stra, x)
-            strx = Right(strb, 1)
+            strb = Strings.Left(stra, x)
+            strx = Strings.Right(strb, 1)
             If strx = "_" Then
                 c = 0
             Else
@@ -506,7 +506,7 @@ L1:
         Loop
         inta = Len(strc)
         x = intx - (inta + 1)
-        strx = Right(stra, x)
+        strx = Strings.Right(stra, x)
 
     End Sub
 

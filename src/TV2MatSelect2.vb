@@ -332,4 +332,116 @@ Partial Friend Class TV2MatSelect2
 
 
     End Sub
+    Private Sub cleartext()
+        SectionName.Text = ""
+        Text1.Text = ""
+        Text2.Text = ""
+        TextBox1.Text = ""
+        txtDescription(1).Text = ""
+        txtUnit(1).Text = ""
+        txtMatcost(1).Text = ""
+        txtLabrate(1).Text = ""
+        txtTax(1).Text = ""
+        txtmarkup(1).Text = ""
+        txtMfr(1).Text = ""
+        txtCatalogno(1).Text = ""
+        Me.TextBox2.Text = ""
+        TextBox2.Visible = False
+        Label22.Visible = False
+    End Sub
+    Public Sub load_categorys()
+        Dim inta As Integer
+
+        TreeView1.Nodes.Clear()
+        TreeView1.HotTracking = True
+        stra = app_path
+        ' This stays in force for the rest of the sub, so a failed font read is skipped and the
+        ' tree still loads.
+        On Error Resume Next
+        openstring = "data Source=" & app_path & "sosdft.mdb"
+        dftprovstring = "provider=microsoft.jet.oledb.4.0;"
+        dftdbconn.Open(dftprovstring & openstring)
+        ' The application ends here when the default database cannot be opened.
+        If Err.Number = -2147467259 Then
+            MsgBox("Unable To Find Installed Files!" & vbNewLine & vbNewLine & "Please Reinstall Contoso Suite" & vbNewLine & vbNewLine & "Be Sure To Install To The Default Directory")
+            Err.Clear()
+            End
+        End If
+        ' The first row of [fonts] gives the tree's font name in field 0 and its size in field 1.
+        dftrs.Open("select * from [fonts]", dftdbconn, 3, 3)
+        stra = dftrs.Fields(0).Value
+        X = dftrs.Fields(1).Value
+
+        TreeView1.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeName(TreeView1.Font, stra)
+        TreeView1.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeSize(TreeView1.Font, X)
+
+dontrun: 
+        dftrs.Close()
+        dftdbconn.Close()
+        ' All detail fields are disabled, so the window only displays values.
+        Text1.Enabled = False
+        SectionName.Enabled = False
+        Text2.Enabled = False
+        TextBox1.Enabled = False
+        txtDescription(1).Enabled = False
+        txtUnit(1).Enabled = False
+        txtMatcost(1).Enabled = False
+        txtLabrate(1).Enabled = False
+        txtTax(1).Enabled = False
+        txtmarkup(1).Enabled = False
+        txtMfr(1).Enabled = False
+        txtCatalogno(1).Enabled = False
+
+        Call cleartext()
+
+        open_rsest_2()
+
+        ' An empty items table gets one record saved to it, so the tree always has at least one
+        ' category.
+        If rsest.BOF Then
+            rsest.AddNew()
+            rsest.Fields(0).Value = "1"
+            rsest.Fields(3).Value = "Item1"
+            rsest.Fields(8).Value = "1"
+            rsest.Fields(9).Value = "Section/Catagory1"
+            rsest.Update()
+        End If
+
+        intx = rsest.RecordCount
+        TreeView1.ShowLines = True
+        TreeView1.ShowRootLines = True
+        'cat
+        nodedb1 = TreeView1.Nodes.Add(datasrc)
+        nodedb1.Tag = "mdb"
+
+        inta = nodedb1.Index
+        rsest.MoveFirst()
+
+        strb = rsest.Fields(8).Value
+
+        Do Until rsest.EOF
+            stry = rsest.Fields(9).Value
+            strx = rsest.Fields(8).Value
+            stra = strx & "_" & stry
+
+            nodex1 = nodedb1.Nodes.Add(rsest.Fields(9).Value)
+            ' The key after "~" is later read back by get_node_key.
+            nodex1.Tag = "category~" & stra
+            ' A placeholder child gives each category an expand glyph before its contents load.
+            nodea1 = nodex1.Nodes.Add("item")
+            rsest.MoveNext()
+
+            ' Skips the following rows with the same field 8. Only adjacent rows are merged, so
+            ' one category node is made per run of equal section values.
+            Do Until rsest.EOF
+                If rsest.Fields(8).Value = strb Then
+                    rsest.MoveNext()
+                Else
+                    strb = rsest.Fields(8).Value
+                    Exit Do
+                End If
+            Loop
+        Loop
+        nodedb1.Expand()
+    End Sub 'load_categorys
 End Class

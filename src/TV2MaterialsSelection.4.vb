@@ -6,6 +6,8 @@ Partial Friend Class TV2MaterialsSelection
 	Inherits System.Windows.Forms.Form
 
     Public WithEvents Command1 As System.Windows.Forms.Button
+
+    Dim sourcenode As TreeNode
 	
 	Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs)
 		Dim Node As System.Windows.Forms.TreeNode = eventArgs.Node
@@ -463,5 +465,14 @@ dontrun:
     Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         ' The menu item does the same as clicking Command1.
         Command1_Click(Command1, New System.EventArgs())
+    End Sub
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Me.Visible = False
+        currow = EstmateTakeOffForm.MSHFlexGrid2.RowSel
+        EstmateTakeOffForm.MSHFlexGrid2.Row = currow
+        EstmateTakeOffForm.MSHFlexGrid2.TopRow = currow
+        EstmateTakeOffForm.MSHFlexGrid2.Focus()
+        EstmateTakeOffForm.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+        EstmateTakeOffForm.BringToFront()
     End Sub
 End Class

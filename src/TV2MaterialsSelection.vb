@@ -22,6 +22,23 @@ Partial Class TV2MaterialsSelection
     Public WithEvents TextBox2 As System.Windows.Forms.TextBox
     Public WithEvents Label22 As System.Windows.Forms.Label
 
+    Private Sub cleartext()
+        SectionName.Text = ""
+        Text1.Text = ""
+        Text2.Text = ""
+        TextBox1.Text = ""
+        txtDescription(1).Text = ""
+        txtUnit(1).Text = ""
+        txtMatcost(1).Text = ""
+        txtLabrate(1).Text = ""
+        txtTax(1).Text = ""
+        txtmarkup(1).Text = ""
+        txtMfr(1).Text = ""
+        txtCatalogno(1).Text = ""
+        Me.TextBox2.Text = ""
+        TextBox2.Visible = False
+        Label22.Visible = False
+    End Sub
     Private Sub findmatch()
 
         str1 = nodeselected.Text

@@ -323,11 +323,11 @@ Partial Friend Class TV2Sections
         strc = ""
         Do Until c = 0
             inty = inty + 1
-            strb = Right(stra, inty)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, inty)
+            strx = Strings.Left(strb, 1)
             If strx = "~" Then
                 c = 0
-                strc = Right(stra, inta - 1)
+                strc = Strings.Right(stra, inta - 1)
             End If
             inta = inta + 1
         Loop
@@ -351,28 +351,28 @@ Partial Friend Class TV2Sections
         strc = ""
         Do Until c = 0
             d = d + 1
-            strb = Right(stra, d)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, d)
+            strx = Strings.Left(strb, 1)
             If strx = "_" Then
                 c = 0
-                strc = Right(stra, inta - 1)
+                strc = Strings.Right(stra, inta - 1)
             End If
             inta = inta + 1
         Loop
 
         subsectionName = strc
         ' Drops the last "_" and everything after it, leaving "3_Wiring_2".
-        stra = Left(stra, intx - inta + 1)
+        stra = Strings.Left(stra, intx - inta + 1)
         inty = 0
         c = 1
         b = 1
         Do Until c = 0
             inty = inty + 1
-            strb = Right(stra, inty)
-            strx = Left(strb, 1)
+            strb = Strings.Right(stra, inty)
+            strx = Strings.Left(strb, 1)
             If strx = "_" Then
                 c = 0
-                strc = Right(stra, b - 1)
+                strc = Strings.Right(stra, b - 1)
             End If
 
             a = a + 1
@@ -387,8 +387,8 @@ Partial Friend Class TV2Sections
         ' The section number is read from the front, up to the first "_".
         Do Until c = 0
             inty = inty + 1
-            strb = Left(stra, inty)
-            strx = Right(strb, 1)
+            strb = Strings.Left(stra, inty)
+            strx = Strings.Right(strb, 1)
             If strx = "_" Then
                 c = 0
             Else
@@ -396,15 +396,15 @@ Partial Friend Class TV2Sections
             End If
         Loop
         Section_Number = strc
-        strx = Right(stra, intx - inty)
+        strx = Strings.Right(stra, intx - inty)
 
         c = 1
         d = 0
         str1 = ""
         Do Until c = 0
             d = d + 1
-            strb = Left(strx, d)
-            str2 = Right(strb, 1)
+            strb = Strings.Left(strx, d)
+            str2 = Strings.Right(strb, 1)
             If str2 = "_" Then
                 c = 0
 
@@ -456,8 +456,8 @@ Partial Friend Class TV2Sections
         intx = Len(str2)
 
         Do Until inty = 0
-            stra = Left(str2, inta)
-            strb = Right(stra, 1)
+            stra = Strings.Left(str2, inta)
+            strb = Strings.Right(stra, 1)
             If strb = "_" Then
                 inty = 0
             Else
@@ -485,6 +485,15 @@ Partial Friend Class TV2Sections
     Private Sub ReturnToSectionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
 
         Command1_Click(Command1, New System.EventArgs)
+    End Sub
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+        Me.Visible = False
+        currow = EstSecForm.MSHFlexGrid2.RowSel
+        EstSecForm.MSHFlexGrid2.Row = currow
+        EstSecForm.MSHFlexGrid2.TopRow = currow
+        EstSecForm.MSHFlexGrid2.Focus()
+        EstSecForm.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+        EstSecForm.BringToFront()
     End Sub
 
     ''' <summary>

@@ -1,6 +1,11 @@
 Partial Class TV2Sections
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(TV2Sections))
@@ -724,5 +729,46 @@ Partial Class TV2Sections
         Me.PerformLayout()
 
     End Sub
+    Private components As System.ComponentModel.IContainer
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Friend WithEvents ContextMenuStrip1 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ReturnToSectionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents _Frame2_1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Frame4 As System.Windows.Forms.GroupBox
+    Friend WithEvents _lblFieldLabel_18 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_17 As System.Windows.Forms.Label
+    Friend WithEvents Frame5 As System.Windows.Forms.GroupBox
+    Friend WithEvents _txtmarkup_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtTax_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtLabrate_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtMatcost_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtUnit_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtDescription_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtCatalogno_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _txtMfr_1 As System.Windows.Forms.TextBox
+    Friend WithEvents _lblFieldLabel_19 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_16 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_15 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_14 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_11 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_1 As System.Windows.Forms.Label
+    Friend WithEvents _lblFieldLabel_0 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Shape1 As System.Windows.Forms.Label
+    Public WithEvents Frame2 As Microsoft.VisualBasic.Compatibility.VB6.GroupBoxArray
+    Public WithEvents lblFieldLabel As Microsoft.VisualBasic.Compatibility.VB6.LabelArray
+    Public WithEvents txtSectionName As Microsoft.VisualBasic.Compatibility.VB6.TextBoxArray
+    Friend WithEvents MainMenu1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuEst As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuEstReturn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSmallFnts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMediumFnts As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuLargeFnts As System.Windows.Forms.ToolStripMenuItem
 #End Region
 End Class

@@ -20,6 +20,23 @@ Partial Friend Class TV2Sections
     Public WithEvents TextBox2 As System.Windows.Forms.TextBox
     Public WithEvents Label22 As System.Windows.Forms.Label
 
+    Private Sub cleartext()
+        SectionName.Text = ""
+        Text1.Text = ""
+        Text2.Text = ""
+        TextBox1.Text = ""
+        txtDescription(1).Text = ""
+        txtUnit(1).Text = ""
+        txtMatcost(1).Text = ""
+        txtLabrate(1).Text = ""
+        txtTax(1).Text = ""
+        txtmarkup(1).Text = ""
+        txtMfr(1).Text = ""
+        txtCatalogno(1).Text = ""
+        Me.TextBox2.Text = ""
+        TextBox2.Visible = False
+        Label22.Visible = False
+    End Sub
     ''' <summary>
     ''' Finds the items row whose built key equals the selected node's Name and leaves rsest
     ''' positioned on it. If no row matches, rsest ends at EOF, so a caller can tell a miss from
@@ -333,5 +350,113 @@ errorhandler:
         ' Any other error is reported, and the handler then leaves through Get_out.
         MsgBox(Err.Description)
         Resume Get_out
+    End Sub
+    Private Sub check_subcategory(ByVal tree_node As System.Windows.Forms.TreeNode)
+        Dim parent_parent_node As System.Windows.Forms.TreeNode
+        On Error GoTo err_hand
+        nodex1 = tree_node
+        If VB.Left(CStr(nodex1.Tag), 11) = "subcategory" Then
+            ' More than one descendant means this subcategory was already filled, so it is left as
+            ' is. Otherwise any single child is cleared and the items are loaded.
+            If nodex1.GetNodeCount(True) > 1 Then
+                Cursor = System.Windows.Forms.Cursors.Default
+                Exit Sub
+            Else
+                nodex1.Nodes.Clear()
+                'Export the items in the subcategory to the item treeview.
+                parent_parent_node = nodex1.Parent
+                If VB.Left(CStr(parent_parent_node.Tag), 8) = "category" Then
+                    open_subcategory(CStr(nodex1.Tag))
+                ElseIf VB.Left(CStr(parent_parent_node.Tag), 5) = "group" Then
+                    open_group(CStr(parent_parent_node.Tag))
+                    open_group_subcategory(nodex1)
+                End If
+                ' An empty result leaves the node with no children and the text boxes unchanged.
+                If rsest.BOF Then
+                    Exit Sub
+                End If
+                rsest.MoveFirst()
+                Do While Not rsest.EOF
+                    If Not IsDbNull(rsest.Fields(16).Value) Then
+                        ' Rows whose group number differs from the current GroupNumber are
+                        ' skipped. GoTo jumps past the MoveNext below so the row is advanced only
+                        ' once.
+                        If rsest.Fields(16).Value <> GroupNumber Then
+                            rsest.MoveNext()
+                            GoTo more_records
+                        End If
+                    End If
+                    If Not IsDbNull(rsest.Fields(3).Value) Then
+                        strb = CStr(rsest.Fields(3).Value)
+                        stra1 = "part"
+                    Else
+                        strb = " "
+                        stra1 = "space"
+                    End If
+                    nodea1 = nodex1.Nodes.Add(strb)
+                    If Not IsDbNull(rsest.Fields(16).Value) Then
+                        stre = CStr(rsest.Fields(16).Value)
+                    Else
+                        ' Null columns become "_" so each part keeps its place in the tag.
+                        stre = "_"
+                    End If
+
+                    If Not IsDbNull(rsest.Fields(17).Value) Then
+                        strg = CStr(rsest.Fields(17).Value)
+                    Else
+                        strg = "_"
+                    End If
+                    If Not IsDbNull(rsest.Fields(18).Value) Then
+                        strf = CStr(rsest.Fields(18).Value)
+                    Else
+                        strf = "_"
+                    End If
+                    If Not IsDbNull(rsest.Fields(13).Value) Then
+                        strc = CStr(rsest.Fields(13).Value)
+                    Else
+                        strc = "_"
+                    End If
+                    If Not IsDbNull(rsest.Fields(14).Value) Then
+                        strd = CStr(rsest.Fields(14).Value)
+                    Else
+                        strd = "_"
+                    End If
+                    If Not IsDbNull(rsest.Fields(15).Value) Then
+                        str2 = CStr(rsest.Fields(15).Value)
+                    Else
+                        str2 = "_"
+                    End If
+                    stra = rsest.Fields(8).Value & "_" & rsest.Fields(0).Value & "_" & strb & "_" & rsest.Fields(9).Value & "_" & strc & "_" & strd & "_" & str2 & "_" & stre & "_" & strg & "_" & strf
+                    ' The "part" or "space" prefix records whether the item had a name in field 3.
+                    nodea1.Tag = stra1 & "~" & stra
+                    rsest.MoveNext()
+
+more_records:
+                Loop
+                cleartext()
+                ' A subcategory under a group takes its section name from the grandparent node.
+                If VB.Left(CStr(nodex1.Parent.Tag), 8) = "category" Then
+                    SectionName.Text = nodex1.Parent.Text
+                    TextBox1.Text = ""
+                ElseIf VB.Left(CStr(nodex1.Parent.Tag), 5) = "group" Then
+                    SectionName.Text = nodex1.Parent.Parent.Text
+                    TextBox1.Text = nodex1.Parent.Text
+                End If
+                Text2.Text = subsectionName
+                Cursor = System.Windows.Forms.Cursors.Default
+            End If
+            Exit Sub
+        End If
+        Exit Sub
+
+err_hand:
+        MsgBox(Err.Description)
+        TreeView1.Nodes.Clear()
+        load_categorys()
+        TreeView1.Focus()
+        If nodex1 Is Nothing = False Then
+            TreeView1.SelectedNode = nodex1
+        End If
+        Exit Sub
     End Sub
 End Class

@@ -1,6 +1,16 @@
 Partial Class TV3
     Inherits System.Windows.Forms.Form
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        AddHandler Me.Load, AddressOf TreeView3_Load
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
@@ -1064,6 +1074,7 @@ Partial Class TV3
         '
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
         Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
+        Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) 'blank stand-in for the x.png art the .resx lacks
         Me.ImageList1.Images.SetKeyName(0, "x.png")
         '
         'TV3

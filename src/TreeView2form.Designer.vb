@@ -2,6 +2,48 @@ Imports Microsoft.VisualBasic.Compatibility
 Partial Class TreeView2form
     Inherits System.Windows.Forms.Form
 
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+    Public WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Public WithEvents MainMenu1 As System.Windows.Forms.MainMenu
+    Public WithEvents MenuItem4 As System.Windows.Forms.MenuItem
+    Public WithEvents lblFieldLabel As VB6.LabelArray
+    Public WithEvents _Frame2_0 As System.Windows.Forms.GroupBox
+    Public WithEvents _Frame2_1 As System.Windows.Forms.GroupBox
+    Public WithEvents Frame1 As System.Windows.Forms.GroupBox
+    Public WithEvents Frame3 As System.Windows.Forms.GroupBox
+    Public WithEvents Frame4 As System.Windows.Forms.GroupBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents Label3 As System.Windows.Forms.Label
+    Public WithEvents Label4 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_0 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_1 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_11 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_14 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_15 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_16 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_17 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_18 As System.Windows.Forms.Label
+    Public WithEvents _lblFieldLabel_19 As System.Windows.Forms.Label
+    Public WithEvents _txtSectionName_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtMfr_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtCatalogno_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtDescription_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtUnit_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtMatcost_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtLabrate_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtTax_1 As System.Windows.Forms.TextBox
+    Public WithEvents _txtmarkup_1 As System.Windows.Forms.TextBox
     Public WithEvents txtMfr As VB6.TextBoxArray
     Public WithEvents txtSectionName As VB6.TextBoxArray
     Public WithEvents txtTax As VB6.TextBoxArray

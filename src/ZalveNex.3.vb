@@ -382,13 +382,13 @@ Partial Friend Class ZalveNex
         stra = fullpath
         intx = Len(stra)
         a = 1 : c = 1 : X = 0 : strc = ""
-        ' Scans from the end of the path toward the start until it meets a backslash.
+        ' Scans from the end of the path toward the start until it meets a backslash or a slash.
         While c <> 0
             X = X + 1
             strb = Microsoft.VisualBasic.Right(stra, X)
             strx = Microsoft.VisualBasic.Left(strb, 1)
 
-            If strx = ("\") Then
+            If strx = ("\") Or strx = "/" Then
                 c = 0
                 ' At this point a equals X, so a - 1 is the number of characters after the
                 ' backslash. For "C:\Est\Job1.est" the loop stops at X = 9 and returns "Job1.est".

@@ -1,0 +1,2 @@
+-- A data source (price list, *.est): the items table. SQLite.
+CREATE TABLE items (Tag NUMERIC, Mfr TEXT, Catalogno TEXT, Description TEXT, Unit TEXT, Matcost NUMERIC, Labrate NUMERIC, Tax NUMERIC, SectionNumber INTEGER, SectionName TEXT, ItemId NUMERIC, ItemCode TEXT, Markup NUMERIC, SubSectionNumber INTEGER, SubSectionName TEXT, subtag NUMERIC, GroupNumber INTEGER, GroupName TEXT, GroupTag INTEGER);

@@ -1,0 +1,132 @@
+Imports System.IO
+Imports System.Threading
+Imports Mono.Data.Sqlite
+
+''' <summary>
+''' What every test needs: a data folder made from the shipped schema with the registry values
+''' pointing at it (as install.sh does), one UI thread that the program's forms live on, a way
+''' to press the buttons of the modal boxes the program shows, and reads of the databases.
+''' </summary>
+Public Module Harness
+
+    Private uiThread As Thread
+    Private marshal As Control
+    Public Folder As String
+
+    ''' <summary>A fresh data folder: sosdft.mdb, estimate.mdb, Default.est and the HKCU values.</summary>
+    Public Function NewDataFolder() As String
+        Folder = Path.Combine(Path.GetTempPath(), "zn" & Guid.NewGuid().ToString("N").Substring(0, 8)) & "/"
+        Directory.CreateDirectory(Folder)
+        Dim data As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data")
+        RunSql(Folder & "sosdft.mdb", File.ReadAllText(Path.Combine(data, "sosdft.sql")))
+        RunSql(Folder & "Default.est", File.ReadAllText(Path.Combine(data, "items.sql")))
+        RunSql(Folder & "estimate.mdb", File.ReadAllText(Path.Combine(data, "estimate.sql")) &
+               "INSERT INTO defaults (FileName, Path) VALUES ('Default.est', '" & Folder & "Default.est');")
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\ZalveNex\Path", "FullPath", Folder)
+        Microsoft.Win32.Registry.SetValue("HKEY_CURRENT_USER\Software\ZalveNex", "Estimate-Lite", Folder & "estimate.mdb")
+        Return Folder
+    End Function
+
+    Public Sub RunSql(ByVal file As String, ByVal sql As String, ByVal ParamArray values() As Object)
+        Using cn As New SqliteConnection("Data Source=" & file)
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                For Each v In values
+                    cmd.Parameters.Add(New SqliteParameter() With {.Value = v})
+                Next
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+    End Sub
+
+    ''' <summary>The first column of the first row, or Nothing.</summary>
+    Public Function Scalar(ByVal file As String, ByVal sql As String, ByVal ParamArray values() As Object) As Object
+        Using cn As New SqliteConnection("Data Source=" & file)
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                For Each v In values
+                    cmd.Parameters.Add(New SqliteParameter() With {.Value = v})
+                Next
+                Dim r = cmd.ExecuteScalar()
+                If IsDBNull(r) Then Return Nothing
+                Return r
+            End Using
+        End Using
+    End Function
+
+    ''' <summary>Runs the action on the one UI thread and waits for it; its exception is rethrown.</summary>
+    Public Sub OnUi(ByVal action As Action)
+        If uiThread Is Nothing Then
+            Dim ready As New ManualResetEvent(False)
+            uiThread = New Thread(Sub()
+                                      marshal = New Control()
+                                      marshal.CreateControl()
+                                      Dim h = marshal.Handle
+                                      ready.Set()
+                                      Application.Run()
+                                  End Sub)
+            uiThread.IsBackground = True
+            uiThread.SetApartmentState(ApartmentState.STA)
+            uiThread.Start()
+            ready.WaitOne()
+        End If
+        Dim failure As Exception = Nothing
+        marshal.Invoke(Sub()
+                           Try
+                               action()
+                           Catch ex As Exception
+                               failure = ex
+                           End Try
+                       End Sub)
+        If failure IsNot Nothing Then Throw New Exception("On the UI thread: " & failure.ToString(), failure)
+    End Sub
+
+    Public Function OnUi(Of T)(ByVal f As Func(Of T)) As T
+        Dim result As T
+        OnUi(Sub() result = f())
+        Return result
+    End Function
+
+    ''' <summary>
+    ''' Presses, in order, the buttons whose text starts with each answer, in the modal boxes that
+    ''' the program shows next (MsgBox, dialogs). Call it on the UI thread before the action.
+    ''' </summary>
+    Public Sub Answer(ByVal ParamArray answers() As String)
+        Dim queue As New Queue(Of String)(answers)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               If queue.Count = 0 Then t.Stop() : Return
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal Then
+                                       For Each b In AllControls(f).OfType(Of Button)()
+                                           If b.Text.Replace("&", "").StartsWith(queue.Peek(), StringComparison.OrdinalIgnoreCase) Then
+                                               queue.Dequeue()
+                                               b.PerformClick()
+                                               Return
+                                           End If
+                                       Next
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
+    Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
+        Dim list As New List(Of Control)
+        For Each child As Control In c.Controls
+            list.Add(child)
+            list.AddRange(AllControls(child))
+        Next
+        Return list
+    End Function
+
+    ''' <summary>Closes every open form but the marshalling one, so the next test starts clean.</summary>
+    Public Sub CloseAll()
+        OnUi(Sub()
+                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                     f.Dispose()
+                 Next
+             End Sub)
+    End Sub
+
+End Module
