@@ -52,18 +52,8 @@ Partial Friend Class ZalveNex
     Private Const SW_SHOWMAXIMIZED As Short = 3
     Private Const SW_SHOWMINIMIZED As Short = 2
     ''' <summary>
-    ''' nCmdShow takes one of the SW_ values above. The return value is nonzero when the window was
-    ''' already visible before the call, so it is not a success flag.
-    ''' </summary>
-    Private Declare Function ShowWindow Lib "user32" (ByVal hwnd As Integer, ByVal nCmdShow As Integer) As Integer
-    ''' <summary>
-    ''' Returns the handle of the whole desktop. Passing it to GetWindowRect gives the primary
-    ''' screen bounds, for example 0, 0, 1920, 1080 on a single 1920 by 1080 screen.
-    ''' </summary>
-    Private Declare Function GetDesktopWindow Lib "user32" () As Integer
-    ''' <summary>
-    ''' Passed ByRef to GetWindowRect, so the fields must keep this order and stay 32-bit Integers
-    ''' to match the Win32 RECT layout. Right and Bottom are edges, not sizes: a window at x 100
+    ''' Passed ByRef to GetWindowRect (stubs/Win32.vb), which fills the fields by name, so they must
+    ''' keep these names and stay Integers. Right and Bottom are edges, not sizes: a window at x 100
     ''' that is 800 wide gives Left 100 and Right 900, so its width is Right minus Left.
     ''' </summary>
     Private Structure RECT
@@ -72,12 +62,6 @@ Partial Friend Class ZalveNex
         Dim Right As Integer
         Dim Bottom As Integer
     End Structure
-
-    ''' <summary>
-    ''' Fills the rectangle in screen coordinates, and the area includes the window's border and
-    ''' title bar. A zero return means the call failed, and the rectangle must not be used then.
-    ''' </summary>
-    Private Declare Function GetWindowRect Lib "user32" (ByVal hwnd As Integer, ByRef rectangle As RECT) As Integer
 
     ''' <summary>
     ''' Declared without WithEvents, so no Handles clause can bind to it and its events need

@@ -120,11 +120,14 @@ Public Module Harness
         Return list
     End Function
 
-    ''' <summary>Closes every open form but the marshalling one, so the next test starts clean.</summary>
+    ''' <summary>
+    ''' Closes every open form so the next test starts clean; the main window is only hidden, since
+    ''' closing it ends the program (its FormClosed calls End).
+    ''' </summary>
     Public Sub CloseAll()
         OnUi(Sub()
                  For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                     f.Dispose()
+                     If TypeOf f Is Estimating_Lite.ZalveNex Then f.Hide() Else f.Dispose()
                  Next
              End Sub)
     End Sub
