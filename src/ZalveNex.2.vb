@@ -85,6 +85,11 @@ Partial Friend Class ZalveNex
     End Sub
 
 
+    Public Sub NewEstimateControl_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles NewEstimateControl.Click, ToolStripMenuItem38.Click
+        EstmateTakeOffForm.mnuNew_Click(eventSender, eventArgs)
+    End Sub
+
+
     Function Find_App_Path() As String
         Return System.AppDomain.CurrentDomain.BaseDirectory
     End Function
