@@ -11,10 +11,6 @@ Partial Friend Class AsemblyEditForm
 	''' </summary>
 	Private Const cb_showdropdown As Integer = &H14F
 	
-	''' <summary>
-	''' This is the ANSI SendMessage, with lParam passed as a string.
-	''' </summary>
-	Private Declare Function SendMessageStr Lib "user32" Alias "SendMessageA" (ByVal hwin As Integer, ByVal wMsq As Integer, ByVal wParam As Integer, ByVal lParam As String) As Integer
 
 	Public WithEvents AssemblyDescription As System.Windows.Forms.TextBox
 	Public WithEvents TotalLabor As System.Windows.Forms.TextBox
@@ -245,32 +241,51 @@ Partial Friend Class AsemblyEditForm
 	End Sub
 	
 	
-	Private Sub MSHFlexGrid2_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub MSHFlexGrid2_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.LeaveCell
 		MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
 		EditMenu.Enabled = False
 	End Sub
 	
 	
-	Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.Leave
 		mnuReports.Enabled = False
 		EditMenu.Enabled = False
 	End Sub
 	
 	
-	Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent)
+	Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent) Handles MSHFlexGrid2.MouseUpEvent
+		' Clicking puts the cursor on a cell again, so the menus that leaving a cell or the grid
+		' turned off apply once more, while an assembly is chosen.
+		If AssemblyDescription.Enabled Then
+			EditMenu.Enabled = True
+			mnuReports.Enabled = True
+		End If
 	End Sub
 	
-	Private Sub PrintAssembly_Click()
+	''' <summary>
+	''' Reports > Assembly Report: the country's assembly report window, as the estimate window opens
+	''' it.
+	''' </summary>
+	Private Sub PrintAssembly_Click() Handles mnuAssemblyReport.Click
+		If CountryCode = "AU" Then
+			Form7.Show()
+		ElseIf CountryCode = "ZA" Then
+			Form7ZA.Show()
+		ElseIf CountryCode = "USA" Then
+			Form7.Show()
+		ElseIf CountryCode = "UK" Then
+			Form7UK.Show()
+		End If
 	End Sub
 	
 	
-	Private Sub Notes_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Notes_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Notes.Enter
 		Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
 		intx = Len(Notes.Text)
 		Notes.SelectionStart = CInt(intx)
 	End Sub
 	
-	Private Sub Notes_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub Notes_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Notes.KeyPress
 		Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
 		' A first Enter on non-blank notes becomes a line feed and sets crFlag. Only a second
 		' Enter in a row reaches the save below. Enter on blank notes skips the line feed and just
@@ -315,7 +330,7 @@ Partial Friend Class AsemblyEditForm
 		End If
 	End Sub
 	
-	Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Notes.Leave
 		Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
 		
 		' Empty notes are never written, so clearing the box leaves the stored notes unchanged.
@@ -357,7 +372,7 @@ Partial Friend Class AsemblyEditForm
 
 	End Sub
 	
-	Private Sub TotalLabor_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub TotalLabor_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TotalLabor.MouseMove
 		' This maps .NET values to VB6 style ones. MouseButtons.Left (&H100000) gives 1, and
 		' Keys.Shift (&H10000) gives 1.
 		Dim Button As Short = eventArgs.Button \ &H100000
@@ -376,7 +391,7 @@ Partial Friend Class AsemblyEditForm
 	End Sub
 	
 	
-	Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
 		
 		' This selects data columns 1 to 9 of the current row. It sets cutvar before EditDelete
 		' removes the row.
@@ -396,7 +411,7 @@ Partial Friend Class AsemblyEditForm
 	End Sub
 
 
-	Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
 		
 		MSHFlexGrid2.RowSel = MSHFlexGrid2.Row
 		MSHFlexGrid2.Col = 1
@@ -410,14 +425,14 @@ Partial Friend Class AsemblyEditForm
 
 	End Sub
 	
-	Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
 		
 		EditPaste_Click(EditPaste, New System.EventArgs())
 		
 	End Sub
 	
 	
-	Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click, EditSelect.Click
 		
 		MSHFlexGrid2.Row = 1
 		MSHFlexGrid2.Col = 1
@@ -426,20 +441,20 @@ Partial Friend Class AsemblyEditForm
 		
 	End Sub
 
-	Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click
 		
 		EditInsert_Click(EditInsert, New System.EventArgs())
 		
 	End Sub
 	
 	
-	Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
 		
 		EditDelete_Click(EditDelete, New System.EventArgs())
 		
 	End Sub
 	
-	Private Sub MaterialsSelectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub MaterialsSelectionToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaterialsSelectionToolStripMenuItem.Click, MaterialsSelectionButton.Click
 		' A new selector is shown only when ms_open is False. Any later click just makes the
 		' already open one visible and brings it forward.
 		If ms_open = False Then
@@ -459,23 +474,23 @@ Partial Friend Class AsemblyEditForm
 	End Sub
 	
 	
-	Private Sub AssemblyName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub AssemblyName_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AssemblyName.SelectedIndexChanged
 		' This runs the same handling as leaving the combo box, then allows deleting the chosen
 		' assembly.
 		AssemblyName_Leave(Me, New System.EventArgs())
 		ToolStripMenuItem7.Enabled = True
 	End Sub
 	
-	Private Sub AsemblyEditForm_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub AsemblyEditForm_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeBegin
 		sizee = Me.Size
 	End Sub
 	
-	Private Sub AsemblyEditForm_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+	Private Sub AsemblyEditForm_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd
 		' This restores the size captured at ResizeBegin, so a resize by the user never sticks.
 		Me.Size = sizee
 	End Sub
 	
-	Private Sub MSHFlexGrid2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub MSHFlexGrid2_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MSHFlexGrid2.Scroll
 		' The cell editor is hidden on scroll so it does not stay in place over the rows that
 		' moved.
 		If CellEditor.Visible = True Then
@@ -483,12 +498,13 @@ Partial Friend Class AsemblyEditForm
 		End If
 	End Sub
 	
-	Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
 		If AssemblyName.Text = "" Then Exit Sub
 		_reset_ = True
 		strc = AssemblyName.Text
 		strb = MsgBox("Delete Record " & vbCrLf & vbCrLf & strc & vbCrLf & vbCrLf & "Are You Sure?", MsgBoxStyle.YesNo, "Northwind Apps")
 		If strb = MsgBoxResult.No Then
+			_reset_ = False
 			Exit Sub
 		End If
 
@@ -503,6 +519,12 @@ Partial Friend Class AsemblyEditForm
 		eirs.Update()
 		eirs.Close()
 		eirsdbconn.Close()
+		open_AssemblyDetail()
+		Do Until edrs.EOF
+			edrs.Delete()
+			edrs.MoveNext()
+		Loop
+		close_AssemblyDetail()
 		AssemblyName.Text = ""
 		pricing = "resale"
 		FlexGridFrame.ForeColor = System.Drawing.Color.Black
@@ -644,12 +666,13 @@ Partial Friend Class AsemblyEditForm
 	End Sub
 	
 	''' <summary>
-	''' Closes this form's materials picker (TV2Assembly2) if it is showing, so the next Material
-	''' Selection opens it fresh.
+	''' Closes this form's materials picker (TV2Assembly2), shown or hidden, so the next Material
+	''' Selection opens it fresh on the current data source.
 	''' </summary>
 	Sub close_matsel()
-		If TV2Assembly2.Visible = True Then TV2Assembly2.Close()
+		TV2Assembly2.Close()
 		ms_open = False
+		db_open = False
 	End Sub
 	
 	''' <summary>
@@ -668,7 +691,7 @@ Partial Friend Class AsemblyEditForm
 	''' and tax go to fields 3 to 8 (blank text and a blank quantity are stored as Null, other blank
 	''' numbers as 0), then the line and grid totals are worked out again.
 	''' </summary>
-	Public Sub EditPaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Public Sub EditPaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditPaste.Click
 		Dim cliptext As String
 		Dim cells() As String
 		Dim pasterow, k As Short
@@ -750,6 +773,9 @@ Partial Friend Class AsemblyEditForm
 		End If
 		eirs.Close()
 		eirsdbconn.Close()
+		mnul1.Checked = asm_hrlyrate
+		mnul2.Checked = Not asm_hrlyrate
+		mnusetrate.Visible = Not asm_hrlyrate
 		If asm_hrlyrate Then
 			Label6.Text = "Hrly Rate"
 		Else
@@ -796,5 +822,211 @@ Partial Friend Class AsemblyEditForm
 		Loop 
 		close_AssemblyDetail()
 		recaculate_flexgridTotals()
+	End Sub
+	''' <summary>
+	''' Lists the stored assemblies (AssemblyInfo names) in AssemblyName and sets up the empty grid.
+	''' What needs a chosen assembly stays off until one is picked (AssemblyName_Leave), as after
+	''' Delete Assembly; IdNumber 0 matches no assembly until then.
+	''' </summary>
+	Private Sub AsemblyEditForm_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+		ms_open = False
+		IdNumber = 0
+		If aidbconn.State = ADODB.ObjectStateEnum.adStateClosed Then aidbconn.Open(dftprovstring & dftopenstring)
+		If airs.State = ADODB.ObjectStateEnum.adStateOpen Then airs.Close()
+		airs.Open("select * from AssemblyInfo Order By Name", aidbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+		Do Until airs.EOF
+			If Not IsDBNull(airs.Fields(1).Value) Then AssemblyName.Items.Add(airs.Fields(1).Value)
+			airs.MoveNext()
+		Loop
+		airs.Close()
+		aidbconn.Close()
+		AssemblyName.Text = ""
+		AssemblyDescription.Enabled = False
+		Notes.Enabled = False
+		MaterialsSelectionButton.Enabled = False
+		mnuUpdate.Enabled = False
+		EditMenu.Enabled = False
+		mnuReports.Enabled = False
+		EditPaste.Enabled = False
+		ToolStripMenuItem3.Enabled = False
+		ToolStripMenuItem7.Enabled = False
+		Label6.Text = ""
+		pricing = "resale"
+		FlexGridFrame.Text = "DataSource = -> " & datapath
+		MSHFlexGrid2.Cols = 10
+		MSHFlexGrid2.Rows = 2
+		MSHFlexGrid2.FixedRows = 1
+		stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|> Total Mat |Total Labor|Total Tax"
+		MSHFlexGrid2.FormatString = stra
+		set_cols()
+	End Sub
+	''' <summary>
+	''' Leaving the description box stores it in the assembly's AssemblyInfo row (field 2), as
+	''' Notes_Leave stores the notes.
+	''' </summary>
+	Private Sub AssemblyDescription_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AssemblyDescription.Leave
+		findrecordEI()
+		If Not eirs.EOF Then
+			eirs.Fields(2).Value = AssemblyDescription.Text
+			eirs.Update()
+		End If
+		eirs.Close()
+		eirsdbconn.Close()
+	End Sub
+	''' <summary>
+	''' Double-clicking a cell of columns 1 to 6 below the blank row edits it, as in AssemblyForm.
+	''' </summary>
+	Private Sub MSHFlexGrid2_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.DblClick
+		If MSHFlexGrid2.Col = 0 Or MSHFlexGrid2.Col > 6 Then Exit Sub
+		If MSHFlexGrid2.Row < 2 Then
+			Beep()
+			Exit Sub
+		End If
+		If MSHFlexGrid2.Col = 1 Then sourceCol = 1
+		ShowCellEditor()
+	End Sub
+	''' <summary>
+	''' Lays CellEditor (which shares FlexGridFrame with the grid) over the current cell, holding the
+	''' cell's text, and gives it the focus. The grid gives the cell position in twips.
+	''' </summary>
+	Sub ShowCellEditor()
+		cellRow = MSHFlexGrid2.Row
+		CellEditor.SetBounds(MSHFlexGrid2.Left + VB6.TwipsToPixelsX(MSHFlexGrid2.CellLeft), MSHFlexGrid2.Top + VB6.TwipsToPixelsY(MSHFlexGrid2.CellTop), VB6.TwipsToPixelsX(MSHFlexGrid2.CellWidth), VB6.TwipsToPixelsY(MSHFlexGrid2.CellHeight))
+		CellEditor.Text = MSHFlexGrid2.get_TextMatrix(MSHFlexGrid2.Row, MSHFlexGrid2.Col)
+		CellEditor.Visible = True
+		CellEditor.BringToFront()
+		CellEditor.Focus()
+		CellEditor.SelectAll()
+	End Sub
+	''' <summary>
+	''' Enter in the cell editor stores its text in the cell under it and in that line's AssemblyDetail
+	''' field (grid column k shows field k + 2: quantity, description, unit, price, labor, tax %), then
+	''' works out the line's and the grid's totals again; the number columns take only a number.
+	''' Escape drops the edit.
+	''' </summary>
+	Private Sub CellEditor_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CellEditor.KeyPress
+		Dim col As Short
+		Select Case Asc(eventArgs.KeyChar)
+			Case 27
+				eventArgs.Handled = True
+				hidecelleditor(False)
+				MSHFlexGrid2.Focus()
+			Case 13
+				eventArgs.Handled = True
+				col = MSHFlexGrid2.Col
+				If col <> 2 And col <> 3 And Not IsNumeric(CellEditor.Text) Then
+					Beep()
+					Exit Sub
+				End If
+				hidecelleditor(True)
+				open_AssemblyDetail()
+				Do Until edrs.EOF
+					If edrs.Fields(0).Value = cellRow - 1 Then
+						If col = 2 Or col = 3 Then
+							edrs.Fields(col + 2).Value = CellEditor.Text
+						Else
+							edrs.Fields(col + 2).Value = CDbl(CellEditor.Text)
+						End If
+						edrs.Update()
+						recalculate_EstDetailTotals()
+						Exit Do
+					End If
+					edrs.MoveNext()
+				Loop
+				close_AssemblyDetail()
+				recaculate_flexgridTotals()
+				MSHFlexGrid2.Focus()
+		End Select
+	End Sub
+	''' <summary>
+	''' An edit left unfinished (the focus went elsewhere) is dropped.
+	''' </summary>
+	Private Sub CellEditor_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CellEditor.Leave
+		hidecelleditor(False)
+	End Sub
+	''' <summary>
+	''' Stores the labor mode in the chosen assembly's AssemblyInfo row: field 9 "hrly", or "time"
+	''' with the rate asm_labor_rate in field 10. With none chosen nothing is stored.
+	''' </summary>
+	Sub save_labor_mode()
+		findrecordEI()
+		If Not eirs.EOF Then
+			If asm_hrlyrate Then
+				eirs.Fields(9).Value = "hrly"
+				eirs.Fields(10).Value = System.DBNull.Value
+			Else
+				eirs.Fields(9).Value = "time"
+				eirs.Fields(10).Value = asm_labor_rate
+			End If
+			eirs.Update()
+		End If
+		eirs.Close()
+		eirsdbconn.Close()
+	End Sub
+	''' <summary>
+	''' Labor Rate > Labor Units Are Hrly Rates: column 5 holds hourly labor.
+	''' </summary>
+	Public Sub mnul1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnul1.Click
+		mnul1.Checked = True
+		mnul2.Checked = False
+		mnusetrate.Visible = False
+		mnuhello.Visible = False
+		asm_hrlyrate = True
+		Label6.Text = "Hrly Rate"
+		stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|> Total Mat |Total Labor|Total Tax"
+		MSHFlexGrid2.FormatString = stra
+		set_cols()
+		recaculate_flexgridTotals()
+		save_labor_mode()
+	End Sub
+	''' <summary>
+	''' Labor Rate > Labor Units Are Periods Of Time: column 5 holds labor units, priced at the
+	''' assembly rate asm_labor_rate, which Form2 (form_id 2) asks for while there is none.
+	''' </summary>
+	Public Sub mnul2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnul2.Click
+		If asm_labor_rate = "" Then
+			form_id = 2
+			Form2.ShowDialog()
+		End If
+		mnul2.Checked = True
+		mnul1.Checked = False
+		mnusetrate.Visible = True
+		mnuhello.Visible = True
+		mnuhello.Text = "    Labor Rate = " & asm_labor_rate
+		asm_hrlyrate = False
+		Label6.Text = "Periods Of Time  @  " & asm_labor_rate & "/hr"
+		stra = "|Quantity|<Description|Unit|>Price/unit|Labor/Units| Tax %|> Total Mat |Total Labor/unts|Total Tax"
+		MSHFlexGrid2.FormatString = stra
+		set_cols()
+		recaculate_flexgridTotals()
+		save_labor_mode()
+	End Sub
+	Public Sub mnusetrate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnusetrate.Click
+		form_id = 2
+		Form2.ShowDialog()
+		mnul2_Click(mnul2, New System.EventArgs())
+	End Sub
+	''' <summary>
+	''' File > Load New DataSource: another price list (.est) becomes the default, as in the section
+	''' window; the picker is closed so that it opens on the new one.
+	''' </summary>
+	Public Sub mnuloadds_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuloadds.Click
+		close_matsel()
+		OpenFileDialog1.Title = "Select Default DataSource"
+		OpenFileDialog1.InitialDirectory = app_path
+		OpenFileDialog1.Filter = "DataSource Files|*.est"
+		OpenFileDialog1.FileName = ""
+		OpenFileDialog1.ShowDialog()
+		If OpenFileDialog1.FileName <> "" Then
+			strFullPathName = OpenFileDialog1.FileName
+			get_filename(strFullPathName)
+			connstring = "provider=microsoft.jet.oledb.4.0; data SOURCE=" & strFullPathName
+			SaveDataSource(strFullPathName, strFileName)
+		End If
+		FlexGridFrame.Text = "DataSource = -> " & datapath
+	End Sub
+	Public Sub mnuass_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuass.Click
+		stra = "AssemblyHelp.rtf"
+		HelpForm.Show()
 	End Sub
 End Class

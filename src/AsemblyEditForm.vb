@@ -32,15 +32,19 @@ Partial Friend Class AsemblyEditForm
         'delete row
         If cutvar Then
             stra = MsgBox("Cut Row " & varmmin - 1 & vbCr & vbCr & "Are You Sure?", MsgBoxStyle.YesNo, "Bluefield Business Tools")
+            ZalveNex.Visible = True
             ' Cleared before the answer is checked so that a refused cut does not turn the next
             ' delete into a cut.
             cutvar = False
             If stra = vbNo Then Exit Sub
         ElseIf varmmin = varmmax Then
             stra = MsgBox("Delete Row " & varmmin - 1 & vbCr & vbCr & "Are You Sure?", MsgBoxStyle.YesNo, "Bluefield Business Tools")
+            ZalveNex.Visible = True
             If stra = vbNo Then Exit Sub
         Else
             stra = MsgBox("Delete Rows " & varmmin - 1 & " Thru " & varmmax - 1 & vbCr & vbCr & "Are You Sure?", MsgBoxStyle.YesNo, "Bluefield Business Tools")
+            ZalveNex.Visible = True
+
             If stra = vbNo Then Exit Sub
         End If
         ZalveNex.Visible = True
@@ -361,7 +365,7 @@ add:
         Me.EditPaste.Enabled = True
         Me.ToolStripMenuItem3.Enabled = True
     End Sub
-    Public Sub EditCut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub EditCut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditCut.Click
         MSHFlexGrid2.RowSel = MSHFlexGrid2.Row
         MSHFlexGrid2.Col = 1
         MSHFlexGrid2.ColSel = 9
@@ -380,7 +384,7 @@ add:
     Private Sub EditDelect_Click()
 
     End Sub
-    Public Sub EditExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub EditExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditExit.Click, Command2.Click
         close_matsel()
         Me.Close()
     End Sub

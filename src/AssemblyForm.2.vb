@@ -96,7 +96,7 @@ Partial Friend Class AssemblyForm
         AssemblyName.Focus()
 
     End Sub
-    Private Sub MaterialsSelectionButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub MaterialsSelectionButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MaterialsSelectionButton.Click, MaterialsSelectionToolStripMenuItem.Click
 
         AssemblyId = IdNumber.Text
 
@@ -125,7 +125,7 @@ Partial Friend Class AssemblyForm
     ''' <summary>
     ''' Column 0 and the totals in columns 7 to 9 cannot be edited.
     ''' </summary>
-    Private Sub MSHFlexGrid2_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub MSHFlexGrid2_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.DblClick
 
         'Sets the cell to edit when double clicked
 
@@ -452,7 +452,7 @@ Partial Friend Class AssemblyForm
             Next intcol
         Next introw
     End Sub
-    Private Sub mnuSelect_Click()
+    Private Sub mnuSelect_Click() Handles EditSelect.Click, ToolStripMenuItem6.Click
 
         ' Selection starts at row 1 and column 1, which leaves out the header row and column 0.
         MSHFlexGrid2.Row = 1
@@ -464,35 +464,49 @@ Partial Friend Class AssemblyForm
     ''' <summary>
     ''' Closes the materials picker before this form.
     ''' </summary>
-    Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click, Command2.Click, ExitToolStripMenuItem.Click
         close_matselect()
         Me.Close()
     End Sub
-    Private Sub MSHFlexGrid2_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub MSHFlexGrid2_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.LeaveCell
 
         Me.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
         Me.EditMenu.Enabled = False
 
     End Sub
-    Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.Leave
 
         EditMenu.Enabled = False
 
 
     End Sub
 
-    Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent)
-
+    Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent) Handles MSHFlexGrid2.MouseUpEvent
+        ' Clicking puts the cursor on a cell again, so the Edit menu that leaving a cell turned off
+        ' applies once more.
+        EditMenu.Enabled = True
     End Sub
 
-    Private Sub PrintAssembly_Click()
-
+    ''' <summary>
+    ''' Reports > Assembly Report: the country's assembly report window, as the estimate window opens
+    ''' it.
+    ''' </summary>
+    Private Sub PrintAssembly_Click() Handles mnuAssemblyReport.Click
+        If CountryCode = "AU" Then
+            Form7.Show()
+        ElseIf CountryCode = "ZA" Then
+            Form7ZA.Show()
+        ElseIf CountryCode = "USA" Then
+            Form7.Show()
+        ElseIf CountryCode = "UK" Then
+            Form7UK.Show()
+        End If
     End Sub
 
-    Private Sub Notes_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Notes_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Notes.Enter
         Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
     End Sub
-    Private Sub Notes_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Notes_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles Notes.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         ' The first Enter in non-blank notes becomes a line feed and sets crFlag. The next key
         ' takes the Else branch and clears the flag, so only a second Enter in a row saves the
@@ -537,7 +551,7 @@ Partial Friend Class AssemblyForm
         End If
     End Sub
 
-    Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Notes.Leave
 
         Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
         ' Empty text is never written, so clearing the box leaves the stored notes as they were.
@@ -654,13 +668,15 @@ Partial Friend Class AssemblyForm
         MSHFlexGrid2.set_ColWidth(9, 1080)
     End Sub
     ''' <summary>
-    ''' Closes this form's materials picker (TV2Assemblys) if it is showing, so the next Material
-    ''' Selection opens it fresh.
+    ''' Closes this form's materials picker (TV2Assemblys), shown or hidden, so the next Material
+    ''' Selection opens it fresh on the current data source.
     ''' </summary>
     Sub close_matselect()
-        If TV2Assemblys.Visible = True Then TV2Assemblys.Close()
+        TV2Assemblys.Close()
         ms_open = False
+        db_open = False
     End Sub
+
     ''' <summary>
     ''' Lays CellEditor (which shares FlexGridFrame with the grid) over the current cell, holding the
     ''' cell's text, and gives it the focus. The grid gives the cell position in twips.
@@ -673,5 +689,332 @@ Partial Friend Class AssemblyForm
         CellEditor.BringToFront()
         CellEditor.Focus()
         CellEditor.SelectAll()
+    End Sub
+    ''' <summary>
+    ''' Enter in the name box does what leaving it does.
+    ''' </summary>
+    Private Sub AssemblyName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles AssemblyName.KeyPress
+        If Asc(eventArgs.KeyChar) = 13 Then
+            eventArgs.Handled = True
+            AssemblyName_Leave(AssemblyName, New System.EventArgs())
+        End If
+    End Sub
+    ''' <summary>
+    ''' Leaving the name box makes the new assembly, once: its AssemblyInfo row (name, date, data
+    ''' source, the job id passed in idvariable, labor mode) is written, IdNumber shows its id, the
+    ''' name stays fixed and the rest of the window is turned on. A blank name does nothing and a
+    ''' name AssemblyInfo already holds is refused.
+    ''' </summary>
+    Private Sub AssemblyName_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AssemblyName.Leave
+        If IdNumber.Text <> "" Or Trim(AssemblyName.Text) = "" Then Exit Sub
+        stra = AssemblyName.Text
+        findID()
+        If Module1.IdNumber <> 0 Then
+            MsgBox("Assembly " & stra & " Already Exists" & vbCr & vbCr & "Please Enter Another Name", MsgBoxStyle.OkOnly, "Contoso Business Tools")
+            Exit Sub
+        End If
+        If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then eirsdbconn.Open(dftprovstring & dftopenstring)
+        If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
+        eirs.Open("select * from [AssemblyInfo]", eirsdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        eirs.AddNew()
+        eirs.Fields(1).Value = AssemblyName.Text
+        eirs.Fields(3).Value = Today
+        eirs.Fields(5).Value = DefaultDSId
+        eirs.Fields(8).Value = Val(idvariable)
+        eirs.Update()
+        IdNumber.Text = eirs.Fields(0).Value
+        eirs.Close()
+        eirsdbconn.Close()
+        save_labor_mode()
+        AssemblyName.ReadOnly = True
+        AssemblyDescription.Enabled = True
+        Notes.Enabled = True
+        MaterialsSelectionButton.Enabled = True
+        MSHFlexGrid2.Enabled = True
+        mnuupdate.Enabled = True
+        mnuReport.Enabled = True
+        EditMenu.Enabled = True
+    End Sub
+    ''' <summary>
+    ''' Leaving the description box stores it in the assembly's AssemblyInfo row (field 2), as
+    ''' Notes_Leave stores the notes.
+    ''' </summary>
+    Private Sub AssemblyDescription_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AssemblyDescription.Leave
+        findrecordEI()
+        If Not eirs.EOF Then
+            eirs.Fields(2).Value = AssemblyDescription.Text
+            eirs.Update()
+        End If
+        eirs.Close()
+        eirsdbconn.Close()
+    End Sub
+    ''' <summary>
+    ''' Stores the labor mode in the assembly's AssemblyInfo row: field 9 "hrly", or "time" with the
+    ''' rate asm_labor_rate in field 10. Before the assembly is named it has no row; naming it stores
+    ''' the mode then.
+    ''' </summary>
+    Sub save_labor_mode()
+        findrecordEI()
+        If Not eirs.EOF Then
+            If asm_hrlyrate Then
+                eirs.Fields(9).Value = "hrly"
+                eirs.Fields(10).Value = System.DBNull.Value
+            Else
+                eirs.Fields(9).Value = "time"
+                eirs.Fields(10).Value = asm_labor_rate
+            End If
+            eirs.Update()
+        End If
+        eirs.Close()
+        eirsdbconn.Close()
+    End Sub
+    ''' <summary>
+    ''' Labor Rate > Labor Units Are Hrly Rates: column 5 holds hourly labor.
+    ''' </summary>
+    Public Sub mnul1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnul1.Click
+        mnul1.Checked = True
+        mnul2.Checked = False
+        mnusetrate.Visible = False
+        mnuhello.Visible = False
+        asm_hrlyrate = True
+        Label6.Text = "Hrly Rate"
+        stra = "|Quantity|<Description|Unit|>Price/unit|HourlyRate| Tax %|> Total Mat |Total Labor|Total Tax"
+        MSHFlexGrid2.FormatString = stra
+        set_cols()
+        recaculate_flexgridTotals()
+        save_labor_mode()
+    End Sub
+    ''' <summary>
+    ''' Labor Rate > Labor Units Are Periods Of Time: column 5 holds labor units, priced at the
+    ''' assembly rate asm_labor_rate, which Form2 (form_id 2) asks for while there is none.
+    ''' </summary>
+    Public Sub mnul2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnul2.Click
+        If asm_labor_rate = "" Then
+            form_id = 2
+            Form2.ShowDialog()
+        End If
+        mnul2.Checked = True
+        mnul1.Checked = False
+        mnusetrate.Visible = True
+        mnuhello.Visible = True
+        mnuhello.Text = "    Labor Rate = " & asm_labor_rate
+        asm_hrlyrate = False
+        Label6.Text = "Periods Of Time  @  " & asm_labor_rate & "/hr"
+        stra = "|Quantity|<Description|Unit|>Price/unit|Labor/Units| Tax %|> Total Mat |Total Labor/unts|Total Tax"
+        MSHFlexGrid2.FormatString = stra
+        set_cols()
+        recaculate_flexgridTotals()
+        save_labor_mode()
+    End Sub
+    Public Sub mnusetrate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnusetrate.Click
+        form_id = 2
+        Form2.ShowDialog()
+        mnul2_Click(mnul2, New System.EventArgs())
+    End Sub
+    ''' <summary>
+    ''' Pastes the row that Copy or Cut put on the clipboard (grid columns 1 to 9, tab-separated) over
+    ''' the current grid row and its AssemblyDetail record, as AsemblyEditForm does: quantity,
+    ''' description, unit, price, labor and tax go to fields 3 to 8 (blank text and a blank quantity
+    ''' are stored as Null, other blank numbers as 0), then the totals are worked out again.
+    ''' </summary>
+    Public Sub EditPaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditPaste.Click, ToolStripMenuItem5.Click
+        Dim cells() As String
+        Dim pasterow, k As Short
+        pasterow = MSHFlexGrid2.Row
+        If pasterow < 2 Then Exit Sub
+        If Not My.Computer.Clipboard.ContainsText Then Exit Sub
+        cells = Split(Replace(Replace(My.Computer.Clipboard.GetText, vbCr, ""), vbLf, ""), vbTab)
+        If UBound(cells) < 5 Then Exit Sub
+        open_AssemblyDetail()
+        Do Until edrs.EOF
+            If edrs.Fields(0).Value = pasterow - 1 Then
+                For k = 0 To 5
+                    If k = 1 Or k = 2 Then
+                        If Trim(cells(k)) = "" Then
+                            edrs.Fields(k + 3).Value = System.DBNull.Value
+                        Else
+                            edrs.Fields(k + 3).Value = cells(k)
+                        End If
+                    ElseIf IsNumeric(cells(k)) Then
+                        edrs.Fields(k + 3).Value = CDbl(cells(k))
+                    ElseIf k = 0 Then
+                        edrs.Fields(k + 3).Value = System.DBNull.Value
+                    Else
+                        edrs.Fields(k + 3).Value = 0
+                    End If
+                    MSHFlexGrid2.set_TextMatrix(pasterow, k + 1, cells(k))
+                Next k
+                edrs.Update()
+                recalculate_EstDetailTotals()
+                Exit Do
+            End If
+            edrs.MoveNext()
+        Loop
+        close_AssemblyDetail()
+        recaculate_flexgridTotals()
+    End Sub
+    ''' <summary>
+    ''' Works out the totals of the current edrs line, as AsemblyEditForm does: field 9 is quantity
+    ''' times price, field 10 quantity times labor, field 11 the tax (with TaxCode TML on the labor
+    ''' too, in time mode priced at asm_labor_rate); the line with key k is on grid row k + 1. A line
+    ''' with no quantity is left as is.
+    ''' </summary>
+    Public Sub recalculate_EstDetailTotals()
+        Dim labortotal As Double
+        If Not IsDBNull(edrs.Fields(3).Value) Then
+            edrs.Fields(9).Value = edrs.Fields(3).Value * edrs.Fields(6).Value
+            edrs.Fields(10).Value = edrs.Fields(3).Value * edrs.Fields(7).Value
+            If asm_hrlyrate = False Then
+                labortotal = edrs.Fields(3).Value * (edrs.Fields(7).Value * Val(asm_labor_rate))
+            Else
+                labortotal = edrs.Fields(3).Value * (edrs.Fields(7).Value)
+            End If
+            If TaxCode = "TML" Then
+                edrs.Fields(11).Value = edrs.Fields(3).Value * edrs.Fields(6).Value * edrs.Fields(8).Value / 100 + (labortotal) * edrs.Fields(8).Value / 100
+            Else
+                edrs.Fields(11).Value = edrs.Fields(3).Value * edrs.Fields(6).Value * edrs.Fields(8).Value / 100
+            End If
+            MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 7, edrs.Fields(9).Value)
+            MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 8, edrs.Fields(10).Value)
+            MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, 9, edrs.Fields(11).Value)
+            edrs.Update()
+        End If
+    End Sub
+    ''' <summary>
+    ''' Hides the cell editor. With save True its text is first put into the grid cell it covers.
+    ''' </summary>
+    Sub hidecelleditor(ByVal save As Boolean)
+        If save Then
+            MSHFlexGrid2.set_TextMatrix(MSHFlexGrid2.Row, MSHFlexGrid2.Col, CellEditor.Text)
+        End If
+        CellEditor.Visible = False
+    End Sub
+    ''' <summary>
+    ''' Enter in the cell editor stores its text in the cell under it and in that line's AssemblyDetail
+    ''' field (grid column k shows field k + 2: quantity, description, unit, price, labor, tax %), then
+    ''' works out the line's and the grid's totals again; the number columns take only a number.
+    ''' Escape drops the edit.
+    ''' </summary>
+    Private Sub CellEditor_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CellEditor.KeyPress
+        Dim col As Short
+        Select Case Asc(eventArgs.KeyChar)
+            Case 27
+                eventArgs.Handled = True
+                hidecelleditor(False)
+                MSHFlexGrid2.Focus()
+            Case 13
+                eventArgs.Handled = True
+                col = MSHFlexGrid2.Col
+                If col <> 2 And col <> 3 And Not IsNumeric(CellEditor.Text) Then
+                    Beep()
+                    Exit Sub
+                End If
+                hidecelleditor(True)
+                open_AssemblyDetail()
+                Do Until edrs.EOF
+                    If edrs.Fields(0).Value = cellRow - 1 Then
+                        If col = 2 Or col = 3 Then
+                            edrs.Fields(col + 2).Value = CellEditor.Text
+                        Else
+                            edrs.Fields(col + 2).Value = CDbl(CellEditor.Text)
+                        End If
+                        edrs.Update()
+                        recalculate_EstDetailTotals()
+                        Exit Do
+                    End If
+                    edrs.MoveNext()
+                Loop
+                close_AssemblyDetail()
+                recaculate_flexgridTotals()
+                MSHFlexGrid2.Focus()
+        End Select
+    End Sub
+    ''' <summary>
+    ''' An edit left unfinished (the focus went elsewhere) is dropped.
+    ''' </summary>
+    Private Sub CellEditor_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CellEditor.Leave
+        hidecelleditor(False)
+    End Sub
+    Public Sub mnuupdatecost_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuupdatecost.Click
+        update_prices(False)
+    End Sub
+    Public Sub mnuResale_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuResale.Click
+        update_prices(True)
+    End Sub
+    ''' <summary>
+    ''' Update Prices, as in AsemblyEditForm: every line whose description matches an item of the data
+    ''' source takes the item's price (its cost, for resale marked up by its markup), labor and tax,
+    ''' and its totals are worked out again. The assembly records the data source (AssemblyInfo field
+    ''' 5) and the frame tells cost prices (red) from resale prices.
+    ''' </summary>
+    Sub update_prices(ByVal resale As Boolean)
+        Dim k As Short
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        If dbestconn.State = ADODB.ObjectStateEnum.adStateOpen Then dbestconn.Close()
+        open_rsest()
+        open_AssemblyDetail()
+        Do Until edrs.EOF
+            If Not IsDBNull(edrs.Fields(4).Value) And Not rsest.BOF Then
+                rsest.MoveFirst()
+                Do Until rsest.EOF
+                    If Not IsDBNull(rsest.Fields(3).Value) Then
+                        If rsest.Fields(3).Value = edrs.Fields(4).Value Then
+                            If Not resale Or Not IsDBNull(rsest.Fields(5).Value) Then edrs.Fields(6).Value = rsest.Fields(5).Value
+                            If resale And Not IsDBNull(rsest.Fields(5).Value) And Not IsDBNull(rsest.Fields(12).Value) Then edrs.Fields(6).Value = rsest.Fields(5).Value + (rsest.Fields(5).Value * (rsest.Fields(12).Value / 100))
+                            edrs.Fields(7).Value = rsest.Fields(6).Value
+                            edrs.Fields(8).Value = rsest.Fields(7).Value
+                            edrs.Update()
+                            recalculate_EstDetailTotals()
+                            For k = 4 To 6
+                                MSHFlexGrid2.set_TextMatrix(edrs.Fields(0).Value + 1, k, edrs.Fields(k + 2).Value)
+                            Next k
+                        End If
+                    End If
+                    rsest.MoveNext()
+                Loop
+            End If
+            edrs.MoveNext()
+        Loop
+        close_rsest()
+        close_AssemblyDetail()
+        findrecordEI()
+        eirs.Fields(5).Value = DefaultDSId
+        eirs.Update()
+        eirs.Close()
+        eirsdbconn.Close()
+        recaculate_flexgridTotals()
+        If resale Then
+            pricing = "resale"
+            FlexGridFrame.ForeColor = System.Drawing.Color.Black
+            FlexGridFrame.Text = "DataSource = -> " & datapath & "               Resale Prices"
+        Else
+            pricing = "cost"
+            FlexGridFrame.ForeColor = System.Drawing.Color.Red
+            FlexGridFrame.Text = "DataSource = -> " & datapath & "               Cost Prices"
+        End If
+        Me.Cursor = System.Windows.Forms.Cursors.Arrow
+    End Sub
+    ''' <summary>
+    ''' File > Load New Datasource: another price list (.est) becomes the default, as in the section
+    ''' window; the picker is closed so that it opens on the new one.
+    ''' </summary>
+    Public Sub mnuloadnewds_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuloadnewds.Click, LoadNewDataSourceToolStripMenuItem.Click
+        close_matselect()
+        OpenFileDialog1.Title = "Select Default DataSource"
+        OpenFileDialog1.InitialDirectory = app_path
+        OpenFileDialog1.Filter = "DataSource Files|*.est"
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.FileName <> "" Then
+            strFullPathName = OpenFileDialog1.FileName
+            get_filename(strFullPathName)
+            connstring = "provider=microsoft.jet.oledb.4.0; data SOURCE=" & strFullPathName
+            SaveDataSource(strFullPathName, strFileName)
+        End If
+        FlexGridFrame.Text = "DataSource = -> " & datapath
+    End Sub
+    Public Sub mnuass_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuass.Click
+        stra = "AssemblyHelp.rtf"
+        HelpForm.Show()
     End Sub
 End Class

@@ -16,7 +16,7 @@ Partial Friend Class AssemblyForm
     ''' and rebuilds the grid. Grid row r shows record number r - 1, because row 0 is the header and
     ''' row 1 is left blank.
     ''' </summary>
-    Sub EditDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Sub EditDelete_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditDelete.Click, ToolStripMenuItem8.Click
         Dim grr As Short
         Dim sta, stb As Integer
         Dim b As Short
@@ -197,7 +197,7 @@ Partial Friend Class AssemblyForm
         MSHFlexGrid2.Focus()
         MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
     End Sub
-    Sub EditInsert_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Sub EditInsert_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditInsert.Click, ToolStripMenuItem7.Click
         Dim grr As Short
         Dim lrrow, lastrow As Short
         Dim b, c As Short
@@ -341,7 +341,7 @@ Partial Friend Class AssemblyForm
             Next stb
         Next sta
     End Sub
-    Sub EditCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Sub EditCopy_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditCopy.Click, ToolStripMenuItem4.Click
         ' Only the current row is copied. Columns 1 to 9 leave out the row number in column 0, and
         ' Clip joins the cells with tabs.
         MSHFlexGrid2.RowSel = MSHFlexGrid2.Row
@@ -355,7 +355,8 @@ Partial Friend Class AssemblyForm
         ToolStripMenuItem5.Enabled = True
     End Sub
 
-    Sub EditCut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Sub EditCut_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditCut.Click, ToolStripMenuItem3.Click
+
         MSHFlexGrid2.RowSel = MSHFlexGrid2.Row
         MSHFlexGrid2.Col = 1
         MSHFlexGrid2.ColSel = 9

@@ -12,12 +12,14 @@ Partial Friend Class EstSecForm
 
     ''' <summary>
     ''' Switches the section to time-based labor, where labor cost is labor units times the section
-    ''' rate. An empty rate first opens Form2 with form_id 4 before anything is saved.
+    ''' rate. An empty rate first opens Form2 with form_id 4 before anything is saved; closed with no
+    ''' rate given, it leaves the section as it is.
     ''' </summary>
-    Public Sub mnul2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnul2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnul2.Click
         If sec_labor_rate = "" Then
             form_id = 4
             Form2.ShowDialog()
+            If sec_labor_rate = "" Then Exit Sub
         End If
         mnul2.Checked = True
         mnul1.Checked = False
@@ -42,9 +44,9 @@ Partial Friend Class EstSecForm
         recaculate_flexgridTotals()
         mnusetrate.Visible = True
         mnuhello.Visible = True
-        mnuhello.Text = "    Labor Rate = " & labor_rate
+        mnuhello.Text = "    Labor Rate = " & sec_labor_rate
     End Sub
-    Public Sub mnuLoadDataSource_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuLoadDataSource_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuLoadDataSource.Click, ToolStripMenuItem4.Click
 
         OpenFileDialog1.Title = "Select Default DataSource"
         OpenFileDialog1.InitialDirectory = app_path
@@ -76,7 +78,7 @@ Partial Friend Class EstSecForm
     ''' Picks a price list for this section only. The global datapath and datasrc are saved on entry
     ''' and restored at the end, and the section keeps its own copy in sec_datapath and sec_datasrc.
     ''' </summary>
-    Public Sub mnunewdatasource_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnunewdatasource_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnunewdatasource.Click, ToolStripMenuItem1.Click
         mat_close()
         Dim adp As String = datapath
         Dim dtsrc As String = datasrc
@@ -119,10 +121,12 @@ Partial Friend Class EstSecForm
         datapath = adp
     End Sub
 
-    Public Sub mnuServiceCalc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuServiceCalc_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuServiceCalc.Click
 
     End Sub
-    Public Sub mnusetrate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnusetrate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnusetrate.Click
+        form_id = 4
+        Form2.ShowDialog()
         mnuhello.Visible = True
         mnuhello.Text = "    Labor Rate = " & sec_labor_rate
         Label6.Text = "Periods Of Time  @  " & sec_labor_rate & "/hr"
@@ -134,9 +138,9 @@ Partial Friend Class EstSecForm
     ''' <summary>
     ''' Copies price, labor and tax values from the section's price list into each estimate line
     ''' whose tag matches. It recalculates those lines, rebuilds the grid and switches to cost
-    ''' pricing.
+    ''' pricing; Update Prices > Resale does the same with the item's markup added to the price.
     ''' </summary>
-    Public Sub mnuUpdateCost_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuUpdateCost_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUpdateCost.Click, mnuUpdateResale.Click
         'code added to insert datasource cost seting
         Me.Cursor = Cursors.WaitCursor
         mat_close()
@@ -180,6 +184,7 @@ Partial Friend Class EstSecForm
                             ' Item fields 5, 6 and 7 go to line fields 6, 7 and 8, which fill grid
                             ' columns 4 to 6 below.
                             edrs.Fields(6).Value = rsest.Fields(5).Value  ' update Esitmate table
+                            If eventSender Is mnuUpdateResale And Not IsDBNull(rsest.Fields(12).Value) And Not IsDBNull(rsest.Fields(5).Value) Then edrs.Fields(6).Value = rsest.Fields(5).Value + rsest.Fields(5).Value * (rsest.Fields(12).Value / 100)
                             edrs.Fields(7).Value = rsest.Fields(6).Value
                             edrs.Fields(8).Value = rsest.Fields(7).Value
                             edrs.Update()
@@ -287,6 +292,11 @@ Partial Friend Class EstSecForm
         pricing = "cost"
         FlexgridFrame.ForeColor = Drawing.Color.Red 'Draws text frame in Red
         FlexgridFrame.Text = "DataSource = -> " & sec_datapath & "                   Cost Pricing"
+        If eventSender Is mnuUpdateResale Then
+            pricing = "resale"
+            FlexgridFrame.ForeColor = Drawing.Color.Black
+            FlexgridFrame.Text = "DataSource = -> " & sec_datapath & "                   Resale Pricing"
+        End If
         Me.Cursor = Cursors.Arrow
     End Sub
     ''' <summary>

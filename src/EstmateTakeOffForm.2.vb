@@ -315,6 +315,7 @@ Partial Friend Class EstmateTakeOffForm
 		Label8.Text = "Status:  Pending"
 		txtDate.Text = Today
 		CustomerName.Text = ""
+		CustomerName.Items.Clear()
 		pricing = "resale"
 		
 		If pricing = "cost" Then

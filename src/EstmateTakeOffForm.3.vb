@@ -167,6 +167,8 @@ Err_Renamed:
     Sub mnut2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnut2.Click
         Form2.Text = "Enter Tax Rate."
         Form2.Label2.Text = "Enter Tax Rate"
+        ' No form_id of a labor rate, so OK leaves the labor rates alone.
+        form_id = 0
         Form2.ShowDialog()
         ' Reads the rate that Form2 left in the shared stra.
         tax_rate = stra
@@ -251,6 +253,8 @@ Err_Renamed:
                             ' Catalog fields 5-7 go to detail fields 6-8, which the grid shows as
                             ' price/unit, labor and tax %.
                             edrs.Fields(6).Value = rsest.Fields(5).Value
+                            ' Resale prices carry the item's markup percent: 10.00 with 25 gives 12.50.
+                            If eventSender Is mnuUpdateResale AndAlso Not IsDBNull(rsest.Fields(5).Value) AndAlso Not IsDBNull(rsest.Fields(12).Value) Then edrs.Fields(6).Value = rsest.Fields(5).Value + (rsest.Fields(5).Value * (rsest.Fields(12).Value / 100))
                             edrs.Fields(7).Value = rsest.Fields(6).Value
                             edrs.Fields(8).Value = rsest.Fields(7).Value
                             edrs.Update()
@@ -271,6 +275,7 @@ Err_Renamed:
 
         findrecordEI()
         eirs.Fields(5).Value = DefaultDSId
+        eirs.Update()
         close_ei()
         ' Resets the grid to a header row plus one blank row. AddItem appends, so the data starts
         ' at row 2, and inta starts there.
@@ -356,6 +361,11 @@ Err_Renamed:
         pricing = "cost"
         FlexgridFrame.ForeColor = Color.Red
         FlexgridFrame.Text = "DataSource = -> " & datapath & "                   " & "Cost Pricing"
+        If eventSender Is mnuUpdateResale Then
+            pricing = "resale"
+            FlexgridFrame.ForeColor = Color.Black
+            FlexgridFrame.Text = "DataSource = -> " & datapath
+        End If
 
         AssemblyButton.Visible = True
         AddSecButton.Visible = True
@@ -422,33 +432,24 @@ Err_Renamed:
     End Sub
 
     ''' <summary>
-    ''' Sums grid columns 7, 8 and 9 from row 2 on into the total boxes. In time mode column 8
-    ''' holds labor units, so its sum is priced at labor_rate. With no lines the boxes stay blank,
-    ''' which keeps the update and report menus off. The sum is kept as the job's EstTotal
-    ''' (EstimateInfo field 7), which the proposal reads.
+    ''' Sums grid columns 7, 8 and 9 from row 2 on into the total boxes and turns the update and
+    ''' report menus on. In time mode column 8 holds labor units (kept in Total_Labor for the Total
+    ''' Labor tip), so its sum is priced at labor_rate. With no lines the boxes are blank, which
+    ''' Proposal checks. The sum is kept as the job's EstTotal (EstimateInfo field 7), which the
+    ''' proposal and the job status summary read.
     ''' </summary>
     Sub recaculate_flexgridTotals()
         Dim totmat As Double
         Dim totlab As Double
         Dim tottax As Double
         Dim r As Integer
-        If MSHFlexGrid2.Rows <= 2 Then
-            TotalMaterials.Text = ""
-            TotalLabor.Text = ""
-            TotalTax.Text = ""
-            txtTotal.Text = ""
-            Exit Sub
-        End If
         For r = 2 To MSHFlexGrid2.Rows - 1
             If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 7)) Then totmat = totmat + CDbl(MSHFlexGrid2.get_TextMatrix(r, 7))
             If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 8)) Then totlab = totlab + CDbl(MSHFlexGrid2.get_TextMatrix(r, 8))
             If IsNumeric(MSHFlexGrid2.get_TextMatrix(r, 9)) Then tottax = tottax + CDbl(MSHFlexGrid2.get_TextMatrix(r, 9))
         Next
+        If hrlyrate = False Then Total_Labor = CStr(totlab)
         If hrlyrate = False And IsNumeric(labor_rate) Then totlab = totlab * CDbl(labor_rate)
-        TotalMaterials.Text = FormatCurrency(totmat, 2)
-        TotalLabor.Text = FormatCurrency(totlab, 2)
-        TotalTax.Text = FormatCurrency(tottax, 2)
-        txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
         If jobidnumber <> 0 Then
             findrecordEI()
             If Not eirs.BOF Then
@@ -458,6 +459,19 @@ Err_Renamed:
             eirs.Close()
             close_ei()
         End If
+        If MSHFlexGrid2.Rows <= 2 Then
+            TotalMaterials.Text = ""
+            TotalLabor.Text = ""
+            TotalTax.Text = ""
+            txtTotal.Text = ""
+            Exit Sub
+        End If
+        TotalMaterials.Text = FormatCurrency(totmat, 2)
+        TotalLabor.Text = FormatCurrency(totlab, 2)
+        TotalTax.Text = FormatCurrency(tottax, 2)
+        txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
+        mnuupdate.Enabled = True
+        ReportsProposalsEtc.Enabled = True
     End Sub
 
     ''' <summary>
@@ -508,7 +522,7 @@ Err_Renamed:
         ms_open = False
     End Sub
 
-    Private Sub MaterialsSelectionButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub MaterialsSelectionButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MaterialsSelectionButton.Click
         ReturnForm = Me
         ' Only the first click (ms_open False) closes and reshows the picker. Later clicks only
         ' make it visible and bring it to the front.
@@ -538,13 +552,48 @@ Err_Renamed:
     End Sub
 
     ''' <summary>
-    ''' Hides the cell editor. With save True its text is first put into the current cell.
+    ''' Hides the cell editor. With save True its text first goes into the cell it covers and into
+    ''' that line's EstimateDetail record, and the line and the totals are recalculated.
     ''' </summary>
     Sub hidecelleditor(ByVal save As Boolean)
-        If save = True Then
-            MSHFlexGrid2.set_TextMatrix(MSHFlexGrid2.Row, MSHFlexGrid2.Col, CellEditor.Text)
-        End If
         CellEditor.Visible = False
+        If save = True Then
+            open_EstimateDetail()
+            Do Until edrs.EOF
+                If edrs.Fields(0).Value = cellRow - 1 Then
+                    save_cell(MSHFlexGrid2.Col, CellEditor.Text)
+                    edrs.Update()
+                    recalculate_EstDetailTotals()
+                    Exit Do
+                End If
+                edrs.MoveNext()
+            Loop
+            close_EstimateDetail()
+            recaculate_flexgridTotals()
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Puts text into grid column c (1 to 6) of row cellRow and into field c + 2 of the line edrs is
+    ''' on: quantity, description, unit, price, labor, tax %. Description and unit are text; the
+    ''' others are numbers, a blank quantity Null and another blank 0.
+    ''' </summary>
+    Private Sub save_cell(ByVal c As Integer, ByVal text As String)
+        stra = Trim(text)
+        If c = 2 Or c = 3 Then
+            If stra = "" Then
+                edrs.Fields(c + 2).Value = System.DBNull.Value
+            Else
+                edrs.Fields(c + 2).Value = stra
+            End If
+        ElseIf IsNumeric(stra) Then
+            edrs.Fields(c + 2).Value = CDbl(stra)
+        ElseIf c = 1 Then
+            edrs.Fields(c + 2).Value = System.DBNull.Value
+        Else
+            edrs.Fields(c + 2).Value = 0
+        End If
+        MSHFlexGrid2.set_TextMatrix(cellRow, c, text)
     End Sub
 
     ''' <summary>
@@ -552,7 +601,7 @@ Err_Renamed:
     ''' the current line, in the grid and in its EstimateDetail record, then recalculates it.
     ''' Assembly and section lines are refused like in Copy and Cut.
     ''' </summary>
-    Public Sub EditPaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub EditPaste_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditPaste.Click
         Dim pastetext() As String
         Dim c As Integer
         If jobidnumber = 0 Then Exit Sub
@@ -572,23 +621,8 @@ Err_Renamed:
         open_EstimateDetail()
         Do Until edrs.EOF
             If edrs.Fields(0).Value = cellRow - 1 Then
-                ' Columns 1 to 6 go to fields 3 to 8: quantity, description, unit, price, labor, tax %.
                 For c = 1 To 6
-                    stra = Trim(pastetext(c - 1))
-                    If c = 2 Or c = 3 Then
-                        If stra = "" Then
-                            edrs.Fields(c + 2).Value = System.DBNull.Value
-                        Else
-                            edrs.Fields(c + 2).Value = stra
-                        End If
-                    ElseIf IsNumeric(stra) Then
-                        edrs.Fields(c + 2).Value = CDbl(stra)
-                    ElseIf c = 1 Then
-                        edrs.Fields(c + 2).Value = System.DBNull.Value
-                    Else
-                        edrs.Fields(c + 2).Value = 0
-                    End If
-                    MSHFlexGrid2.set_TextMatrix(cellRow, c, pastetext(c - 1))
+                    save_cell(c, pastetext(c - 1))
                 Next
                 edrs.Update()
                 recalculate_EstDetailTotals()
@@ -607,7 +641,7 @@ Err_Renamed:
     ''' create the estimate (CustomerName_SelectedIndexChanged). A name already in the list is
     ''' only selected.
     ''' </summary>
-    Public Sub NewCustomerButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub NewCustomerButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles NewCustomerButton.Click
         Dim newname As String
         Dim idx As Integer
         newname = Trim(InputBox("Enter The New Customer's Name", "New Customer"))

@@ -8,7 +8,7 @@ Partial Friend Class EstmateTakeOffForm
     Public WithEvents JobName As System.Windows.Forms.TextBox
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
 
-    Private Sub AdditionalJobDescription_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AdditionalJobDescription_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdditionalJobDescription.LostFocus
         On Error GoTo L0
 
         ' Until an estimate exists (jobidnumber 0), there is no record to write, so nothing is
@@ -16,7 +16,7 @@ Partial Friend Class EstmateTakeOffForm
         If jobidnumber = 0 Then
             Exit Sub
         End If
-        AdditionalJobDescription.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        AdditionalJobDescription.BackColor = System.Drawing.SystemColors.Window
         Label7.Text = ""
         findrecordEI()
 
@@ -48,11 +48,11 @@ L0:
         Err.Clear()
     End Sub
 
-    Private Sub AdditionalJobDescription_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AdditionalJobDescription_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdditionalJobDescription.TextChanged
 
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         MaterialsSelectionButton_Click(MaterialsSelectionButton, New System.EventArgs())
     End Sub
 
@@ -61,7 +61,7 @@ L0:
     ''' row. The clipboard is filled before EditDelete runs, because the row's text is gone
     ''' afterwards.
     ''' </summary>
-    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem2.Click
         cellRow = MSHFlexGrid2.Row
         cellCol = MSHFlexGrid2.Col
         stra = MSHFlexGrid2.get_TextMatrix(cellRow, 2)
@@ -89,7 +89,7 @@ L0:
         ToolStripMenuItem4.Enabled = True
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem3.Click
         cellRow = MSHFlexGrid2.Row
         cellCol = MSHFlexGrid2.Col
         stra = MSHFlexGrid2.get_TextMatrix(cellRow, 2)
@@ -112,11 +112,11 @@ L0:
         ToolStripMenuItem4.Enabled = True
     End Sub
 
-    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem4.Click
         EditPaste_Click(EditPaste, New System.EventArgs())
     End Sub
 
-    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem5.Click, EditSelect.Click
         ' Selection starts at row 1 and column 1, leaving out row 0 and column 0.
         MSHFlexGrid2.Row = 1
         MSHFlexGrid2.Col = 1
@@ -124,11 +124,11 @@ L0:
         MSHFlexGrid2.ColSel = MSHFlexGrid2.Cols - 1
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem6.Click
         EditInsert_Click(EditInsert, New System.EventArgs())
     End Sub
 
-    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem7.Click
         EditDelete_Click(EditDelete, New System.EventArgs())
     End Sub
 
@@ -139,27 +139,27 @@ L0:
         MSHFlexGrid2_Enter(MSHFlexGrid2, New System.EventArgs())
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
 
     End Sub
 
-    Private Sub EstmateTakeOffForm_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EstmateTakeOffForm_ResizeBegin(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeBegin
         ' The size at the start of a drag is kept and restored at the end, so dragging never
         ' leaves the form resized.
         sizee = Me.Size
     End Sub
 
-    Private Sub EstmateTakeOffForm_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EstmateTakeOffForm_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.ResizeEnd
         Me.Size = sizee
     End Sub
 
-    Private Sub JobDescription_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub JobDescription_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles JobDescription.LostFocus
         On Error GoTo L0
 
         If jobidnumber = 0 Then
             Exit Sub
         End If
-        JobDescription.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        JobDescription.BackColor = System.Drawing.SystemColors.Window
         Label7.Text = ""
         findrecordEI()
 
@@ -187,13 +187,13 @@ L0:
         Err.Clear()
     End Sub
 
-    Private Sub JobName_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub JobName_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles JobName.LostFocus
         ' This handler has no error trap, so a failure opening or updating the record is raised to
         ' the caller.
         If jobidnumber = 0 Then
             Exit Sub
         End If
-        JobName.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        JobName.BackColor = System.Drawing.SystemColors.Window
         findrecordEI()
 
         If JobName.Text <> "" Then
@@ -224,7 +224,7 @@ L0:
             hidecelleditor(False)
         End If
     End Sub
-    Private Sub AssemblyCombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AssemblyCombo_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AssemblyCombo.SelectedIndexChanged
 
         ' A blank selection keeps focus on the combo and does nothing else.
         If Trim(AssemblyCombo.Text) = "" Then
@@ -233,7 +233,7 @@ L0:
         End If
         AssemblyCombo.Enabled = False
         stra = AssemblyCombo.Text
-        AssemblyCombo.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        AssemblyCombo.BackColor = System.Drawing.SystemColors.Window
         AssemblyCombo.Enabled = False
         AssemblyCombo.Visible = False
         Frame2(1).Visible = False
@@ -430,7 +430,7 @@ SOM:
             TextBox1.Visible = True
             TextBox1.Text = CustomerName.Text
             TextBox1.ReadOnly = True
-            TextBox1.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            TextBox1.BackColor = System.Drawing.SystemColors.Window
 
             JobName.Focus()
             ' The count check runs only when shareware is True, and before CreateEst, so an
@@ -487,12 +487,16 @@ SOM:
             mnuAddSec.Enabled = True
             mnuCustEdit.Enabled = True
             mnuSelect.Enabled = True
+            MaterialsSelectionButton.Enabled = True
+            AssemblyButton.Enabled = True
+            AddSecButton.Enabled = True
             mnut1.Enabled = True
             mnut2.Enabled = True
             mnul1.Enabled = True
             mnul2.Enabled = True
             Label8.Enabled = True
             JobName.Enabled = True
+            JobDescription.Enabled = True
             JobName.Focus()
 
             Me.Cursor = Cursors.Arrow
@@ -504,19 +508,19 @@ SOM:
         Frame2(0).Cursor = Cursors.Arrow
     End Sub
 
-    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem8.Click
         Me.Cursor = Cursors.WaitCursor
         Form1.ShowDialog()
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem10.Click
         Me.Cursor = Cursors.WaitCursor
         Form5.ShowDialog()
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         Me.Cursor = Cursors.WaitCursor
         Form8.ShowDialog()
         Me.Cursor = Cursors.Default

@@ -6,7 +6,7 @@ Partial Class EstmateTakeOffForm
 
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckBox1.CheckedChanged
 
         Dim wa As String
         If CheckBox1.Checked = True Then
@@ -95,7 +95,7 @@ Partial Class EstmateTakeOffForm
 
     End Sub
 
-    Private Sub ToolStripMenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem11.Click
         Me.Cursor = Cursors.WaitCursor
         ppc_pc = True
         If EstimateViewEditForm2.Visible = True Then
@@ -109,6 +109,152 @@ Partial Class EstmateTakeOffForm
 
         EstimateViewEditForm2.BringToFront()
         Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Double-clicking the quantity, description, unit, price, labor or tax cell of a line opens
+    ''' the cell editor on it.
+    ''' </summary>
+    Private Sub MSHFlexGrid2_DblClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.DblClick
+        If MSHFlexGrid2.Col = 0 Or MSHFlexGrid2.Col > 6 Then Exit Sub
+        If MSHFlexGrid2.Row < 2 Then
+            Beep()
+            Exit Sub
+        End If
+        ShowCellEditor()
+    End Sub
+
+    ''' <summary>
+    ''' Lays CellEditor (which shares FlexgridFrame with the grid) over the current cell, holding the
+    ''' cell's text, and gives it the focus. The grid gives the cell position in twips.
+    ''' </summary>
+    Sub ShowCellEditor()
+        cellRow = MSHFlexGrid2.Row
+        CellEditor.SetBounds(MSHFlexGrid2.Left + Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(MSHFlexGrid2.CellLeft), MSHFlexGrid2.Top + Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsY(MSHFlexGrid2.CellTop), Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsX(MSHFlexGrid2.CellWidth), Microsoft.VisualBasic.Compatibility.VB6.TwipsToPixelsY(MSHFlexGrid2.CellHeight))
+        CellEditor.Text = MSHFlexGrid2.get_TextMatrix(MSHFlexGrid2.Row, MSHFlexGrid2.Col)
+        CellEditor.Visible = True
+        CellEditor.BringToFront()
+        CellEditor.Focus()
+        CellEditor.SelectAll()
+    End Sub
+
+    ''' <summary>
+    ''' Enter keeps the edit and Escape drops it; either way the grid has the focus again.
+    ''' </summary>
+    Private Sub CellEditor_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CellEditor.KeyPress
+        If eventArgs.KeyChar = Chr(13) Or eventArgs.KeyChar = Chr(27) Then
+            hidecelleditor(eventArgs.KeyChar = Chr(13))
+            MSHFlexGrid2.Focus()
+            eventArgs.Handled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Leaving the editor another way (mouse, Tab) keeps the edit.
+    ''' </summary>
+    Private Sub CellEditor_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CellEditor.Leave
+        If CellEditor.Visible = True Then hidecelleditor(True)
+    End Sub
+
+    Private Sub MSHFlexGrid2_LeaveCell(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.LeaveCell
+        MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
+    End Sub
+
+    Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.Leave
+        EditMenu.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' In time mode the Total Labor tip gives the labor units the total is priced from.
+    ''' </summary>
+    Private Sub TotalLabor_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TotalLabor.MouseMove
+        If hrlyrate = False Then
+            ToolTip1.SetToolTip(TotalLabor, Total_Labor & " labor/units")
+        Else
+            ToolTip1.SetToolTip(TotalLabor, "Labor Totals")
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Return/Enter in the customer box picks the customer whose name was typed.
+    ''' </summary>
+    Private Sub CustomerName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CustomerName.KeyPress
+        If eventArgs.KeyChar = Chr(13) Then CustomerName.SelectedIndex = CustomerName.FindStringExact(CustomerName.Text)
+    End Sub
+
+    ''' <summary>
+    ''' The small scroll bar over the job description switches between it and the additional
+    ''' job description, which share one place on the form.
+    ''' </summary>
+    Private Sub HScroll1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HScroll1.ValueChanged
+        Frame8.Visible = Not Frame8.Visible
+        Frame1.Visible = Not Frame8.Visible
+    End Sub
+
+    Private Sub Label8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label8.Click
+        JobStatusSummary.ShowDialog()
+    End Sub
+
+    Private Sub EditCustomerButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles EditCustomerButton.Click, mnuCustEdit.Click
+        EstCustomerEdit.ShowDialog()
+    End Sub
+
+    ''' <summary>
+    ''' Picks another .est as the data source (it becomes the default, as in EstSecForm), so the
+    ''' materials picker is closed to load it afresh.
+    ''' </summary>
+    Private Sub LoadDataSource_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles LoadDataSource.Click
+        matselect_close()
+        OpenFileDialog1.Title = "Select Default DataSource"
+        OpenFileDialog1.InitialDirectory = app_path
+        OpenFileDialog1.Filter = "DataSource Files|*.est"
+        OpenFileDialog1.FileName = ""
+        OpenFileDialog1.ShowDialog()
+        If OpenFileDialog1.FileName <> "" Then
+            strFullPathName = OpenFileDialog1.FileName
+            get_filename(strFullPathName)
+            Call SaveDataSource(strFullPathName, strFileName)
+        End If
+        FlexgridFrame.Text = "DataSource = -> " & datapath
+    End Sub
+
+    Private Sub mnuEDditAssembly_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEDditAssembly.Click
+        matselect_close()
+        AsemblyEditForm.Show()
+    End Sub
+
+    Private Sub mnuAss_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAss.Click
+        stra = "AssemblyHelp.rtf"
+        HelpForm.Show()
+    End Sub
+
+    Private Sub mnuDataSource_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDataSource.Click
+        stra = "Datasources.rtf"
+        HelpForm.Show()
+    End Sub
+
+    ''' <summary>
+    ''' Materials Summary of this job (jobidnumber, customer CNS), by country as the section and
+    ''' assembly reports are; the report returns to this window.
+    ''' </summary>
+    Private Sub mnuEstReport2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEstReport2.Click
+        ReturnForm = Me
+        If CountryCode = "AU" Or CountryCode = "USA" Then
+            MaterialReport2A.Show()
+        ElseIf CountryCode = "ZA" Then
+            MaterialReport2AZA.Show()
+        ElseIf CountryCode = "UK" Then
+            MaterialReport2AUK.Show()
+        End If
+    End Sub
+
+    Private Sub mnuUpdateResale_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUpdateResale.Click
+        mnuUpdateCost_Click(mnuUpdateResale, eventArgs)
+    End Sub
+
+    Private Sub Exit_Renamed_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Exit_Renamed.Click
+        matselect_close()
+        Me.Close()
     End Sub
 
 End Class

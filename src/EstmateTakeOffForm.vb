@@ -113,6 +113,9 @@ Inherits System.Windows.Forms.Form
         If edrs.BOF Then
             MSHFlexGrid2.Clear()
             close_()
+            ' Only the cleared header and blank rows stay, and the totals go blank.
+            MSHFlexGrid2.Rows = 2
+            recaculate_flexgridTotals()
             Exit Sub
         Else
         End If

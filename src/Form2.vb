@@ -11,6 +11,8 @@ Friend Class Form2
         ' The stored rate is parsed from the reformatted text, so it is rounded to two places. In
         ' a US culture, "42.567" becomes "$42.57", which is stored as 42.57.
         txtHrlyRate.Text = FormatCurrency(txtHrlyRate.Text, 2)
+        ' The rate is also left in stra, where Specify A Tax Rate reads it.
+        stra = CStr(CDbl(txtHrlyRate.Text))
 
         ' form_id picks which of the four rates receives the value. Any other id stores nothing,
         ' but the dialog still closes.
@@ -46,7 +48,7 @@ Friend Class Form2
     End Sub
 
     Private Sub Command1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Leave
-        Command1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        Command1.BackColor = System.Drawing.SystemColors.Control
     End Sub
 
     Private Sub Form2_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -152,7 +154,7 @@ Friend Class Form2
         End If
     End Sub
     Private Sub txtHrlyRate_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtHrlyRate.Leave
-        txtHrlyRate.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtHrlyRate.BackColor = System.Drawing.SystemColors.Window
     End Sub
 
     Private Sub Form2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize

@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Reports > Section Report (UK) for the current job. For now only the window; the report itself is still to be written.
+''' Reports > Section Report (UK) for the current job: Form6's report (the countries differ only in the printed layout).
 ''' </summary>
 Friend Class Form6UK
-    Inherits System.Windows.Forms.Form
+    Inherits Form6
 
     Public Sub New()
         MyBase.New()

@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Reports > Assembly Report (ZA) for the current job. For now only the window; the report itself is still to be written.
+''' Reports > Assembly Report (ZA) for the current job: Form7's report (the countries differ only in the printed layout).
 ''' </summary>
 Friend Class Form7ZA
-    Inherits System.Windows.Forms.Form
+    Inherits Form7
 
     Public Sub New()
         MyBase.New()

@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Reports > Proposal (IE) for the current job. For now only the window; the report itself is still to be written.
+''' Reports > Proposal (IE) for the current job: Proposal's report (the countries differ only in the printed layout).
 ''' </summary>
 Friend Class Form9
-    Inherits System.Windows.Forms.Form
+    Inherits Proposal
 
     Public Sub New()
         MyBase.New()

@@ -40,8 +40,10 @@ Friend Class HelpForm
     ''' named in stra before showing the form and bringing it forward.
     ''' </summary>
     Public Shadows Sub Show()
-        load_topic(stra)
+        Dim topic As String
+        topic = stra
         MyBase.Show()
+        load_topic(topic)
         Me.Activate()
     End Sub
 

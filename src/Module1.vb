@@ -783,9 +783,10 @@ dun:
     End Sub
 
     ''' <summary>
-    ''' Exports one estimate, its EstimateInfo row and its EstimateDetail rows, to an .xst XML file
-    ''' with its schema. nowatch is set before writing, so ZalveNex's .xst watcher lets this file
-    ''' pass without offering to import it.
+    ''' Exports one estimate to an .xst XML file with its schema: its EstimateInfo row, its customer,
+    ''' its lines (EstimateDetail) and its assemblies and sections with their detail rows. nowatch
+    ''' is set before writing, so ZalveNex's .xst watcher lets this file pass without offering to
+    ''' import it.
     ''' </summary>
     Public Sub convertPC_PPC()
         On Error GoTo dun
@@ -794,6 +795,12 @@ dun:
         Dim savedialog As New SaveFileDialog
         Dim conn As New ADODB.Connection
         Dim rs As New ADODB.Recordset
+        Dim i As Integer
+        Dim tables() As String = {"CustomerInfo", "EstimateDetail", "EstAsmInfo", "EstAssemblyDetail", "SectionInfo", "SectionDetail"}
+        Dim sqls() As String = {"select * from [CustomerInfo] where CustomerName in (select CustomerName from [EstimateInfo] where [JobId#] = ?)", _
+            "select * from [EstimateDetail] where [job id] = ? Order By Tag", "select * from [EstAsmInfo] where jobid = ?", _
+            "select * from [EstAssemblyDetail] where [job id] in (select [ID#] from [EstAsmInfo] where jobid = ?) Order By Tag", _
+            "select * from [SectionInfo] where jobid = ?", "select * from [SectionDetail] where [job id] in (select [id#] from [SectionInfo] where jobid = ?) Order By Tag"}
         Dim jobid As Integer = Val(InputBox("Job Id# of the estimate to export", "ZalveNex", CStr(jobidnumber)))
         If jobid = 0 Then Exit Sub
         conn.Open(dftprovstring & dftopenstring)
@@ -806,9 +813,11 @@ dun:
         End If
         estadapter.Fill(estds, rs, "EstimateInfo")
         rs.Close()
-        open_with_values(rs, conn, "select * from [EstimateDetail] where [job id] = ? Order By Tag", jobid)
-        estadapter.Fill(estds, rs, "EstimateDetail")
-        rs.Close()
+        For i = 0 To 5
+            open_with_values(rs, conn, sqls(i), jobid)
+            estadapter.Fill(estds, rs, tables(i))
+            rs.Close()
+        Next
         conn.Close()
         savedialog.Title = "Choose Directory To Save Converted Estimate"
         savedialog.InitialDirectory = app_path
@@ -826,9 +835,11 @@ dun:
 
     ''' <summary>
     ''' Imports an .xst estimate file (as convertPC_PPC writes it) as a new estimate: a new
-    ''' EstimateInfo row takes the next JobId#, and the detail rows are copied with that id in
-    ''' [job id]. In the shareware version the limit on new estimates applies as in the new
-    ''' estimate form: none is added once more than 15 exist.
+    ''' EstimateInfo row takes the next JobId#; its lines, assemblies and sections are copied with
+    ''' that id, and the assembly and section detail rows with the new ids of their assembly or
+    ''' section. The customer is added when CustomerInfo has none of that name. In the shareware
+    ''' version the limit on new estimates applies as in the new estimate form: none is added once
+    ''' more than 15 exist.
     ''' </summary>
     Public Sub convertPPC_PC()
         On Error GoTo dun
@@ -837,7 +848,11 @@ dun:
         Dim conn As New ADODB.Connection
         Dim rs As New ADODB.Recordset
         Dim row As DataRow
-        Dim i, jobid As Integer
+        Dim i, t, jobid As Integer
+        Dim tables() As String = {"EstimateDetail", "EstAsmInfo", "EstAssemblyDetail", "SectionInfo", "SectionDetail"}
+        Dim idindex() As Short = {15, 8, 15, 8, 15}
+        Dim keyindex() As Short = {17, 7, 17, 7, 17}
+        Dim newids As New Dictionary(Of Integer, Integer)
         opendialog.Title = "Select Estimate To Convert"
         opendialog.InitialDirectory = app_path
         opendialog.Filter = "Estimate Files (*.xst)|*.xst"
@@ -862,16 +877,33 @@ dun:
         rs.Update()
         jobid = rs.Fields(1).Value
         rs.Close()
-        rs.Open("select * from [EstimateDetail]", conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-        For Each row In estds.Tables("EstimateDetail").Rows
-            rs.AddNew()
-            For i = 0 To rs.Fields.Count - 1
-                If i <> 15 Then rs.Fields(i).Value = row(i)
+        open_with_values(rs, conn, "select * from [CustomerInfo] where CustomerName = ?", row(0) & "")
+        If rs.BOF Then
+            For Each row In estds.Tables("CustomerInfo").Rows
+                rs.AddNew()
+                For i = 0 To rs.Fields.Count - 1
+                    rs.Fields(i).Value = row(i)
+                Next
+                rs.Update()
             Next
-            rs.Fields(17).Value = jobid
-            rs.Update()
-        Next
+        End If
         rs.Close()
+        ' Field idindex is numbered by the database. Lines, assemblies and sections take the new
+        ' JobId# in field keyindex; assembly and section detail rows (field 17) take the new id of
+        ' the assembly or section that was added just before them.
+        For t = 0 To 4
+            rs.Open("select * from [" & tables(t) & "] where 1 = 0", conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+            For Each row In estds.Tables(tables(t)).Rows
+                rs.AddNew()
+                For i = 0 To rs.Fields.Count - 1
+                    If i <> idindex(t) Then rs.Fields(i).Value = row(i)
+                Next
+                If t = 2 Or t = 4 Then rs.Fields(17).Value = newids(row(17)) Else rs.Fields(keyindex(t)).Value = jobid
+                rs.Update()
+                If t = 1 Or t = 3 Then newids(row(8)) = rs.Fields(8).Value
+            Next
+            rs.Close()
+        Next
         conn.Close()
         MsgBox("Estimate Converted" & vbCr & vbCr & "Job Id# " & jobid, , "ZalveNex")
         Exit Sub

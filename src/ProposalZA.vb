@@ -1,10 +1,10 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Reports > Proposal (ZA) for the current job. For now only the window; the report itself is still to be written.
+''' Reports > Proposal (ZA) for the current job: Proposal's report (the countries differ only in the printed layout).
 ''' </summary>
 Friend Class ProposalZA
-    Inherits System.Windows.Forms.Form
+    Inherits Proposal
 
     Public Sub New()
         MyBase.New()

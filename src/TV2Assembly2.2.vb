@@ -8,7 +8,7 @@ Partial Friend Class TV2Assembly2
 
     Dim sourcenode As TreeNode
 
-    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         Dim Node As TreeNode = eventArgs.Node
         sourcenode = TreeView1.GetNodeAt(X, Y)
 
@@ -559,11 +559,12 @@ nextcategory: Loop
     ''' <summary>
     ''' The menu item runs the same code as the Command1 button.
     ''' </summary>
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         Command1_Click(Command1, New System.EventArgs())
 
     End Sub
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click, mnuEstReturn.Click
+
         Me.Visible = False
         currow = AsemblyEditForm.MSHFlexGrid2.RowSel
         AsemblyEditForm.MSHFlexGrid2.Row = currow

@@ -263,7 +263,7 @@ err_handler:
 
 
 
-    Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.DoubleClick
         If nodex Is Nothing Then
             Exit Sub
         End If
@@ -411,7 +411,7 @@ skip_record:
         If Text2.Text = "0" Then Text2.Text = ""
     End Sub
 
-    Private Sub TreeView1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TreeView1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.Enter
 
         ' The detail boxes are read-only while the catalog is browsed, so selecting a part cannot
         ' edit them.
@@ -423,7 +423,7 @@ skip_record:
         txtMfr(1).ReadOnly = True
         txtCatalogno(1).ReadOnly = True
     End Sub
-    Private Sub TreeView1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeView1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseDown
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = eventArgs.X
@@ -433,7 +433,8 @@ skip_record:
 
     End Sub
 
-    Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
+
         ' Dividing MouseButtons by &H100000 gives the VB6 button code: Left (&H100000) is 1 and
         ' Right (&H200000) is 2.
         Dim Button As Short = eventArgs.Button \ &H100000
@@ -449,4 +450,67 @@ skip_record:
 
     End Sub
 
+
+    ''' <summary>
+    ''' Shows the tree of the current data source, as TV2Assemblys does on Load.
+    ''' </summary>
+    Private Sub TV2Assembly2_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
+        datasource_update()
+        load_categorys()
+        TreeView1.Focus()
+        Me.Cursor = System.Windows.Forms.Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Fills a category or group node the first time it is opened, as TV2Assemblys does: a node per
+    ''' group (in a category) and per subcategory, each with an "item" placeholder, and a part node
+    ''' (a space node for an item with no description) per other item, tagged with get_string's key.
+    ''' Subcategories are filled by check_subcategory.
+    ''' </summary>
+    Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
+        nodex1 = e.Node
+        If nodex1.GetNodeCount(True) > 1 Then Exit Sub
+        If Microsoft.VisualBasic.Left(nodex1.Tag, 11) = "subcategory" Then
+            check_subcategory(nodex1)
+            close_rsest()
+            Exit Sub
+        ElseIf Microsoft.VisualBasic.Left(nodex1.Tag, 8) = "category" Then
+            open_category(nodex1.Tag)
+        ElseIf Microsoft.VisualBasic.Left(nodex1.Tag, 5) = "group" Then
+            open_group(nodex1.Tag)
+        Else
+            Exit Sub
+        End If
+        nodex1.Nodes.Clear()
+        strb = ""
+        Do Until rsest.EOF
+            stra = ""
+            If Microsoft.VisualBasic.Left(nodex1.Tag, 8) = "category" And Not IsDBNull(rsest.Fields(16).Value) Then
+                stra = "group~" & rsest.Fields(8).Value & "_" & rsest.Fields(9).Value & "_" & rsest.Fields(16).Value & "_" & rsest.Fields(17).Value
+                str2 = rsest.Fields(17).Value
+            ElseIf Not IsDBNull(rsest.Fields(13).Value) Then
+                stra = "subcategory~" & rsest.Fields(8).Value & "_" & rsest.Fields(9).Value & "_" & rsest.Fields(13).Value & "_" & rsest.Fields(14).Value
+                str2 = rsest.Fields(14).Value
+            Else
+                get_string()
+                If IsDBNull(rsest.Fields(3).Value) Then
+                    nodea1 = nodex1.Nodes.Add(" ")
+                    nodea1.Tag = "space~" & str1
+                Else
+                    nodea1 = nodex1.Nodes.Add(rsest.Fields(3).Value)
+                    nodea1.Tag = "part~" & str1
+                End If
+            End If
+            ' Rows of one group or subcategory come together, so each gets a single node.
+            If stra <> "" And stra <> strb Then
+                nodea1 = nodex1.Nodes.Add(str2)
+                nodea1.Tag = stra
+                nodea1.Nodes.Add("item")
+                strb = stra
+            End If
+            rsest.MoveNext()
+        Loop
+        close_rsest()
+    End Sub
 End Class

@@ -9,7 +9,7 @@ Partial Friend Class TV2Assemblys
 	''' Loads the record behind the selected node, chosen by the tag prefix (category, group,
 	''' subcategory or part), and fills the form from it.
 	''' </summary>
-	Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+	Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         Dim parentnode1 As System.Windows.Forms.TreeNode
 		
 		If e.Node Is Nothing Then Exit Sub
@@ -344,7 +344,7 @@ err_sub1:
 	''' <summary>
 	''' Cancels the collapse of nodes tagged "mdb", so the database roots always stay open.
 	''' </summary>
-	Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+	Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeCollapse
 		
 		If Microsoft.VisualBasic.Left(e.Node.Tag, 3) = "mdb" Then
 			

@@ -5,7 +5,7 @@ Partial Friend Class TV2Assemblys
     ''' Expanding a branch loads its children from the database only while the branch holds nothing
     ''' but its "item" placeholder. Every exit path puts the cursor back to default.
     ''' </summary>
-    Private Sub TreeView1_BeforeExpand(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub TreeView1_BeforeExpand(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
         On Error GoTo ErrorHandler
 
         Dim node1 As TreeNode

@@ -10,7 +10,7 @@ Partial Friend Class TV2Assemblys
     Dim sourcenode As System.Windows.Forms.TreeNode
 
 
-    Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+    Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
         ' MouseEventArgs.Button holds MouseButtons flags, so dividing by &H100000 maps Left
         ' (&H100000) to 1 and Right (&H200000) to 2, which is the value tested below.
         Dim Button As Short = eventArgs.Button \ &H100000
@@ -23,7 +23,7 @@ Partial Friend Class TV2Assemblys
         End If
     End Sub
 
-    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
 
         Dim Node As System.Windows.Forms.TreeNode = eventArgs.Node
 

@@ -124,7 +124,7 @@ Partial Friend Class TV2Assemblys
     Private Sub CmdExit_Click()
         Me.Close()
     End Sub
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         ' The form is hidden rather than closed, so the recordset and connection stay open. The
         ' tree is also kept for the next time it is shown.
         Me.Visible = False
@@ -137,13 +137,13 @@ Partial Friend Class TV2Assemblys
         AssemblyForm.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
         AssemblyForm.BringToFront()
     End Sub
-    Private Sub TV2Assemblys_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub TV2Assemblys_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         ' Closing the form closes both the recordset and the connection.
         close_rsest()
     End Sub
-    Private Sub TV2Assemblys_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub TV2Assemblys_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
     End Sub
-    Private Sub TV2Assemblys_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TV2Assemblys_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         TreeView1.HotTracking = True
 
@@ -231,11 +231,11 @@ L1:
         ' Both menu handlers give the same result as Command1.
         Command1_Click(Command1, New System.EventArgs())
     End Sub
-    Public Sub mnuEstRetun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuEstRetun_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEstRetun.Click
         Command1_Click(Command1, New System.EventArgs())
     End Sub
 
-    Public Sub mnuLargeFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuLargeFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuLargeFnts.Click
         stra = app_path
         On Error Resume Next
         openstring = "data Source=" & app_path & "sosdft.mdb"
@@ -262,7 +262,7 @@ L1:
         TreeView1.Font = VB6.FontChangeName(TreeView1.Font, "MS Sans Serif")
         TreeView1.Font = VB6.FontChangeSize(TreeView1.Font, 8)
     End Sub
-    Public Sub mnuMediumFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuMediumFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMediumFnts.Click
         stra = app_path
         On Error Resume Next
         openstring = "data Source=" & app_path & "sosdft.mdb"
@@ -283,7 +283,8 @@ L1:
         TreeView1.Font = VB6.FontChangeName(TreeView1.Font, "Small Fonts")
         TreeView1.Font = VB6.FontChangeSize(TreeView1.Font, 7)
     End Sub
-    Public Sub mnuSmallFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuSmallFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSmallFnts.Click
+
         stra = app_path
         On Error Resume Next
         openstring = "data Source=" & app_path & "sosdft.mdb"
@@ -411,5 +412,63 @@ err_hand:
             TreeView1.SelectedNode = nodex1
         End If
         Exit Sub
+    End Sub
+
+    ''' <summary>
+    ''' Double-clicking a part adds it to the assembly being made, as TV2Assembly2 adds parts for
+    ''' AsemblyEditForm: a new AssemblyDetail line of AssemblyId numbered after the grid's last line,
+    ''' with the part's values (its cost marked up by its markup; a missing value counts 0), and a
+    ''' grid row for it. Any other node only drops the choice.
+    ''' </summary>
+    Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.DoubleClick
+        Dim grid_rows As Short
+        If nodex Is Nothing Then Exit Sub
+        If VB.Left(nodex.Tag, 4) <> "part" Then
+            nodex = Nothing
+            Exit Sub
+        End If
+        get_node_key(nodex.Tag)
+        open_rsest()
+        Do Until rsest.EOF
+            If Not IsDBNull(rsest.Fields(3).Value) Then
+                get_string()
+                If str1 = node_key Then Exit Do
+            End If
+            rsest.MoveNext()
+        Loop
+        If Not rsest.EOF Then
+            ReDim datasrcstr(rsest.Fields.Count)
+            For a = 0 To rsest.Fields.Count - 1
+                If IsDBNull(rsest.Fields(a).Value) Then
+                    datasrcstr(a) = "0"
+                Else
+                    datasrcstr(a) = rsest.Fields(a).Value
+                End If
+            Next
+            grid_rows = AssemblyForm.MSHFlexGrid2.Rows
+            AssemblyForm.open_AssemblyDetail()
+            edrs.AddNew()
+            edrs.Fields(0).Value = grid_rows - 1
+            edrs.Fields(1).Value = datasrcstr(1)
+            edrs.Fields(2).Value = datasrcstr(2)
+            edrs.Fields(4).Value = datasrcstr(3)
+            edrs.Fields(5).Value = datasrcstr(4)
+            edrs.Fields(6).Value = datasrcstr(5) + (datasrcstr(5) * (datasrcstr(12) / 100))
+            edrs.Fields(7).Value = datasrcstr(6)
+            edrs.Fields(8).Value = datasrcstr(7)
+            edrs.Fields(12).Value = datasrcstr(8)
+            edrs.Fields(13).Value = datasrcstr(9)
+            edrs.Fields(14).Value = datasrcstr(10)
+            edrs.Fields(16).Value = datasrcstr(12)
+            edrs.Fields(17).Value = AssemblyId
+            edrs.Update()
+            AssemblyForm.MSHFlexGrid2.AddItem(grid_rows - 1)
+            For a = 2 To 6
+                AssemblyForm.MSHFlexGrid2.set_TextMatrix(grid_rows, a, edrs.Fields(a + 2).Value)
+            Next
+            close_AssemblyDetail()
+        End If
+        close_rsest()
+        nodex = Nothing
     End Sub
 End Class

@@ -181,7 +181,7 @@ Partial Friend Class TV2EstAssembly
     ''' Shows the details of the selected node. The branch is chosen by the prefix of the node Tag:
     ''' category, group, subcategory or part.
     ''' </summary>
-    Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         If e.Node Is Nothing Then Exit Sub
 
         sourcenode1 = e.Node() 'is this necessary

@@ -4,7 +4,7 @@ Imports VB = Microsoft.VisualBasic
 Partial Friend Class TV2EstAssembly
 	Inherits System.Windows.Forms.Form
 	
-	Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+	Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeCollapse
 		'UPGRADE_WARNING: TreeViewCancelEventArgs property e.Node study has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A46AFF9B-EA9A-4DCB-B599-726D3034F072"'
         If Microsoft.VisualBasic.Left(e.Node.Tag, 3) = "mdb" Then
             ' Roots tagged "mdb" always stay expanded.
@@ -13,7 +13,7 @@ Partial Friend Class TV2EstAssembly
 	End Sub
 	
 	
-	Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+	Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
 
         On Error GoTo NBSS
         'UPGRADE_WARNING: TreeViewCancelEventArgs property e.Node study has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A46AFF9B-EA9A-4DCB-B599-726D3034F072"'
@@ -363,7 +363,7 @@ NBSS:
 	''' <summary>
 	''' Labels are never editable, because every edit is cancelled.
 	''' </summary>
-	Private Sub TreeView1_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs)
+	Private Sub TreeView1_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView1.BeforeLabelEdit
 		'UPGRADE_WARNING: NodeLabelEditEventArgs property e.CancelEdit has a new behavior. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A46AFF9B-EA9A-4DCB-B599-726D3034F072"'
 		e.CancelEdit = True
 	End Sub

@@ -10,7 +10,7 @@ Partial Friend Class TV2EstAssembly
 	''' Copies the first catalog row whose composite key equals node_key into EstAssemblyDetail,
 	''' then shows its fields. Only tags starting with "part" do a lookup.
 	''' </summary>
-	Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.DoubleClick
 		
 		
 		If nodex Is Nothing Then
@@ -213,7 +213,7 @@ err:
 	''' Entering the tree locks the detail fields shown for a copied part. Description and the other
 	''' boxes stay editable.
 	''' </summary>
-	Private Sub TreeView1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TreeView1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.Enter
 		txtUnit(1).ReadOnly = True
 		txtMatcost(1).ReadOnly = True
 		txtLabrate(1).ReadOnly = True
@@ -223,7 +223,7 @@ err:
 		txtCatalogno(1).ReadOnly = True
 	End Sub
 	
-	Private Sub TreeView1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub TreeView1_MouseDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseDown
 		' Dividing by &H100000 maps MouseButtons to the old button codes: Left gives 1, Right
 		' gives 2.
 		Dim Button As Short = eventArgs.Button \ &H100000
@@ -233,7 +233,7 @@ err:
 		Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
 	End Sub
 	
-	Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
 		Dim Button As Short = eventArgs.Button \ &H100000
 		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)

@@ -10,7 +10,7 @@ Partial Friend Class TV2EstAssembly
     ''' matched against a key built from that row's fields. The first matching row fills the detail
     ''' boxes.
     ''' </summary>
-    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         Dim Node As System.Windows.Forms.TreeNode
         With eventArgs
             Node = .Node

@@ -130,7 +130,7 @@ Partial Friend Class TV2EstAssembly
 	Private Sub CmdExit_Click()
 		Me.Close()
 	End Sub
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         ' The form is hidden rather than closed, so FormClosed does not run and rsest stays open.
         Me.Visible = False
         ' Reselects the grid row that was current before this window opened and scrolls it to the
@@ -142,11 +142,11 @@ Partial Friend Class TV2EstAssembly
         EstAssemblyDetail.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
         EstAssemblyDetail.BringToFront()
     End Sub
-    Private Sub TV2EstAssembly_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub TV2EstAssembly_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         close_rsest()
     End Sub
 
-    Private Sub TV2EstAssembly_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TV2EstAssembly_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Me.Cursor = Cursors.WaitCursor
 
         Me.TreeView1.HotTracking = True
@@ -243,7 +243,7 @@ L1:
         Call Command1_Click(Command1, New System.EventArgs())
     End Sub
 
-    Public Sub mnuEstAsm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuEstAsm_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuEstAsm.Click
         Call Command1_Click(Command1, New System.EventArgs())
     End Sub
     Public Sub mnuLargeFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuLargeFnts.Click
@@ -278,7 +278,7 @@ L1:
     ''' <summary>
     ''' Same as mnuLargeFnts_Click but stores size 7.
     ''' </summary>
-    Public Sub mnuMediumFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuMediumFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMediumFnts.Click
         stra = app_path
 
         On Error Resume Next
@@ -308,7 +308,7 @@ L1:
     ''' <summary>
     ''' Same as mnuLargeFnts_Click but stores size 6.
     ''' </summary>
-    Public Sub mnuSmallFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuSmallFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSmallFnts.Click
         stra = app_path
 
         On Error Resume Next

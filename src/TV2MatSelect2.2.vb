@@ -20,7 +20,7 @@ Partial Friend Class TV2MatSelect2
     ''' <summary>
     ''' Nodes whose Tag starts with "mdb" are database-level nodes, so they can never be collapsed.
     ''' </summary>
-    Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeCollapse
         If Strings.Left(e.Node.Tag, 3) = "mdb" Then
             e.Cancel = True
         End If
@@ -31,7 +31,7 @@ Partial Friend Class TV2MatSelect2
     ''' Tag prefix: "category", "group", "subcategory" or "part". Any other prefix, including "mdb",
     ''' only stores the node references and exits.
     ''' </summary>
-    Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub TreeView1_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
         Dim nodea As TreeNode
         If e.Node Is Nothing Then
             Return

@@ -7,7 +7,7 @@ Partial Friend Class TV2MatSelect2
 #Region "treeview items"
 	'this module contains code to add rows to the treeview control
 
-	Private Sub TreeView1_BeforeExpand(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+	Private Sub TreeView1_BeforeExpand(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
 		' Error 91 (object not set), such as collapsing when no category was open before, jumps to
 		' category_retry so this node becomes the previous category.
 		On Error GoTo errorhandler

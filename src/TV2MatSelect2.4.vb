@@ -273,7 +273,7 @@ check_subcat_error:
 		' The static cursor lets check_subcategory test BOF and call MoveFirst.
 		rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [subSectionNumber] = " & intx & " Order By   Tag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 	End Sub
-	Private Sub TreeView1_BeforeLabelEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.NodeLabelEditEventArgs)
+	Private Sub TreeView1_BeforeLabelEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView1.BeforeLabelEdit
 		' Tree labels are display only, so every edit is cancelled.
 		eventArgs.CancelEdit = True
 	End Sub
@@ -281,7 +281,9 @@ check_subcat_error:
 	''' Double-clicking a part node writes one EstimateDetail row for it and appends that row to the
 	''' estimate grid.
 	''' </summary>
-	Private Sub TreeView1_DoubleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TreeView1_DoubleClick(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.DoubleClick
+		' The part to add is the selected node (no node click sets nodex in this picker).
+		nodex = TreeView1.SelectedNode
 		If nodex Is Nothing = True Then Exit Sub
 		str3 = nodex.Tag
 		get_node_key(str3)
@@ -444,7 +446,7 @@ next6:
 		TextBox1.Text = datasrcstr(17)
 		If TextBox1.Text = "0" Then TextBox1.Text = ""
 	End Sub
-	Private Sub TreeView1_Enter(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TreeView1_Enter(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.Enter
 		txtUnit(1).ReadOnly = True
 		txtMatcost(1).ReadOnly = True
 		txtLabrate(1).ReadOnly = True
@@ -453,6 +455,6 @@ next6:
 		txtMfr(1).ReadOnly = True
 		txtCatalogno(1).ReadOnly = True
 	End Sub
-	Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
 	End Sub
 End Class

@@ -444,4 +444,19 @@ dontrun:
         Loop
         nodedb1.Expand()
     End Sub 'load_categorys
+    Private Sub TV2MatSelect2_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        load_categorys()
+    End Sub
+    ''' <summary>
+    ''' Hides the picker and returns to the estimate grid with its selected row current and on top.
+    ''' </summary>
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click, ToolStripMenuItem1.Click, mnuEstReturn.Click
+        Me.Visible = False
+        currow = EstimateViewEditForm2.MSHFlexGrid2.RowSel
+        EstimateViewEditForm2.MSHFlexGrid2.Row = currow
+        EstimateViewEditForm2.MSHFlexGrid2.TopRow = currow
+        EstimateViewEditForm2.MSHFlexGrid2.Focus()
+        EstimateViewEditForm2.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+        EstimateViewEditForm2.BringToFront()
+    End Sub
 End Class

@@ -8,7 +8,7 @@ Partial Friend Class TV2MaterialsSelection
     ''' Database root nodes, whose tags begin with "mdb", cannot be collapsed, so the top level of
     ''' the tree stays open.
     ''' </summary>
-    Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeCollapse
 
         Dim nodeh As System.Windows.Forms.TreeNode
 
@@ -24,7 +24,7 @@ Partial Friend Class TV2MaterialsSelection
     ''' "subcategory~A_B_3_Pipe". The wait cursor set below is reset to the default on every exit
     ''' path.
     ''' </summary>
-    Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+    Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
 
         On Error GoTo VBErrorHandler
 

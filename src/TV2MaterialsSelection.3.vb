@@ -133,11 +133,11 @@ error_check_subcat:
 		
 	End Sub
 	
-	Private Sub TreeView1_BeforeLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs)
+	Private Sub TreeView1_BeforeLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView1.BeforeLabelEdit
 		' Node labels can never be edited.
 		e.CancelEdit = True
 	End Sub
-	Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.DoubleClick
 		If nodex Is Nothing Then
 			Exit Sub
 		End If
@@ -245,7 +245,7 @@ error_check_subcat:
 						' Clearing nodex makes a second double-click exit early until a node is
 						' selected again.
 						nodex = Nothing
-						Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+						Shape1.BackColor = System.Drawing.SystemColors.Control
 						Shape1.Refresh()
 						txtMfr(1).Text = datasrcstr(1)
 						txtCatalogno(1).Text = datasrcstr(2)
@@ -274,7 +274,7 @@ error_check_subcat:
 			' This point is reached only when no row matched. datasrcstr was emptied by the ReDim,
 			' so these fields are left blank.
 			nodex = Nothing
-			Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+			Shape1.BackColor = System.Drawing.SystemColors.Control
 			Text1.Text = datasrcstr(8)
 			Me.SectionName.Text = datasrcstr(9)
 			Text2.Text = datasrcstr(14)
@@ -287,7 +287,7 @@ error_check_subcat:
 			End If
 		End If
 	End Sub
-	Private Sub TreeView1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TreeView1_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.Enter
 		
 		' Detail fields become read-only whenever the tree takes focus.
 		txtUnit(1).ReadOnly = True
@@ -299,6 +299,6 @@ error_check_subcat:
 		txtCatalogno(1).ReadOnly = True
 		
 	End Sub
-	Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs)
+	Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
 	End Sub
 End Class

@@ -9,7 +9,7 @@ Partial Friend Class TV2MaterialsSelection
 
     Dim sourcenode As TreeNode
 	
-	Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+	Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
 		Dim Node As System.Windows.Forms.TreeNode = eventArgs.Node
         On Error GoTo hell
 
@@ -207,7 +207,7 @@ hell:
         Exit Sub
     End Sub
 	
-	Private Sub mnusmallfnts_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub mnusmallfnts_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnusmallfnts.Click
 		
 	End Sub
 
@@ -462,11 +462,19 @@ dontrun:
 
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    ''' <summary>
+    ''' Shows the tree of the current data source (an old 16-column one is brought up to date first).
+    ''' </summary>
+    Private Sub TV2MaterialsSelection_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        datasource_update()
+        load_categorys()
+    End Sub
+
+    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem1.Click
         ' The menu item does the same as clicking Command1.
         Command1_Click(Command1, New System.EventArgs())
     End Sub
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         Me.Visible = False
         currow = EstmateTakeOffForm.MSHFlexGrid2.RowSel
         EstmateTakeOffForm.MSHFlexGrid2.Row = currow

@@ -11,7 +11,7 @@ Partial Friend Class TV2Sections
     ''' Handles a click on any tree node. Category clicks collapse the previously opened category,
     ''' and every click fills the detail boxes from the first record whose key matches the node.
     ''' </summary>
-    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs)
+    Private Sub TreeView1_NodeClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         Dim Node As System.Windows.Forms.TreeNode = eventArgs.Node
         sourcenode = TreeView1.GetNodeAt(X, Y)
 
@@ -482,11 +482,11 @@ Partial Friend Class TV2Sections
     ''' <summary>
     ''' This menu item runs the same action as Command1.
     ''' </summary>
-    Private Sub ReturnToSectionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ReturnToSectionToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ReturnToSectionToolStripMenuItem.Click
 
         Command1_Click(Command1, New System.EventArgs)
     End Sub
-    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click, mnuEstReturn.Click
         Me.Visible = False
         currow = EstSecForm.MSHFlexGrid2.RowSel
         EstSecForm.MSHFlexGrid2.Row = currow
@@ -514,4 +514,63 @@ Partial Friend Class TV2Sections
 
     End Sub
 
+    ''' <summary>
+    ''' Shows the tree of the price list in use (the section's, set by EstSecForm), an old
+    ''' 16-column one brought up to date first.
+    ''' </summary>
+    Private Sub TV2Sections_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        datasource_update()
+        load_categorys()
+    End Sub
+
+    ''' <summary>
+    ''' Double-clicking a part adds it to the section, as TV2EstAssembly does for an assembly in the
+    ''' estimate: a SectionDetail line of SecDetailId (price with the item's markup, no quantity yet)
+    ''' and its row at the end of the section window's grid.
+    ''' </summary>
+    Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.DoubleClick
+        If nodex Is Nothing Then Exit Sub
+        get_node_key(nodex.Tag)
+        If Strings.Left(nodex.Tag, 4) <> "part" Then Exit Sub
+        open_rsest()
+        Do Until rsest.EOF
+            If Not IsDBNull(rsest.Fields(3).Value) Then
+                get_string()
+                If str1 = node_key Then Exit Do
+            End If
+            rsest.MoveNext()
+        Loop
+        If rsest.EOF Then
+            close_rsest()
+            Exit Sub
+        End If
+        ReDim datasrcstr(rsest.Fields.Count)
+        For a = 0 To rsest.Fields.Count - 1
+            If IsDBNull(rsest.Fields(a).Value) Then datasrcstr(a) = 0 Else datasrcstr(a) = rsest.Fields(a).Value
+        Next
+        close_rsest()
+        crow = EstSecForm.MSHFlexGrid2.Rows
+        EstSecForm.open_lines("SectionDetail", SecDetailId)
+        edrs.AddNew()
+        edrs.Fields(0).Value = crow - 1
+        edrs.Fields(1).Value = datasrcstr(1)
+        edrs.Fields(2).Value = datasrcstr(2)
+        edrs.Fields(4).Value = datasrcstr(3)
+        edrs.Fields(5).Value = datasrcstr(4)
+        edrs.Fields(6).Value = datasrcstr(5) + datasrcstr(5) * (datasrcstr(12) / 100)
+        edrs.Fields(7).Value = datasrcstr(6)
+        edrs.Fields(8).Value = datasrcstr(7)
+        edrs.Fields(12).Value = datasrcstr(8)
+        edrs.Fields(13).Value = datasrcstr(9)
+        edrs.Fields(14).Value = datasrcstr(10)
+        edrs.Fields(16).Value = datasrcstr(12)
+        edrs.Fields(17).Value = SecDetailId
+        edrs.Update()
+        EstSecForm.MSHFlexGrid2.AddItem(CStr(crow - 1))
+        For a = 2 To 6
+            EstSecForm.MSHFlexGrid2.set_TextMatrix(crow, a, edrs.Fields(a + 2).Value)
+        Next
+        close_EstimateDetail()
+        nodex = Nothing
+    End Sub
 End Class

@@ -157,7 +157,7 @@ Partial Friend Class TV2Sections
     ''' Dispatches on the Tag prefix of the selected node: category, group, subcategory or part.
     ''' None of these prefixes is the start of another.
     ''' </summary>
-    Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs)
+    Private Sub TreeView1_AfterSelect(ByVal sender As System.Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView1.AfterSelect
 
         Dim Y As TreeNode
 

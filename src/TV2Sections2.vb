@@ -4,14 +4,14 @@ Partial Friend Class TV2Sections
 	Inherits System.Windows.Forms.Form
 
 	'==============================================================================================
-	Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+	Private Sub TreeView1_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeCollapse
 		' Nodes whose tag starts with "mdb" can never be collapsed.
 		If Strings.Left(CStr(e.Node.Tag), 3) = "mdb" Then
 			e.Cancel = True
 		End If
 	End Sub
 	'==============================================================================================
-	Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs)
+	Private Sub TreeView1_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView1.BeforeExpand
 		Dim myNode As System.Windows.Forms.TreeNode
 		'*****************************************************************************************
 		On Error GoTo Null_1

@@ -73,7 +73,7 @@ Partial Friend Class ZalveNex
     End Sub
 
 
-    Public Sub ExistingEstimateControl_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExistingEstimateControl.Click
+    Public Sub ExistingEstimateControl_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ExistingEstimateControl.Click, ToolStripMenuItem39.Click
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         returnflag = 0 : est_asm_is_loaded = False
         If EstimateViewEditForm2.Visible = True Then

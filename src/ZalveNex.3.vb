@@ -425,7 +425,7 @@ Partial Friend Class ZalveNex
 		Me.Cursor = System.Windows.Forms.Cursors.Default
 	End Sub
 	
-	Public Sub menJobSummary_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menJobSummary.Click
+	Public Sub menJobSummary_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles menJobSummary.Click, ToolStripMenuItem43.Click
 		
 		Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
 		JobStatusSummary.ShowDialog() 'dbRst0 form
@@ -518,7 +518,7 @@ Partial Friend Class ZalveNex
 	End Sub
 	
 	
-	Public Sub mnuConvertmu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Public Sub mnuConvertmu_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuConvertmu.Click, ToolStripMenuItem48.Click
 		
 		'-exists for one time use of converting existing labor records
 		'-inputs negative adder and percent
@@ -606,7 +606,7 @@ Partial Friend Class ZalveNex
 		
 	End Sub
 	
-	Public Sub mnuGenRegNmbr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Public Sub mnuGenRegNmbr_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuGenRegNmbr.Click
 		
 		Frame6.Visible = True
 		' pass_word is cleared before entry starts in Text1.

@@ -73,13 +73,13 @@ dun:
     End Sub
 
 
-    Private Sub mnuNewAssembly_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNewAssembly.Click
+    Private Sub mnuNewAssembly_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNewAssembly.Click, ToolStripMenuItem41.Click
         Cursor = Cursors.WaitCursor
         AssemblyForm.Show()
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub mnuEditAssembly_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditAssembly.Click
+    Private Sub mnuEditAssembly_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuEditAssembly.Click, ToolStripMenuItem42.Click
         Cursor = Cursors.WaitCursor
         AsemblyEditForm.Show()
         Cursor = Cursors.Default
@@ -122,7 +122,7 @@ dun:
     ''' TV3 is shown only if the cancelled flag is False after the name dialog closes. BringToFront
     ''' runs either way.
     ''' </summary>
-    Private Sub mnuDSNew_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDSNew.Click
+    Private Sub mnuDSNew_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDSNew.Click, ToolStripMenuItem45.Click
         Cursor = Cursors.WaitCursor
         DataSourceName.ShowDialog()
         If cancelled = False Then
@@ -132,19 +132,19 @@ dun:
         TV3.BringToFront()
     End Sub
 
-    Private Sub mnuDSExisting_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDSExisting.Click
+    Private Sub mnuDSExisting_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuDSExisting.Click, ToolStripMenuItem46.Click
         Cursor = Cursors.WaitCursor
         TV3.Show()
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub mnuConvertData_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConvertData.Click
+    Private Sub mnuConvertData_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuConvertData.Click, ToolStripMenuItem47.Click
         Cursor = Cursors.WaitCursor
         ConvertTables.ShowDialog()
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub mnuUpdateDataSource_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdateDataSource.Click
+    Private Sub mnuUpdateDataSource_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUpdateDataSource.Click, ToolStripMenuItem49.Click
         Cursor = Cursors.WaitCursor
         UpdateDataSourceForm.Show()
         Cursor = Cursors.Default
@@ -227,7 +227,7 @@ dun:
             MsgBox("Assembly Info Has Been Created" & vbCr & vbCr & strb, , "ZalveNex")
 
         End If
-        dbestconn.Close()
+        If dbestconn.State = ADODB.ObjectStateEnum.adStateOpen Then dbestconn.Close()
         Cursor = Cursors.Default
         Exit Sub
 ' Any error in the export ends here. The connection is closed and Err.Description is shown.
@@ -517,5 +517,100 @@ dun:
         Cursor = Cursors.Default
     End Sub
 
+    Private Sub mnuUSA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuUSA.Click
+        Cursor = Cursors.WaitCursor
+        CountryCode = "USA"
+        mnuUSA.Checked = True
+        mnuAU.Checked = False
+        ZAToolStripMenuItem.Checked = False
+        UKToolStripMenuItem.Checked = False
+        CAToolStripMenuItem.Checked = False
+        IEToolStripMenuItem.Checked = False
+        save_companyinfo(10, CountryCode)
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub mnuTaxMat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTaxMat.Click
+        Cursor = Cursors.WaitCursor
+        TaxCode = "TM"
+        mnuTaxMat.Checked = True
+        mnuTaxMatLab.Checked = False
+        save_companyinfo(8, TaxCode)
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub mnuTaxMatLab_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuTaxMatLab.Click
+        Cursor = Cursors.WaitCursor
+        TaxCode = "TML"
+        mnuTaxMat.Checked = False
+        mnuTaxMatLab.Checked = True
+        save_companyinfo(8, TaxCode)
+        Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' Stores a set-up code in the first CompanyInfo row of the estimate DB, as the country items
+    ''' do: field 10 the country code, field 8 the tax code ("TM" materials, "TML" materials and
+    ''' labor). With no row yet the user is told to set up the company first.
+    ''' </summary>
+    Private Sub save_companyinfo(ByVal fieldno As Short, ByVal value As String)
+        openstring = dftopenstring
+        provstring = "provider=microsoft.jet.oledb.4.0;"
+        If dftdbconn.State = ADODB.ObjectStateEnum.adStateOpen Then dftdbconn.Close()
+        dftdbconn.Open(provstring & openstring)
+        If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
+        eirs.Open("select * from [CompanyInfo]", dftdbconn)
+        If eirs.BOF = False Then
+            eirs.MoveFirst()
+            eirs.Fields(fieldno).Value = value
+            eirs.Update()
+        Else
+            MsgBox("SetUp Company Info First", , "ZalveNex")
+        End If
+        eirs.Close()
+        dftdbconn.Close()
+    End Sub
+
+    Private Sub mnuPlainPaper_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPlainPaper.Click
+        save_paper("1")
+    End Sub
+
+    Private Sub mnuLetterhead_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuLetterhead.Click
+        save_paper("0")
+    End Sub
+
+    ''' <summary>
+    ''' Print Options: field 5 of [sossid] in sosdft.mdb is "1" for plain paper, anything else for
+    ''' letterhead, as Load reads it; lh (letterhead) and the checks follow the choice.
+    ''' </summary>
+    Private Sub save_paper(ByVal paper As String)
+        Cursor = Cursors.WaitCursor
+        lh = (paper <> "1")
+        mnuPlainPaper.Checked = Not lh
+        mnuLetterhead.Checked = lh
+        openstring = "data SOURCE=" & app_path & "sosdft.mdb"
+        provstring = "provider=microsoft.jet.oledb.4.0;"
+        If dftdbconn.State = ADODB.ObjectStateEnum.adStateOpen Then dftdbconn.Close()
+        dftdbconn.Open(provstring & openstring)
+        If dftrs.State = ADODB.ObjectStateEnum.adStateOpen Then dftrs.Close()
+        dftrs.Open("select * from [sossid]", dftdbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+        dftrs.Fields(5).Value = paper
+        dftrs.Update()
+        dftrs.Close()
+        dftdbconn.Close()
+        Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' The Help items whose topic is not set by a handler of its own (see ZalveNex.3.vb).
+    ''' </summary>
+    Private Sub HelpTopic_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNewEst.Click, mnuSecHelp.Click, mnuUpDateHelp.Click, mnuQuickStart.Click, mnuWarranty.Click
+        If sender Is mnuNewEst Then stra = "NewEstHelp.rtf"
+        If sender Is mnuSecHelp Then stra = "Sections.rtf"
+        If sender Is mnuUpDateHelp Then stra = "Update Pricing.rtf"
+        If sender Is mnuQuickStart Then stra = "QuickStart.rtf"
+        If sender Is mnuWarranty Then stra = "Warranty.rtf"
+        HelpForm.Show()
+    End Sub
 
 End Class

@@ -72,7 +72,7 @@ Namespace Global.Microsoft.Reporting.WinForms
                 grid.DefaultCellStyle.SelectionBackColor = SystemColors.Window
                 grid.DefaultCellStyle.SelectionForeColor = SystemColors.WindowText
                 grid.Dock = DockStyle.Top
-                grid.Height = grid.ColumnHeadersHeight + Math.Max(1, RowCount(rds.Value)) * grid.RowTemplate.Height + 8
+                grid.Height = grid.ColumnHeadersHeight + Math.Max(1, RowCount(rds.Value)) * grid.RowTemplate.Height + 8 + SystemInformation.HorizontalScrollBarHeight
                 grid.DataSource = rds.Value
                 body.Controls.Add(grid)
                 body.Controls.Add(NewLabel(rds.Name, False))

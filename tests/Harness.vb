@@ -89,7 +89,8 @@ Public Module Harness
 
     ''' <summary>
     ''' Presses, in order, the buttons whose text starts with each answer, in the modal boxes that
-    ''' the program shows next (MsgBox, dialogs). Call it on the UI thread before the action.
+    ''' the program shows next (MsgBox, dialogs). An answer "file:PATH" types PATH as the file name
+    ''' of the next file dialog and presses Open or Save. Call it on the UI thread before the action.
     ''' </summary>
     Public Sub Answer(ByVal ParamArray answers() As String)
         Dim queue As New Queue(Of String)(answers)
@@ -98,6 +99,14 @@ Public Module Harness
                                If queue.Count = 0 Then t.Stop() : Return
                                For Each f As Form In Application.OpenForms
                                    If f.Modal Then
+                                       If queue.Peek().StartsWith("file:") Then
+                                           Dim label = AllControls(f).OfType(Of Label)().FirstOrDefault(Function(l) l.Text = "File name:")
+                                           If label Is Nothing Then Continue For
+                                           Dim box = AllControls(f).OfType(Of ComboBox)().OrderBy(Function(c) Math.Abs(c.Top - label.Top)).First()
+                                           box.Text = queue.Dequeue().Substring(5)
+                                           AllControls(f).OfType(Of Button)().First(Function(b) b.Text = "Open" OrElse b.Text = "Save").PerformClick()
+                                           Return
+                                       End If
                                        For Each b In AllControls(f).OfType(Of Button)()
                                            If b.Text.Replace("&", "").StartsWith(queue.Peek(), StringComparison.OrdinalIgnoreCase) Then
                                                queue.Dequeue()

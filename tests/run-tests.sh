@@ -15,7 +15,7 @@ cat "$out/bin/xunit.log"
 line=$(grep -E "Total: [0-9]+" "$out/bin/xunit.log" | tail -1)
 [ -n "$line" ] || { echo "0 passed, 1 failed"; exit 1; }
 total=$(echo "$line" | sed -E 's/.*Total: ([0-9]+).*/\1/')
-failed=$(echo "$line" | sed -E 's/.*Failed: ([0-9]+).*/\1/')
-errors=$(echo "$line" | sed -E 's/.*Errors: ([0-9]+).*/\1/')
+failed=$(echo "$line" | sed -nE 's/.*Failed: ([0-9]+).*/\1/p'); failed=${failed:-0}
+errors=$(echo "$line" | sed -nE 's/.*Errors: ([0-9]+).*/\1/p'); errors=${errors:-0}
 echo "$((total - failed - errors)) passed, $((failed + errors)) failed"
 exit $rc
