@@ -187,7 +187,6 @@ Friend Class EstAssemblyDetail
         TV2EstAssembly.Close()
         findrecordEA()
         EstSecForm.carry_totals(airs, "EstAssemblyDetail", EAId, est_asm_hrlyrate, est_asm_labor_rate)
-        airs.Close()
         aidbconn.Close()
         est_asm_is_loaded = False
         Me.Close()

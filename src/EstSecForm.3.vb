@@ -52,6 +52,7 @@ Partial Friend Class EstSecForm
     Private Sub MaterialsSelectionButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MaterialsSelectionButton.Click, MaterialSelecionToolStripMenuItem.Click, MatSelmnu.Click, ToolStripMenuItem2.Click
         datapath = sec_datapath
         datasrc = sec_datasrc
+        ms_open = True
         TV2Sections.Show()
         TV2Sections.BringToFront()
     End Sub
@@ -67,7 +68,6 @@ Partial Friend Class EstSecForm
         datasrc = est_datasrc
         findrecordSI()
         carry_totals(eirs, "SectionDetail", SecDetailId, sec_hrlyrate, sec_labor_rate)
-        eirs.Close()
         close_ei()
         Me.Close()
     End Sub
@@ -444,18 +444,19 @@ Partial Friend Class EstSecForm
 
     ''' <summary>
     ''' Return To Estimate of a section or assembly: its lines' totals (fields 9 to 11; in time mode
-    ''' the labor units priced at rate) go to fields 2 to 5 of its info row, open in info, and its
-    ''' line in the estimate (the EstimateDetail line named like the info row, made as line
-    ''' SourceRowVariable if there is none) becomes those totals: price the materials, labor in the
-    ''' estimate's terms (money in hourly mode, units at labor_rate in time mode), tax % the tax
-    ''' over the materials, quantity 1 unless it was given. The line is shown in the estimate window
-    ''' it came from: returnflag 2 is the take-off window (as its Insert Assembly sets it), any
-    ''' other value the view/edit window.
+    ''' the labor units priced at rate) go to fields 2 to 5 of its info row, open in info (closed
+    ''' here), and its line in the estimate (the EstimateDetail line named like the info row, made
+    ''' as line SourceRowVariable if there is none) becomes those totals: price the materials, labor
+    ''' in the estimate's terms (money in hourly mode, units at labor_rate in time mode), tax % the
+    ''' tax over the materials, quantity 1 unless it was given. The line is shown in the estimate
+    ''' window it came from: returnflag 2 is the take-off window (as its Insert Assembly sets it),
+    ''' any other value the view/edit window.
     ''' </summary>
     Friend Shared Sub carry_totals(ByVal info As ADODB.Recordset, ByVal table As String, ByVal id As Integer, ByVal hrly As Boolean, ByVal rate As String)
         Dim totmat, totlab, tottax As Double
         Dim grid As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid
         Dim c As Short
+        Dim name As String = info.Fields(0).Value
         open_lines(table, id)
         Do Until edrs.EOF
             If Not IsDBNull(edrs.Fields(9).Value) Then totmat = totmat + edrs.Fields(9).Value
@@ -469,11 +470,12 @@ Partial Friend Class EstSecForm
         info.Fields(4).Value = tottax
         info.Fields(5).Value = totlab
         info.Update()
-        open_key(edrs, eddbconn, "select * from [EstimateDetail] where [job id] = ? and Description = ?", jobidnumber, CStr(info.Fields(0).Value))
+        info.Close()
+        open_key(edrs, eddbconn, "select * from [EstimateDetail] where [job id] = ? and Description = ?", jobidnumber, name)
         If edrs.BOF Then
             edrs.AddNew()
             edrs.Fields(0).Value = SourceRowVariable
-            edrs.Fields(4).Value = info.Fields(0).Value
+            edrs.Fields(4).Value = name
             edrs.Fields(17).Value = jobidnumber
         End If
         If IsDBNull(edrs.Fields(3).Value) Then edrs.Fields(3).Value = 1
@@ -530,9 +532,7 @@ Partial Friend Class EstSecForm
         edrs.Fields(17).Value = jobidnumber
         edrs.Update()
         close_EstimateDetail()
-        Console.WriteLine("DBG rows=" & grid.Rows & " cols=" & grid.Cols & " " & grid.FindForm().Name & " " & grid.FormatString)
         grid.AddItem(CStr(grid.Rows - 1))
-        Console.WriteLine("DBG rows=" & grid.Rows & " cols=" & grid.Cols & " " & grid.FindForm().Name & " " & grid.FormatString)
         grid.set_TextMatrix(grid.Rows - 1, 1, "1")
         grid.set_TextMatrix(grid.Rows - 1, 2, secname)
         For c = 4 To 9

@@ -924,6 +924,30 @@ leaveEstAsmInfofromEstimateDetail:
         MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
     End Sub
 
+    Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.Leave
+        menuedit.Enabled = False
+    End Sub
+
+    ''' <summary>
+    ''' Return/Enter in the customer box picks the customer whose name was typed.
+    ''' </summary>
+    Private Sub CustomerName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CustomerName.KeyPress
+        If eventArgs.KeyChar = Chr(13) Then CustomerName.SelectedIndex = CustomerName.FindStringExact(CustomerName.Text)
+    End Sub
+
+    ''' <summary>
+    ''' The small scroll bar over the job description switches between it and the additional job
+    ''' description, which share one place on the form.
+    ''' </summary>
+    Private Sub HScroll1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles HScroll1.ValueChanged
+        Frame7.Visible = Not Frame7.Visible
+        Frame1.Visible = Not Frame7.Visible
+    End Sub
+
+    Private Sub Label8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Label8.Click
+        JobStatusSummary.ShowDialog()
+    End Sub
+
     ''' <summary>
     ''' Pastes the line that Copy or Cut put on the clipboard (columns 1 to 9, tab-separated) over
     ''' the current line, in the grid and in its EstimateDetail record, then works it out again.

@@ -165,6 +165,9 @@ Err_Renamed:
     End Sub
 
     Sub mnut2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnut2.Click
+        ' Form2 is made afresh for the tax rate and again after it, so neither the labor rate
+        ' nor the tax titles carry over to the next use.
+        Form2.Dispose()
         Form2.Text = "Enter Tax Rate."
         Form2.Label2.Text = "Enter Tax Rate"
         ' No form_id of a labor rate, so OK leaves the labor rates alone.
@@ -172,6 +175,7 @@ Err_Renamed:
         Form2.ShowDialog()
         ' Reads the rate that Form2 left in the shared stra.
         tax_rate = stra
+        Form2.Dispose()
         mnut2.Checked = True
         mnut1.Checked = False
         If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then

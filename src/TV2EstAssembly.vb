@@ -150,6 +150,8 @@ Partial Friend Class TV2EstAssembly
         Me.Cursor = Cursors.WaitCursor
 
         Me.TreeView1.HotTracking = True
+        ' No category of this tree is open yet; prevnode1 may still hold one of a closed picker's tree.
+        prevnode1 = Nothing
         stra = app_path
 
         On Error Resume Next

@@ -445,6 +445,8 @@ dontrun:
         nodedb1.Expand()
     End Sub 'load_categorys
     Private Sub TV2MatSelect2_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        ' The category last opened belonged to an earlier picker's tree.
+        prevnode1 = Nothing
         load_categorys()
     End Sub
     ''' <summary>

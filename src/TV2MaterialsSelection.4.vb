@@ -466,6 +466,8 @@ dontrun:
     ''' Shows the tree of the current data source (an old 16-column one is brought up to date first).
     ''' </summary>
     Private Sub TV2MaterialsSelection_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        ' The category last opened belonged to an earlier picker's tree.
+        prevnode1 = Nothing
         datasource_update()
         load_categorys()
     End Sub

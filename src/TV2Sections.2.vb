@@ -516,9 +516,11 @@ Partial Friend Class TV2Sections
 
     ''' <summary>
     ''' Shows the tree of the price list in use (the section's, set by EstSecForm), an old
-    ''' 16-column one brought up to date first.
+    ''' 16-column one brought up to date first. No category of this tree is open yet (prevnode1 may
+    ''' still hold one of a closed picker's tree).
     ''' </summary>
     Private Sub TV2Sections_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        prevnode1 = Nothing
         datasource_update()
         load_categorys()
     End Sub

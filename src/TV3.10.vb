@@ -125,7 +125,7 @@ m3:
             rsest.MoveNext()
         Loop
 p6:
-        open_category(nd1a.Tag)
+        open_rsestSql()
         rsest.MoveFirst() 'find first node where group_order is not null
         nd1a = nd1a.Parent.FirstNode
         Do Until Not IsDBNull(rsest.Fields(16).Value)

@@ -322,7 +322,7 @@ found1:
         sourcenode1 = nd3
 
         If bool1 Then
-            TreeView3.Nodes.Remove(nd2)
+            nd2.Remove()
         End If
 
         sourcenode1 = nd3

@@ -26,10 +26,10 @@ Partial Public Class TV3
             ' Parent.
             Dim ndx As TreeNode = sourcenode1.Parent
             Dim stra1 As String = ndx.Tag
-            Me.TreeView3.Nodes.Remove(sourcenode1)
+            sourcenode1.Remove()
 
             If F2 = True Then
-                Me.TreeView3.Nodes.Remove(nd1)
+                nd1.Remove()
             End If
 
             ' The tag of the removed node can still be read. It and the old group tag supply the
@@ -89,6 +89,8 @@ Partial Public Class TV3
 
             If rsest.State = 1 Then rsest.Close()
             If dbestconn.State = 1 Then dbestconn.Close()
+            ' The moved items' tags still name the group, so the tree is built again from the rows.
+            The_Exit()
         End If
     End Sub
 
@@ -137,7 +139,7 @@ LineError:
 
     End Sub
 
-    Private Sub txtMarkUp_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMarkUp.TextChanged
+    Private Sub txtMarkUp_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMarkUp.TextChanged, txtMatCost.TextChanged
         ' Empty, "0" or "." in the markup box hides the result instead of converting it.
         If txtMarkUp.Text <> "" And txtMarkUp.Text <> "0" And txtMarkUp.Text <> "." Then
             If txtMatCost.Text <> "" And txtMatCost.Text <> "0" And txtMatCost.Text <> "." Then
@@ -172,10 +174,10 @@ LineError:
 
             Dim ndx As TreeNode = sourcenode1.Parent
             Dim stra1 As String = ndx.Tag
-            Me.TreeView3.Nodes.Remove(sourcenode1)
+            sourcenode1.Remove()
 
             If F2 = True Then
-                Me.TreeView3.Nodes.Remove(nd1)
+                nd1.Remove()
             End If
 
             disect_subcat_tag(sourcenode1.Tag)
@@ -227,6 +229,8 @@ LineError:
 
             If rsest.State = 1 Then rsest.Close()
             If dbestconn.State = 1 Then dbestconn.Close()
+            ' The moved items' tags still name the group, so the tree is built again from the rows.
+            The_Exit()
         End If
     End Sub
 

@@ -133,6 +133,7 @@ Partial Public Class TV3
     ''' item node (NewNode).
     ''' </summary>
     Private Sub add_row(ByVal par_node As TreeNode, ByVal kind As String)
+        par_node.Expand()
         branch_fields(par_node, kind)
         rsest.AddNew()
         If kind <> "space" Then rsest.Fields(3).Value = "item"
@@ -183,6 +184,7 @@ Partial Public Class TV3
         If nodex1 Is Nothing Then Exit Sub
         If Strings.Left(nodex1.Tag, 4) = "part" Or Strings.Left(nodex1.Tag, 5) = "space" Then nodex1 = nodex1.Parent
         If Strings.Left(nodex1.Tag, 8) <> "category" And Strings.Left(nodex1.Tag, 11) <> "subcategory" Then Exit Sub
+        nodex1.Expand()
         nd1a = nodex1.LastNode
         For Each nd6 As TreeNode In nodex1.Nodes
             If Strings.Left(nd6.Tag, 11) = "subcategory" Or Strings.Left(nd6.Tag, 5) = "group" Then nd1a = nd6.PrevNode : Exit For
@@ -265,19 +267,17 @@ Partial Public Class TV3
     End Sub
 
     ''' <summary>
-    ''' Ends a move whose rows and tags are already rewritten: closes the items table and selects
-    ''' the moved node.
+    ''' Ends a move whose rows are already rewritten: the tree is built again from the items table
+    ''' (the tags the move rewrote in place need not match the rows), with the moved node's section
+    ''' selected and open.
     ''' </summary>
     Private Sub The_Exit()
-        close_rsest()
-        nodeselected1 = sourcenode1
-        TreeView3.SelectedNode = sourcenode1
-        TreeView3.SelectedNode.EnsureVisible()
+        reload_tree(cat_of(sourcenode1).Index)
     End Sub
 
     ''' <summary>
     ''' Rebuilds the tree from the items table after a move, so the tree and the rows agree again,
-    ''' and selects and shows the section at cat_index.
+    ''' and selects the section at cat_index, opened out so the moved rows show.
     ''' </summary>
     Private Sub reload_tree(ByVal cat_index As Integer)
         close_rsest()
@@ -286,6 +286,7 @@ Partial Public Class TV3
         nodeselected1 = TreeView3.Nodes(0)
         If cat_index < nodeselected1.Nodes.Count Then nodeselected1 = nodeselected1.Nodes(cat_index)
         TreeView3.SelectedNode = nodeselected1
+        nodeselected1.ExpandAll()
         the_endd()
     End Sub
 
@@ -445,6 +446,118 @@ Partial Public Class TV3
             rsest.MoveNext()
         Loop
         reload_tree(0)
+    End Sub
+
+    ''' <summary>
+    ''' Edit > Add Group and the tree menu's Add Group.
+    ''' </summary>
+    Private Sub MenuItem1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MenuItem1.Click, AddGroupToolStripMenuItem.Click
+        add_group()
+    End Sub
+
+    ''' <summary>
+    ''' Builds the children of a section, group or subsection node that still holds only its
+    ''' "item" placeholder, from the section's rows in open_rsestSql's order: in a section its
+    ''' items and spaces, its subsections, then its groups; in a group its subsections; in a
+    ''' subsection its items and spaces.
+    ''' </summary>
+    Private Sub TreeView3_BeforeExpand(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView3.BeforeExpand
+        Dim kind, grp, subno, g, s As String
+        If Strings.Left(e.Node.Tag, 3) = "mdb" OrElse e.Node.FirstNode Is Nothing OrElse e.Node.FirstNode.Tag IsNot Nothing Then Exit Sub
+        nodex1 = e.Node
+        kind = Strings.Left(nodex1.Tag, InStr(nodex1.Tag, "~") - 1)
+        GroupNumber = ""
+        If kind = "group" Then disect_group_tag(CStr(nodex1.Tag))
+        If kind = "subcategory" AndAlso Strings.Left(nodex1.Parent.Tag, 5) = "group" Then disect_group_tag(CStr(nodex1.Parent.Tag))
+        If kind = "subcategory" Then disect_subcat_tag(CStr(nodex1.Tag))
+        grp = GroupNumber
+        subno = CStr(subsectionNumber)
+        nd1a = nodex1
+        open_rsestSql()
+        nodex1.Nodes.Clear()
+        Do Until rsest.EOF
+            g = CStr(IIf(IsDBNull(rsest.Fields(16).Value), "", rsest.Fields(16).Value))
+            s = CStr(IIf(IsDBNull(rsest.Fields(13).Value), "", rsest.Fields(13).Value))
+            If kind = "category" Or g = grp And (kind = "group" Or s = subno) Then
+                If kind = "category" And g <> "" Then
+                    add_branch("group~" & rsest.Fields(8).Value & "_" & rsest.Fields(9).Value & "_" & g & "_" & rsest.Fields(17).Value, CStr(rsest.Fields(17).Value))
+                ElseIf kind <> "subcategory" And s <> "" Then
+                    add_branch("subcategory~" & rsest.Fields(8).Value & "_" & rsest.Fields(9).Value & "_" & s & "_" & rsest.Fields(14).Value, CStr(rsest.Fields(14).Value))
+                Else
+                    get_string()
+                    nodea1 = nodex1.Nodes.Add(CStr(IIf(IsDBNull(rsest.Fields(3).Value), " ", rsest.Fields(3).Value)))
+                    nodea1.Tag = IIf(IsDBNull(rsest.Fields(3).Value), "space~", "part~") & str1
+                End If
+            End If
+            rsest.MoveNext()
+        Loop
+        close_rsest()
+    End Sub
+
+    ''' <summary>
+    ''' Adds under nodex1 a group or subsection node with its placeholder, once for the run of rows
+    ''' that carry the same tag.
+    ''' </summary>
+    Private Sub add_branch(ByVal node_tag As String, ByVal node_text As String)
+        If nodex1.LastNode IsNot Nothing AndAlso nodex1.LastNode.Tag = node_tag Then Exit Sub
+        nodea1 = nodex1.Nodes.Add(node_text)
+        nodea1.Tag = node_tag
+        nodea1.Nodes.Add("item")
+    End Sub
+
+    ''' <summary>
+    ''' The data source node stays open, as in the materials pickers.
+    ''' </summary>
+    Private Sub TreeView3_BeforeCollapse(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewCancelEventArgs) Handles TreeView3.BeforeCollapse
+        If Strings.Left(e.Node.Tag, 3) = "mdb" Then e.Cancel = True
+    End Sub
+
+    ''' <summary>
+    ''' Shows the selected node's row in the detail boxes. Group Revisions, off since the load,
+    ''' serves the data source, section, group and subsection nodes.
+    ''' </summary>
+    Private Sub TreeView3_AfterSelect(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeViewEventArgs) Handles TreeView3.AfterSelect
+        nodeselected1 = e.Node
+        mnuGroupRevisions.Enabled = Strings.Left(e.Node.Tag, 4) <> "part" And Strings.Left(e.Node.Tag, 5) <> "space"
+        the_endd()
+    End Sub
+
+    Private Sub TreeView3_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TreeView3.Click
+        nodeselected1 = TreeView3.SelectedNode
+    End Sub
+
+    ''' <summary>
+    ''' The data source node, the placeholders and the spaces keep their labels.
+    ''' </summary>
+    Private Sub TreeView3_BeforeLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView3.BeforeLabelEdit
+        If e.Node.Tag Is Nothing OrElse Strings.Left(e.Node.Tag, 3) = "mdb" OrElse Strings.Left(e.Node.Tag, 5) = "space" Then e.CancelEdit = True
+    End Sub
+
+    ''' <summary>
+    ''' A label typed in the tree renames the rows through tv_ale, which sets the node's text itself
+    ''' (cut to 35 characters). A subsection's items are loaded first, since tv_ale retags them.
+    ''' </summary>
+    Private Sub TreeView3_AfterLabelEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles TreeView3.AfterLabelEdit
+        e.CancelEdit = True
+        If e.Label Is Nothing OrElse e.Label = "" Then Exit Sub
+        nodeselected1 = e.Node
+        If Strings.Left(e.Node.Tag, 11) = "subcategory" Then e.Node.Expand()
+        tv_ale(e.Label)
+    End Sub
+
+    ''' <summary>
+    ''' A drag moves a node only when Ctrl is held as the button goes down: shiftstate takes the VB6
+    ''' Shift code (Ctrl is 2), which TreeView3_ItemDrag asks for.
+    ''' </summary>
+    Private Sub TreeView3_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView3.MouseDown
+        shiftstate = System.Windows.Forms.Control.ModifierKeys \ &H10000
+    End Sub
+
+    ''' <summary>
+    ''' A right click selects the node under the mouse, so the tree's menu acts on it.
+    ''' </summary>
+    Private Sub TreeView3_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TreeView3.MouseUp
+        If e.Button = MouseButtons.Right AndAlso TreeView3.GetNodeAt(e.X, e.Y) IsNot Nothing Then TreeView3.SelectedNode = TreeView3.GetNodeAt(e.X, e.Y)
     End Sub
 
 End Class

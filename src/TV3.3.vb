@@ -87,7 +87,8 @@ Partial Public Class TV3
 			SaveDataSource(strFullPathName, strFileName)
 		Else
 			cancelled = True
-			Me.Close()
+			' The load runs while the window is being made, so the close waits until it is made.
+			Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 		End If
 
 		'load first category node and open database
@@ -101,7 +102,7 @@ Partial Public Class TV3
 
 		If rsest.State = 0 Then 'confirms db open
 			cancelled = True
-			Me.Close()
+			Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 		End If
 		' An empty data source gets one seed item so the tree has a section to show. Field 3 is
 		' the description, field 8 goes in Text1 and field 9 is the section name.
@@ -131,15 +132,15 @@ L0:
 			Case 35601
 				Resume Next
 		End Select
-		Me.Close()
+		Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 	End Sub
-	Public Sub mnuAddItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddItem.Click
+	Public Sub mnuAddItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddItem.Click, AddItemToolStripMenuItem.Click
 		AddItemSub()
 	End Sub
-	Public Sub mnuAddSection_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSection.Click
+	Public Sub mnuAddSection_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSection.Click, AddCategoruToolStripMenuItem.Click
 		AddCat()
 	End Sub
-	Public Sub mnuaddspace_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSpace.Click
+	Public Sub mnuaddspace_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSpace.Click, AddSpaceToolStripMenuItem.Click
 		AddSpace()
 	End Sub
 	Private Sub delete_sub()
@@ -241,7 +242,7 @@ L0:
 			ndNext = nd1a
 			' Remove only after the walk above, because NextNode, PrevNode and Parent are read
 			' from nodes still in the tree.
-			TreeView3.Nodes.Remove(ndx)
+			ndx.Remove()
 
 		End If
 
@@ -384,10 +385,10 @@ L4:
 		MsgBox("The Following Error Occured While Processing Requested Operation " & vbCr _
 			  & Err.Description & "  " & Err.Number)
 	End Sub
-	Public Sub mnuAddSubSection_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSubSection.Click
+	Public Sub mnuAddSubSection_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSubSection.Click, AddSubSectionToolStripMenuItem.Click
 		AddSubSection()
 	End Sub
-	Public Sub mnuDeleteHighlight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDeleteHighlight.Click
+	Public Sub mnuDeleteHighlight_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuDeleteHighlight.Click, DeleteHighlightedItemToolStripMenuItem.Click
 		delete_sub()
 	End Sub
 	Public Sub mnuExit_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuExit.Click
@@ -486,14 +487,14 @@ L4:
 	''' <summary>
 	''' The popup forwards to the click handler so both open the same help.
 	''' </summary>
-	Public Sub mnuHelp_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Public Sub mnuHelp_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelp.Popup
 		mnuHelp_Click(eventSender, eventArgs)
 	End Sub
 	Public Sub mnuHelp_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelp.Click
 		stra = "Datasources.RTF"
 		HelpForm.Show()
 	End Sub
-	Public Sub mnuMarkup_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Public Sub mnuMarkup_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMarkup.Popup
 		mnuMarkup_Click(eventSender, eventArgs)
 	End Sub
 End Class

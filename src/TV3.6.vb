@@ -51,7 +51,7 @@ Partial Public Class TV3
     ''' <summary>
     ''' Popup handlers have no Handles clause; they only forward to the Click handler.
     ''' </summary>
-    Public Sub mnuMatPricing_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuMatPricing_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMatPricing.Popup
         mnuMatPricing_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnuMatPricing_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMatPricing.Click
@@ -181,7 +181,7 @@ Partial Public Class TV3
             dbestconn.Close()
         End If
     End Sub
-    Public Sub mnuMediumFnts_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuMediumFnts_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMediumFnts.Popup
         mnuMediumFnts_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnuMediumFnts_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuMediumFnts.Click
@@ -213,7 +213,7 @@ Partial Public Class TV3
         TreeView3.Font = VB6.FontChangeName(TreeView3.Font, "Small Fonts")
         TreeView3.Font = VB6.FontChangeSize(TreeView3.Font, 7)
     End Sub
-    Public Sub mnuSmallFnt_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnuSmallFnt_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSmallFnt.Popup
         mnuSmallFnt_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnuSmallFnt_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuSmallFnt.Click
@@ -239,7 +239,7 @@ Partial Public Class TV3
         TreeView3.Font = VB6.FontChangeName(TreeView3.Font, "Small Fonts")
         TreeView3.Font = VB6.FontChangeSize(TreeView3.Font, 6)
     End Sub
-    Public Sub mnutaxrevision_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Public Sub mnutaxrevision_Popup(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnutaxrevision.Popup
         mnutaxrevision_Click(eventSender, eventArgs)
     End Sub
     Public Sub mnutaxrevision_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnutaxrevision.Click

@@ -433,7 +433,7 @@ L4:
 
     End Sub
 
-    Private Sub TreeView3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeView3.DoubleClick
+    Private Sub TreeView3_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeView3.DoubleClick, Frame4.DoubleClick
         If TreeView3.SelectedNode Is Nothing Then Exit Sub
         nodeselected1 = TreeView3.SelectedNode
         ' An item unlocks its price and detail fields and locks the section name fields. Every

@@ -444,7 +444,7 @@ Partial Friend Class TreeView2form
         rsest.Close()
         dbestconn.Close()
     End Sub
-    Private Sub txtCatalogno_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub txtCatalogno_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtCatalogno.Enter
         Dim Index As Short = txtCatalogno.GetIndex(eventSender)
         txtCatalogno(1).BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
         intx = Len(txtCatalogno(1).Text)

@@ -157,7 +157,7 @@ FOUNDPART:
                 nd1a = nd1a.NextNode
             Loop
             If cfirst Then
-                TreeView3.Nodes.Remove(firstsub)
+                firstsub.Remove()
             End If
             TreeView3.SelectedNode = sourcenode1
             TreeView3.SelectedNode.EnsureVisible()

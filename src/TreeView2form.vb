@@ -360,7 +360,7 @@ Partial Friend Class TreeView2form
         delete_sub()
     End Sub
 
-    Private Sub TreeView2_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TreeView2_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 
         Cursor = System.Windows.Forms.Cursors.WaitCursor
 
@@ -431,8 +431,9 @@ Partial Friend Class TreeView2form
             SaveDataSource(strFullPathName, strFileName)
         Else
             cancelled = True
-            ' Close does not leave this sub, so the steps below still run.
-            Close()
+            ' Close does not leave this sub, so the steps below still run; it waits until the
+            ' window, which the load runs while making, is made.
+            BeginInvoke(New MethodInvoker(AddressOf Close))
         End If
 
         TreeView3.Nodes.Clear()
@@ -444,7 +445,7 @@ Partial Friend Class TreeView2form
         ' A State of 0 means the recordset is closed, so the data file could not be opened.
         If rsest.State = 0 Then
             cancelled = True
-            Close()
+            BeginInvoke(New MethodInvoker(AddressOf Close))
         End If
 
         '----------------------------
@@ -498,7 +499,7 @@ L0:
         End Select
 
         ' Any other error closes the form.
-        Me.Close()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Close))
 
 
     End Sub
@@ -511,7 +512,7 @@ L0:
         mnuAddItem_Click(eventSender, eventArgs)
 
     End Sub
-    Public Sub mnuAddItem_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddItem.Click
+    Public Sub mnuAddItem_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddItem.Click, MenuItem5.Click
         AddItemSub()
     End Sub
     Public Sub mnuAddSection_Popup(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSection.Popup
@@ -519,14 +520,14 @@ L0:
         mnuAddSection_Click(eventSender, eventArgs)
 
     End Sub
-    Public Sub mnuAddSection_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSection.Click
+    Public Sub mnuAddSection_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSection.Click, MenuItem1.Click
         AddCat()
     End Sub
     Public Sub mnuaddspace_Popup(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSpace.Popup
         mnuaddspace_Click(eventSender, eventArgs)
     End Sub
 
-    Public Sub mnuaddspace_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSpace.Click
+    Public Sub mnuaddspace_Click(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles mnuAddSpace.Click, MenuItem7.Click
         AddSpace()
     End Sub
 End Class

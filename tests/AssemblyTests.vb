@@ -23,11 +23,7 @@ Public Class AssemblyTests
     ''' <summary>The program's forms, with the main window shown; one hidden by an earlier test loads
     ''' again, so the paths follow this test's data folder.</summary>
     Private Shared Function Forms() As Global.Estimating_Lite.My.MyProject.MyForms
-        Dim main = Global.Estimating_Lite.My.MyProject.Forms.ZalveNex
-        If Not main.Visible Then
-            If main.Created Then Raise(main, "OnLoad", EventArgs.Empty)
-            main.Show()
-        End If
+        If Not Global.Estimating_Lite.My.MyProject.Forms.ZalveNex.Visible Then ShowMain()
         Return Global.Estimating_Lite.My.MyProject.Forms
     End Function
 
@@ -236,48 +232,4 @@ Public Class AssemblyTests
         End Try
     End Sub
 
-    Private Shared Sub Shot(ByVal name As String)
-        For i = 1 To 20
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Next
-        Process.Start("import", "-window root /tmp/assemblies/" & name & ".png").WaitForExit()
-    End Sub
-
-    <Fact>
-    Public Sub ZProbe()
-        Dim dir = NewDataFolder()
-        RunSql(dir & "Default.est", Items)
-        RunSql(dir & "estimate.mdb", Stored)
-        Try
-            OnUi(Sub()
-                     Forms().ZalveNex.mnuNewAssembly.PerformClick()
-                     Dim f = Forms().AssemblyForm
-                     Shot("a1")
-                     f.AssemblyName.Text = "Panel"
-                     Raise(f, "AssemblyName_KeyPress", f.AssemblyName, New KeyPressEventArgs(ChrW(13)))
-                     f.MaterialsSelectionButton.PerformClick()
-                     AddParts(Forms().TV2Assemblys, "Box", "Wire")
-                     Shot("a2")
-                     Forms().TV2Assemblys.Command1.PerformClick()
-                     EditCell(f, 2, 1, "3")
-                     f.MSHFlexGrid2.Row = 3
-                     f.MSHFlexGrid2.Col = 1
-                     Raise(f, "MSHFlexGrid2_DblClick", f.MSHFlexGrid2, EventArgs.Empty)
-                     Shot("a3")
-                     f.mnuExit.PerformClick()
-                     Forms().ZalveNex.mnuEditAssembly.PerformClick()
-                     Dim g = Forms().AsemblyEditForm
-                     Shot("e1")
-                     g.AssemblyName.SelectedItem = "Panel"
-                     g.MaterialsSelectionButton.PerformClick()
-                     Forms().TV2Assembly2.TreeView1.Nodes(0).Nodes(0).Expand()
-                     Shot("e2")
-                     Forms().TV2Assembly2.Command1.PerformClick()
-                     Shot("e3")
-                 End Sub)
-        Finally
-            CloseAll()
-        End Try
-    End Sub
 End Class

@@ -13,7 +13,7 @@ Public Class ExistingEstimateTests
     Private Sub MakeEstimate()
         Dim dir = NewDataFolder()
         dbfile = dir & "estimate.mdb"
-        RunSql(dbfile, "INSERT INTO CustomerInfo (CustomerName, CustomerAdress, Customer2ndAdress, CustomerCity, CustomerState, CustomerZip) VALUES ('Acme', '1 Main St', NULL, 'Springfield', 'IL', '62701'), ('Nobody', NULL, NULL, NULL, NULL, NULL);" &
+        RunSql(dbfile, "INSERT INTO CustomerInfo (CustomerName) VALUES ('Acme'), ('Nobody');" &
                "INSERT INTO EstimateInfo (CustomerName, [Date], [JobName-Location], JobDescription, DataSourceId, EstTotal, l1) VALUES ('Acme', '2024-05-01', 'Shop', 'Rewire', 1, 0, 'hrly');" &
                "INSERT INTO EstimateDetail (Tag, Qty, Description, Unit, Matcost, Labrate, Tax, Totmat, Totlab, Tottax, [job id]) VALUES (1, 2, 'Wire', 'ft', 1.5, 0.5, 10, 3, 1, 0.3, 636), (2, 1, 'Box', 'ea', 4, 2, 10, 4, 2, 0.4, 636);")
         RunSql(dir & "Default.est", "INSERT INTO items (Tag, Mfr, Catalogno, Description, Unit, Matcost, Labrate, Tax, SectionNumber, SectionName, Markup) VALUES (1, 'GE', 'B20', 'Breaker', 'ea', 10, 1, 5, 1, 'Panels', 20), (2, 'SW', 'W12', 'Wire', 'ft', 2, 0.25, 10, 1, 'Panels', 50);")
@@ -27,15 +27,11 @@ Public Class ExistingEstimateTests
                "INSERT INTO EstimateDetail (Tag, Qty, Description, Matcost, Labrate, Tax, Totmat, Totlab, Tottax, [job id]) VALUES (3, 1, 'ASM: Panel', 100, 80, 0, 100, 80, 0, 636), (4, 1, 'SEC: Kitchen', 50, 40, 0, 50, 40, 0, 636);")
     End Sub
 
-    ''' <summary>Existing Estimate from the main window, then the customer and its estimate.</summary>
-    Private Function OpenEstimate() As EstimateViewEditForm2
-        Dim main = Global.Estimating_Lite.My.MyProject.Forms.ZalveNex
-        ' A main window kept (hidden) from an earlier test loads again, to read this test's settings.
-        If main.IsHandleCreated Then Raise(main, "OnLoad", EventArgs.Empty)
-        main.Show()
-        main._ExistingEstimateControl_3.PerformClick()
+    ''' <summary>Existing Estimate from the main window, then the customer and its first estimate.</summary>
+    Private Function OpenEstimate(Optional ByVal customer As String = "Acme") As EstimateViewEditForm2
+        ShowMain()._ExistingEstimateControl_3.PerformClick()
         Dim f = Global.Estimating_Lite.My.MyProject.Forms.EstimateViewEditForm2
-        f.CustomerName.SelectedIndex = f.CustomerName.FindStringExact("Acme")
+        f.CustomerName.SelectedIndex = f.CustomerName.FindStringExact(customer)
         f.List1.SelectedIndex = 0
         Return f
     End Function
@@ -261,26 +257,36 @@ Public Class ExistingEstimateTests
     End Sub
 
     <Fact>
-    Public Sub Shot()
+    Public Sub AnEstimateMadeWithNewEstimateOpensHereWithItsLinesAndTotals()
         MakeEstimate()
-        AddAssemblyAndSection()
         Try
             OnUi(Sub()
-                     Dim f = OpenEstimate()
-                     f.MaterialsSelectionButton.PerformClick()
-                     Dim p = Global.Estimating_Lite.My.MyProject.Forms.TV2MatSelect2
-                     p.TreeView1.SelectedNode = p.TreeView1.Nodes(0).Nodes(0)
-                     p.TreeView1.SelectedNode = p.TreeView1.Nodes(0).Nodes(0).Nodes(0)
-                     For i = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
-                     Diagnostics.Process.Start("import", "-window root /tmp/viewest/shot1.png").WaitForExit()
-                     p.Command1.PerformClick()
-                     f.MSHFlexGrid2.Row = 2 : f.MSHFlexGrid2.Col = 2
-                     Raise(f.MSHFlexGrid2, "OnDoubleClick", EventArgs.Empty)
-                     For i = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
-                     Diagnostics.Process.Start("import", "-window root /tmp/viewest/shot2.png").WaitForExit()
+                     ShowMain()._NewEstimateControl_2.PerformClick()
+                     Dim t = Global.Estimating_Lite.My.MyProject.Forms.EstmateTakeOffForm
+                     t.CustomerName.SelectedIndex = t.CustomerName.FindStringExact("Nobody")
+                     t.MaterialsSelectionButton.PerformClick()
+                     Dim tree = Global.Estimating_Lite.My.MyProject.Forms.TV2MaterialsSelection.TreeView1
+                     tree.Nodes(0).Nodes(0).Expand()
+                     Dim part = tree.Nodes(0).Nodes(0).Nodes(0)
+                     Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(part, MouseButtons.Left, 2, 0, 0))
+                     Raise(tree, "OnDoubleClick", EventArgs.Empty)
+                     Global.Estimating_Lite.My.MyProject.Forms.TV2MaterialsSelection.Command1.PerformClick()
+                     t.MSHFlexGrid2.Row = 2
+                     t.MSHFlexGrid2.Col = 1
+                     Raise(t.MSHFlexGrid2, "OnDoubleClick", EventArgs.Empty)
+                     t.CellEditor.Text = "3"
+                     Raise(t.CellEditor, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                     Dim total = t.txtTotal.Text
+                     Assert.NotEqual("", total)
+                     t.Exit_Renamed.PerformClick()
+                     Dim f = OpenEstimate("Nobody")
+                     Assert.Equal("637", f.JobId.Text)
+                     Assert.Equal("Breaker", f.MSHFlexGrid2.get_TextMatrix(2, 2))
+                     Assert.Equal(total, f.txtTotal.Text)
                  End Sub)
         Finally
             CloseAll()
         End Try
     End Sub
+
 End Class

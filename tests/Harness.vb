@@ -71,13 +71,27 @@ Public Module Harness
             ready.WaitOne()
         End If
         Dim failure As Exception = Nothing
-        marshal.Invoke(Sub()
-                           Try
-                               action()
-                           Catch ex As Exception
-                               failure = ex
-                           End Try
-                       End Sub)
+        Dim done As New ManualResetEvent(False)
+        marshal.BeginInvoke(Sub()
+                                Try
+                                    action()
+                                Catch ex As Exception
+                                    failure = ex
+                                Finally
+                                    done.Set()
+                                End Try
+                            End Sub)
+        If Not done.WaitOne(TimeSpan.FromSeconds(120)) Then
+            ' A box that nobody answers would stop the whole run: close the modal ones until the action returns.
+            Do
+                marshal.BeginInvoke(Sub()
+                                        For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                            f.Close()
+                                        Next
+                                    End Sub)
+            Loop Until done.WaitOne(2000)
+            Throw New TimeoutException("A modal box was left open on the UI thread")
+        End If
         If failure IsNot Nothing Then Throw New Exception("On the UI thread: " & failure.ToString(), failure)
     End Sub
 
@@ -127,6 +141,17 @@ Public Module Harness
             list.AddRange(AllControls(child))
         Next
         Return list
+    End Function
+
+    ''' <summary>
+    ''' Shows the main window as the start does (call it on the UI thread); a window left by an
+    ''' earlier test is only hidden, so its Load runs again.
+    ''' </summary>
+    Friend Function ShowMain() As Estimating_Lite.ZalveNex
+        Dim main = Global.Estimating_Lite.My.MyProject.Forms.ZalveNex
+        If main.Created Then main.GetType().GetMethod("OnLoad", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(main, New Object() {EventArgs.Empty})
+        main.Show()
+        Return main
     End Function
 
     ''' <summary>

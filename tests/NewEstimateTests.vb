@@ -11,27 +11,20 @@ Public Class NewEstimateTests
         Return Global.Estimating_Lite.My.MyProject.Forms.ZalveNex
     End Function
 
-    ''' <summary>
-    ''' Shows the main window. One hidden by an earlier test loads again, so the paths follow this
-    ''' test's data folder.
-    ''' </summary>
-    Private Sub ShowMain()
-        If Main().Created Then Raise(Main(), "OnLoad", EventArgs.Empty)
-        Main().Show()
-    End Sub
-
     Private Function TakeOff() As EstmateTakeOffForm
         Return Global.Estimating_Lite.My.MyProject.Forms.EstmateTakeOffForm
     End Function
 
-    ''' <summary>Types text into the next modal box (InputBox, Form2) and presses its button.</summary>
+    ''' <summary>Types text and Enter into the next modal box (InputBox, Form2) and presses its button.</summary>
     Private Sub Fill(ByVal text As String, ByVal button As String)
         Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms
                                    If f.Modal Then
                                        t.Stop()
-                                       AllControls(f).OfType(Of TextBox)().First(Function(b) b.Visible).Text = text
+                                       Dim box = AllControls(f).OfType(Of TextBox)().First(Function(b) b.Visible)
+                                       box.Text = text
+                                       Raise(box, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
                                        AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "").StartsWith(button)).PerformClick()
                                        Return
                                    End If
@@ -55,7 +48,6 @@ Public Class NewEstimateTests
                      Fill("Acme Builders", "OK")
                      Main()._NewEstimateControl_2.PerformClick()
                  End Sub)
-            Threading.Thread.Sleep(1500)
             OnUi(Sub()
                      Dim f = TakeOff()
                      Assert.True(f.Visible)
@@ -95,15 +87,8 @@ Public Class NewEstimateTests
                      Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(part, MouseButtons.Left, 2, 0, 0))
                      Raise(tree, "OnDoubleClick", EventArgs.Empty)
                  Next
-                 Shot("/tmp/newest/picker.png")
                  Global.Estimating_Lite.My.MyProject.Forms.TV2MaterialsSelection.Command1.PerformClick()
              End Sub)
-    End Sub
-
-    Private Sub Shot(ByVal file As String)
-        Application.DoEvents()
-        Dim p = Diagnostics.Process.Start("import", "-window root " & file)
-        p.WaitForExit()
     End Sub
 
     <Fact>
@@ -116,7 +101,6 @@ Public Class NewEstimateTests
                      Assert.Equal(4, g.Rows)
                      Assert.Equal("Copper Pipe", g.get_TextMatrix(2, 2))
                      Assert.Equal("Ball Valve", g.get_TextMatrix(3, 2))
-                     Shot("/tmp/newest/takeoff.png")
                  End Sub)
             Assert.Equal(2L, Scalar(dir & "estimate.mdb", "select count(*) from EstimateDetail where [job id] = 636"))
             Assert.Equal(13.2, CDbl(Scalar(dir & "estimate.mdb", "select Matcost from EstimateDetail where [job id] = 636 and Tag = 2")), 6)
@@ -157,7 +141,6 @@ Public Class NewEstimateTests
                      Assert.True(f.AdditionalJobDescription.Focus())
                      f.AdditionalJobDescription.Text = "Phase 2"
                      f.JobId.Focus()
-                     Shot("/tmp/newest/texts.png")
                  End Sub)
             Assert.Equal("1 Mill Rd" & vbCrLf & "Ayr" & vbCrLf & "KS  67001", Info(dir, "[JobName-Location]"))
             Assert.Equal("Barn plumbing", Info(dir, "JobDescription"))
@@ -281,6 +264,48 @@ Public Class NewEstimateTests
             OnUi(Sub() TakeOff().mnuUpdateResale.PerformClick())
             Assert.Equal(4.8, CDbl(Detail(dir, "Matcost", 1)), 6)
             OnUi(Sub() Assert.Equal(FormatCurrency(48, 2), TakeOff().TotalMaterials.Text))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ProposalOfAnEstimateWhoseLastLineWasDeletedDoesNothing()
+        Dim dir = StartEstimate()
+        Try
+            AddMaterials("Copper Pipe")
+            OnUi(Sub()
+                     EditCell(2, 1, "10")
+                     Dim f = TakeOff()
+                     f.MSHFlexGrid2.Row = 2
+                     Answer("Yes")
+                     f.ToolStripMenuItem7.PerformClick()
+                     Assert.Equal("", f.txtTotal.Text)
+                     f.mnuProposal.PerformClick()
+                     Assert.False(Application.OpenForms.Cast(Of Form)().Any(Function(x) TypeOf x Is PaymentTerms))
+                 End Sub)
+            Assert.Equal(0.0, CDbl(Info(dir, "EstTotal")))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SharewareWarnsFromTheEighthEstimateAndRefusesTheSixteenth()
+        Dim dir = NewDataFolder()
+        RunSql(dir & "estimate.mdb", "INSERT INTO CustomerInfo (CustomerName) VALUES ('Bell Farm'); INSERT INTO EstimateInfo (CustomerName, [JobID#]) VALUES ('Bell Farm', 650)")
+        Try
+            For Each expected In {651, 0}
+                OnUi(Sub()
+                         ShowMain()
+                         Main()._NewEstimateControl_2.PerformClick()
+                         Answer("OK")
+                         TakeOff().CustomerName.SelectedIndex = 0
+                         Assert.Equal(expected, Module1.jobidnumber)
+                         Assert.Equal(expected <> 0, TakeOff().Visible)
+                     End Sub)
+            Next
+            Assert.Equal(2L, Scalar(dir & "estimate.mdb", "select count(*) from EstimateInfo"))
         Finally
             CloseAll()
         End Try

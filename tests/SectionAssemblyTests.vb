@@ -49,12 +49,10 @@ Public Class SectionAssemblyTests
     Private Function TakeOff() As EstmateTakeOffForm
         NewData()
         OnUi(Sub()
-                 If Forms.ZalveNex.Created Then Raise(Forms.ZalveNex, "OnLoad", EventArgs.Empty)
-                 Forms.ZalveNex.Show()
-                 Forms.ZalveNex._NewEstimateControl_2.PerformClick()
+                 ShowMain()._NewEstimateControl_2.PerformClick()
                  Forms.EstmateTakeOffForm.CustomerName.SelectedIndex = 0
              End Sub)
-        Return Forms.EstmateTakeOffForm
+        Return OnUi(Function() Forms.EstmateTakeOffForm)
     End Function
 
     ''' <summary>Double-clicks a grid cell, types into the cell editor and presses Enter.</summary>
@@ -66,40 +64,75 @@ Public Class SectionAssemblyTests
         Raise(f.CellEditor, "OnKeyPress", New KeyPressEventArgs(Chr(13)))
     End Sub
 
+    ''' <summary>Add Section in the take-off window, then both parts double-clicked in its picker.</summary>
+    Private Function NewSection(ByVal t As EstmateTakeOffForm, ByVal name As String) As EstSecForm
+        Fill(name, "OK")
+        t.AddSecButton.PerformClick()
+        Forms.EstSecForm.MaterialsSelectionButton.PerformClick()
+        Dim tree = Forms.TV2Sections.TreeView1
+        tree.Nodes(0).Nodes(0).Expand()
+        For Each part As TreeNode In tree.Nodes(0).Nodes(0).Nodes
+            Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(part, MouseButtons.Left, 2, 0, 0))
+            Raise(tree, "OnDoubleClick", EventArgs.Empty)
+        Next
+        Forms.TV2Sections.Command1.PerformClick()
+        Return Forms.EstSecForm
+    End Function
+
     <Fact>
     Public Sub AddedSectionKeepsItsMaterialsAndCarriesItsTotalsToTheEstimateLine()
         Dim t = TakeOff()
         Try
             OnUi(Sub()
-                     Fill("Kitchen", "OK")
-                     t.AddSecButton.PerformClick()
-                     Dim s = Forms.EstSecForm
+                     Dim s = NewSection(t, "Kitchen")
                      Assert.True(s.Visible)
                      Assert.Equal("SEC: Kitchen", s.AssemblyName.Text)
-                     s.MaterialsSelectionButton.PerformClick()
-                     Dim tree = Forms.TV2Sections.TreeView1
-                     tree.Nodes(0).Nodes(0).Expand()
-                     For Each part As TreeNode In tree.Nodes(0).Nodes(0).Nodes
-                         Raise(tree, "OnNodeMouseClick", New TreeNodeMouseClickEventArgs(part, MouseButtons.Left, 2, 0, 0))
-                         Raise(tree, "OnDoubleClick", EventArgs.Empty)
-                     Next
-                     Forms.TV2Sections.Command1.PerformClick()
                      EditCell(s, 2, "10")
                      EditCell(s, 3, "2")
                      Assert.Equal(FormatCurrency(67.784, 2), s.txtTotal.Text)
+                     RunSql(Folder & "Default.est", "UPDATE items SET Matcost = 4 WHERE Description = 'Copper Pipe'")
+                     s.mnuUpdateResale.PerformClick()
                      s.Command1.PerformClick()
                      Assert.False(s.Visible)
                      Assert.Equal("SEC: Kitchen", t.MSHFlexGrid2.get_TextMatrix(2, 2))
-                     Assert.Equal(FormatCurrency(67.784, 2), t.txtTotal.Text)
+                     Assert.Equal(FormatCurrency(86.864, 2), t.txtTotal.Text)
                  End Sub)
             Dim id = Db("select [id#] from SectionInfo where Name = 'SEC: Kitchen' and jobid = 636 and LaborMode = 'hrly'")
             Assert.Equal(2L, Db("select count(*) from SectionDetail where [job id] = ?", id))
             Assert.Equal(13.2, CDbl(Db("select Matcost from SectionDetail where [job id] = ? and Tag = 2", id)), 6)
-            Assert.Equal(56.4, CDbl(Db("select SECTotalMaterial from SectionInfo where [id#] = ?", id)), 6)
+            Assert.Equal(74.4, CDbl(Db("select SECTotalMaterial from SectionInfo where [id#] = ?", id)), 6)
             Assert.Equal(8.0, CDbl(Db("select LaborTotal from SectionInfo where [id#] = ?", id)), 6)
-            Assert.Equal(56.4, CDbl(Db("select Totmat from EstimateDetail where [job id] = 636 and Tag = 1 and Description = 'SEC: Kitchen'")), 6)
+            Assert.Equal(74.4, CDbl(Db("select Totmat from EstimateDetail where [job id] = 636 and Tag = 1 and Description = 'SEC: Kitchen'")), 6)
             Assert.Equal(8.0, CDbl(Db("select Totlab from EstimateDetail where [job id] = 636 and Tag = 1")), 6)
-            Assert.Equal(3.384, CDbl(Db("select Tottax from EstimateDetail where [job id] = 636 and Tag = 1")), 6)
+            Assert.Equal(4.464, CDbl(Db("select Tottax from EstimateDetail where [job id] = 636 and Tag = 1")), 6)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SectionLinesAreCopiedInsertedPastedAndDeletedFromTheGridMenu()
+        Dim t = TakeOff()
+        Try
+            OnUi(Sub()
+                     Dim s = NewSection(t, "Bath")
+                     EditCell(s, 2, "10")
+                     s.MSHFlexGrid2.Row = 2
+                     s.ToolStripMenuItem7.PerformClick()
+                     Answer("Yes")
+                     s.ToolStripMenuItem10.PerformClick()
+                     s.MSHFlexGrid2.Row = 2
+                     s.ToolStripMenuItem8.PerformClick()
+                     s.MSHFlexGrid2.Row = 3
+                     Answer("Yes")
+                     s.ToolStripMenuItem11.PerformClick()
+                     Assert.Equal(4, s.MSHFlexGrid2.Rows)
+                     Assert.Equal(FormatCurrency(30, 2), s.TotalMaterials.Text)
+                 End Sub)
+            Dim id = Db("select [id#] from SectionInfo where Name = 'SEC: Bath'")
+            Assert.Equal(2L, Db("select count(*) from SectionDetail where [job id] = ?", id))
+            Assert.Equal(30.0, CDbl(Db("select Totmat from SectionDetail where [job id] = ? and Tag = 1 and Description = 'Copper Pipe'", id)), 6)
+            Assert.Equal("Ball Valve", Db("select Description from SectionDetail where [job id] = ? and Tag = 2", id))
         Finally
             CloseAll()
         End Try
@@ -136,13 +169,11 @@ Public Class SectionAssemblyTests
         NewData()
         RunSql(Folder & "estimate.mdb", "INSERT INTO EstimateInfo (CustomerName, [JobID#], l1) VALUES ('Bell Farm', 636, 'hrly')")
         OnUi(Sub()
-                 If Forms.ZalveNex.Created Then Raise(Forms.ZalveNex, "OnLoad", EventArgs.Empty)
-                 Forms.ZalveNex.Show()
-                 Forms.ZalveNex._ExistingEstimateControl_3.PerformClick()
+                 ShowMain()._ExistingEstimateControl_3.PerformClick()
                  Forms.EstimateViewEditForm2.CustomerName.SelectedIndex = 0
                  Forms.EstimateViewEditForm2.List1.SelectedIndex = 0
              End Sub)
-        Return Forms.EstimateViewEditForm2
+        Return OnUi(Function() Forms.EstimateViewEditForm2)
     End Function
 
     <Fact>

@@ -10,8 +10,7 @@ Public Class StartTests
         RunSql(dir & "sosdft.mdb", "UPDATE sossid SET field1 = 0")
         Try
             OnUi(Sub()
-                     Dim main = Global.Estimating_Lite.My.MyProject.Forms.ZalveNex
-                     main.Show()
+                     Dim main = ShowMain()
                      Assert.True(main.Visible)
                      Assert.True(main.Label6.Visible)
                      Assert.True(main.UKToolStripMenuItem.Checked)

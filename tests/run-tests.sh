@@ -9,7 +9,7 @@ dotnet build "$here/EstimatingLite.Tests.vbproj" -o "$out/bin" $extra > "$out/bu
 # Each run gets its own home, so the registry values the tests write stay out of the user's.
 export HOME="$(mktemp -d)" MONO_IOMAP=all
 cd "$out/bin"
-xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/bin/EstimatingLite.Tests.dll" -noshadow -parallel none "$@" > "$out/bin/xunit.log" 2>&1
+timeout 1500 xvfb-run -a -s "-screen 0 1280x1024x24" mono "$runner" "$out/bin/EstimatingLite.Tests.dll" -noshadow -parallel none "$@" > "$out/bin/xunit.log" 2>&1
 rc=$?
 cat "$out/bin/xunit.log"
 line=$(grep -E "Total: [0-9]+" "$out/bin/xunit.log" | tail -1)
