@@ -331,7 +331,7 @@ Partial Friend Class AsemblyEditForm
 	End Sub
 	
 	Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Notes.Leave
-		Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		Notes.BackColor = System.Drawing.SystemColors.Window
 		
 		' Empty notes are never written, so clearing the box leaves the stored notes unchanged.
 		If Notes.Text <> "" Then
@@ -781,7 +781,7 @@ Partial Friend Class AsemblyEditForm
 		Else
 			Label6.Text = "Periods Of Time  @  " & asm_labor_rate & "/hr"
 		End If
-		AssemblyName.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		AssemblyName.BackColor = System.Drawing.SystemColors.Window
 		AssemblyDescription.Enabled = True
 		Notes.Enabled = True
 		MaterialsSelectionButton.Enabled = True

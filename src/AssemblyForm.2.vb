@@ -553,7 +553,7 @@ Partial Friend Class AssemblyForm
 
     Private Sub Notes_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Notes.Leave
 
-        Notes.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        Notes.BackColor = System.Drawing.SystemColors.Window
         ' Empty text is never written, so clearing the box leaves the stored notes as they were.
         If Notes.Text <> "" Then
             findrecordEI()
@@ -566,17 +566,6 @@ Partial Friend Class AssemblyForm
     End Sub
 
 
-    ''' <summary>
-    ''' Checks each state first, so it can be called when either object is already closed.
-    ''' </summary>
-    Public Sub close_EstimateDetail()
-        If edrs.State = ADODB.ObjectStateEnum.adStateOpen Then
-            edrs.Close()
-        End If
-        If eddbconn.State = ADODB.ObjectStateEnum.adStateOpen Then
-            eddbconn.Close()
-        End If
-    End Sub
     ''' <summary>
     ''' Reuses an open connection and closes any earlier edrs first. jobidnumber goes into the SQL
     ''' unquoted, and rows come back ordered by Tag.

@@ -2,7 +2,8 @@ Option Strict Off
 Option Explicit On
 ''' <summary>
 ''' DataSources > Convert DataSource: brings another vendor's price list into a data source. The
-''' user picks an Access table (*.mdb) and names its table; it is opened into rsest (through
+''' user picks an Access table (*.mdb) and names its table, or an Excel file (*.xls) whose first
+''' worksheet is read (ExcelDataReader) into a temporary table; it is opened into rsest (through
 ''' eddbconn, as DefineDataRelationships expects), DefineDataRelationships maps its columns to the
 ''' catalog fields (someint), and unless cancelled one items row per source row is written into the
 ''' data source the user picks (the default one is offered).
@@ -31,7 +32,7 @@ Friend Class ConvertTables
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "ConvertTables"
-        Me.Label1.Text = "Select a price list (Access table) to convert into a DataSource."
+        Me.Label1.Text = "Select a price list (Access table or Excel worksheet) to convert into a DataSource."
         Me.Label1.Location = New System.Drawing.Point(15, 15)
         Me.Label1.Size = New System.Drawing.Size(370, 60)
         Me.Label1.Name = "Label1"
@@ -53,23 +54,25 @@ Friend Class ConvertTables
     End Sub
 
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
-        Dim tablename, targetpath As String
+        Dim tablename, targetpath, sourcepath As String
         Dim conn As New ADODB.Connection
         Dim rs As New ADODB.Recordset
         Dim sections As New Dictionary(Of String, Integer)
         Dim n, lastsection, col As Integer
         OpenFileDialog1.Title = "Select The Price List To Convert"
         OpenFileDialog1.InitialDirectory = app_path
-        OpenFileDialog1.Filter = "Access DataBase Files|*.mdb"
+        OpenFileDialog1.Filter = "Access DataBase Or Excel Files|*.mdb;*.xls"
         OpenFileDialog1.FileName = ""
         If OpenFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Or OpenFileDialog1.FileName = "" Then Exit Sub
-        tablename = InputBox("Enter The Name Of The Table Holding The Price List", "Convert DataSource", "items")
+        sourcepath = OpenFileDialog1.FileName
+        If InStr(sourcepath, ".xls") Then tablename = "xls" Else tablename = InputBox("Enter The Name Of The Table Holding The Price List", "Convert DataSource", "items")
         If tablename = "" Then Exit Sub
-        ' DefineDataRelationships reads the source from rsest and strc (".xls" would mean a header row).
+        ' DefineDataRelationships reads the source from rsest and strc (".xls" means a header row).
         strc = OpenFileDialog1.FileName
         Try
             If eddbconn.State = 1 Then eddbconn.Close()
-            eddbconn.Open(dftprovstring & "Data Source=" & OpenFileDialog1.FileName)
+            If InStr(strc, ".xls") Then sourcepath = XlsToTable(strc)
+            eddbconn.Open(dftprovstring & "Data Source=" & sourcepath)
             If rsest.State = 1 Then rsest.Close()
             rsest.Open("select * from [" & tablename & "]", eddbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
         Catch ex As Exception
@@ -113,6 +116,8 @@ Friend Class ConvertTables
         ' Unit, Material Cost, Labor Rate, Item Id, Section Name, Section Number); a value past the
         ' last column is "None" (or "Auto" for the section number: numbered by section name).
         If rsest.RecordCount > 0 Then rsest.MoveFirst()
+        ' A worksheet's first row holds the column names (DefineDataRelationships shows them).
+        If InStr(strc, ".xls") And Not rsest.EOF Then rsest.MoveNext()
         Do Until rsest.EOF
             rs.AddNew()
             lasttag = CStr(CDbl(lasttag) + 1)
@@ -145,6 +150,35 @@ Friend Class ConvertTables
         Me.Cursor = System.Windows.Forms.Cursors.Default
         Label1.Text = CStr(n) & " Items Converted Into " & targetpath
     End Sub
+
+    ''' <summary>
+    ''' Copies the first worksheet of an .xls file into the table xls of a temporary file, with the
+    ''' columns F1..Fn that Jet's Excel driver gives (no header row: every row as read). Returns the file.
+    ''' </summary>
+    Private Function XlsToTable(ByVal file As String) As String
+        Dim tmp As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), "ConvertTables.xls.tmp")
+        Dim conn As New ADODB.Connection
+        Dim rs As New ADODB.Recordset
+        Dim cols As String = "F1"
+        System.IO.File.Create(tmp).Close()
+        conn.Open(dftprovstring & "Data Source=" & tmp)
+        Using stream As System.IO.Stream = System.IO.File.OpenRead(file), reader As ExcelDataReader.IExcelDataReader = ExcelDataReader.ExcelReaderFactory.CreateBinaryReader(stream)
+            For i As Integer = 2 To reader.FieldCount
+                cols = cols & ", F" & i
+            Next
+            rs.Open("create table xls (" & cols & ")", conn)
+            rs.Open("select * from xls", conn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+            Do While reader.Read()
+                rs.AddNew()
+                For i As Integer = 0 To reader.FieldCount - 1
+                    If reader.GetValue(i) IsNot Nothing Then rs.Fields(i).Value = reader.GetValue(i)
+                Next
+                rs.Update()
+            Loop
+        End Using
+        conn.Close()
+        Return tmp
+    End Function
 
     Private Sub Command2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command2.Click
         Me.Close()

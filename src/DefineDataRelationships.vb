@@ -34,7 +34,7 @@ Friend Class DefineDataRelationships
     End Sub
     Private Sub Combo1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo1.Leave
         Dim Index As Short = Combo1.GetIndex(eventSender)
-        Combo1(Index).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        Combo1(Index).BackColor = System.Drawing.SystemColors.Window
     End Sub
     Private Sub Command1_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Click
         Dim Index As Short = Command1.GetIndex(eventSender)
@@ -61,7 +61,7 @@ Friend Class DefineDataRelationships
     End Sub
     Private Sub Command1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command1.Leave
         Dim Index As Short = Command1.GetIndex(eventSender)
-        Command1(Index).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        Command1(Index).BackColor = System.Drawing.SystemColors.Window
     End Sub
     Private Sub DefineDataRelationships_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 

@@ -205,12 +205,6 @@ Err_Renamed:
     Sub mnuUpdate_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuupdate.Click
     End Sub
 
-    Private Sub close_ei()
-        If eirsdbconn.State = ADODB.ObjectStateEnum.adStateOpen Then
-            eirsdbconn.Close()
-        End If
-    End Sub
-
     Sub mnuUpdateCost_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuUpdateCost.Click
         Cursor = System.Windows.Forms.Cursors.WaitCursor
         matselect_close()

@@ -171,96 +171,6 @@ err_handler:
                  & " Order By   subsectionnumber,subtag", dbestconn, CursorTypeEnum.adOpenStatic _
                  , LockTypeEnum.adLockOptimistic)
     End Sub
-    ''' <summary>
-    ''' Reads a key shaped "section_sectionname_..._groupnumber_groupname". For example,
-    ''' "3_Electrical_7_Conduit" gives Section_Number 3, section_Name "Electrical", GroupNumber "7"
-    ''' and GroupName "Conduit". Each loop stops only on an underscore, so the key needs at least
-    ''' two, and the end names cannot contain one.
-    ''' </summary>
-    Public Sub disect_group_tag(ByVal group_tag As String)                  '0830/09
-        get_node_key(group_tag)
-        stra = node_key
-        intx = Len(stra)
-        inta = 1
-        inty = 0
-        Dim intz As Integer
-        c = 1
-        strc = ""
-        Do While c <> 0
-            intz = intz + 1
-            strb = Microsoft.VisualBasic.Right(stra, intz)
-            strx = Microsoft.VisualBasic.Left(strb, 1)
-            If strx = "_" Then
-                c = 0
-                strc = Microsoft.VisualBasic.Right(stra, inta - 1)
-
-            End If
-            inta = inta + 1
-
-        Loop
-        GroupName = strc
-        ' inta is now one past the width of the group name, so this drops the name and its
-        ' underscore, leaving "3_Electrical_7".
-        stra = Microsoft.VisualBasic.Left(stra, intx - inta + 1)
-        inty = 0
-
-        c = 1
-        b = 1
-        Do While c <> 0
-            inty = inty + 1
-            strb = Microsoft.VisualBasic.Right(stra, inty)
-            strx = Microsoft.VisualBasic.Left(strb, 1)
-            If strx = "_" Then
-                c = 0
-                strc = Microsoft.VisualBasic.Right(stra, b - 1)
-
-            End If
-            a = a + 1
-            b = b + 1
-        Loop
-        ' CShort fails on a non-numeric part. The round trip also drops leading zeros, so "07"
-        ' becomes "7" before it is compared with field 16.
-        GroupNumber = CStr(CShort(strc))
-        stra = node_key
-        intx = Len(stra)
-
-        c = 1
-        inty = 0
-        strc = ""
-        Do While c <> 0
-            inty = inty + 1
-            strb = Microsoft.VisualBasic.Left(stra, inty)
-            strx = Microsoft.VisualBasic.Right(strb, 1)
-            If strx = "_" Then
-                c = 0
-
-            Else
-                strc = strc & strx
-            End If
-
-        Loop
-
-        Section_Number = CShort(strc)
-        strx = Microsoft.VisualBasic.Right(stra, (intx) - (inty))
-        c = 1
-        intz = 0
-        str1 = ""
-        Do While c <> 0
-            intz = intz + 1
-            strb = Microsoft.VisualBasic.Left(strx, intz)
-            str2 = Microsoft.VisualBasic.Right(strb, 1)
-            If str2 = "_" Then
-                c = 0
-
-            Else
-                str1 = str1 & str2
-            End If
-        Loop
-
-        section_Name = str1
-
-    End Sub
-
 
 
     Private Sub TreeView1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TreeView1.DoubleClick
@@ -273,7 +183,7 @@ err_handler:
         ' Only part nodes are copied; anything else clears the selection and resets the indicator.
         If Microsoft.VisualBasic.Left(nodex.Tag, 4) <> "part" Then
             nodex = Nothing                         '03/31/10
-            Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+            Shape1.BackColor = System.Drawing.SystemColors.Control
             Shape1.Refresh()
             Exit Sub
         End If
@@ -378,7 +288,7 @@ err_handler:
                 rsest.Close()
                 dbestconn.Close()
                 nodex = Nothing                                             '03/19/11
-                Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+                Shape1.BackColor = System.Drawing.SystemColors.Control
                 Shape1.Refresh()
                 txtMfr(1).Text = datasrcstr(1)
                 txtCatalogno(1).Text = datasrcstr(2)
@@ -403,7 +313,7 @@ skip_record:
             rsest.MoveNext()
         Loop
         nodex = Nothing                                             '11/04/11
-        Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+        Shape1.BackColor = System.Drawing.SystemColors.Control
         Shape1.Refresh()
         Text1.Text = datasrcstr(8)
         SectionName.Text = datasrcstr(9)

@@ -69,55 +69,6 @@ Partial Friend Class TV2Assemblys
         TextBox2.Visible = False
         Label22.Visible = False
     End Sub
-    Private Sub open_rsestSql()
-        ' When no node is set, the node in nodex is used.
-        If nd Is Nothing Then
-            nd = nodex
-        End If
-        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
-
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
-        a = 1
-        str2 = nd.Name
-        X = 1
-        strx = ""
-        ' The node name must contain an underscore, because the loop only exits on finding one.
-        ' Every character before the first underscore is collected, so "12_3" gives strx = "12"
-        ' and then intx = 12.
-        Do While X = 1
-            stra = Microsoft.VisualBasic.Left(str2, a)
-            strb = Microsoft.VisualBasic.Right(stra, 1)
-            If strb = "_" Then
-                Exit Do
-            End If
-            strx = strx & strb
-            a = a + 1
-        Loop
-        ' The prefix must be numeric and fit in a Short, or CShort throws.
-        intx = CShort(strx)
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
-        ' Only rows of the parsed section are returned. They are sorted by Tag before
-        ' SubSectionNumber.
-        rsest.Open("select * from items where SectionNumber = " & intx & " Order By SectionNumber, Tag, SubSectionNumber, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-    End Sub
-    Private Sub open_rsest_2()
-        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
-
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
-        ' This sorts by SubSectionNumber before Tag, unlike open_rsest, so rows come back in a
-        ' different order.
-        rsest.Open("select * from items Order By SectionNumber, SubSectionNumber,Tag,  subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-    End Sub
-    Private Sub open_rsest()
-        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
-
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
-        rsest.Open("select * from items Order By SectionNumber, Tag, SubSectionNumber ,  subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-    End Sub
-    Private Sub close_rsest()
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
-        If dbestconn.State = ADODB.ObjectStateEnum.adStateOpen Then dbestconn.Close()
-    End Sub
     Private Sub CloseButton_Click()
         Me.Close()
     End Sub

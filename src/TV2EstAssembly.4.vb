@@ -113,7 +113,7 @@ Partial Friend Class TV2EstAssembly
 						
 						rsest.Close() : dbestconn.Close()
 						nodex = Nothing
-						Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F) : Shape1.Refresh()
+						Shape1.BackColor = System.Drawing.SystemColors.Control : Shape1.Refresh()
 						txtMfr(1).Text = datasrcstr(1)
 						txtCatalogno(1).Text = datasrcstr(2)
 						txtDescription(1).Text = datasrcstr(3)
@@ -143,7 +143,7 @@ Partial Friend Class TV2EstAssembly
 		' A non-part node shows datasrcstr as last filled. A part with no match shows the array as
 		' left empty by the ReDim above.
 		nodex = Nothing
-		Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+		Shape1.BackColor = System.Drawing.SystemColors.Control
 		Text1.Text = datasrcstr(8)
 		Me.SectionName.Text = datasrcstr(9)
 		Text2.Text = datasrcstr(14)

@@ -406,7 +406,7 @@ check_subcat_error:
 				dbestconn.Close()
 
 				nodex = Nothing
-				Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+				Shape1.BackColor = System.Drawing.SystemColors.Control
 				Shape1.Refresh()
 				txtMfr(1).Text = datasrcstr(1)
 				txtCatalogno(1).Text = datasrcstr(2)
@@ -435,7 +435,7 @@ NEXTX:
 		dbestconn.Close()
 
 		nodex = Nothing
-		Shape1.BackColor = System.Drawing.ColorTranslator.FromOle(&H8000000F)
+		Shape1.BackColor = System.Drawing.SystemColors.Control
 		Shape1.Refresh()
 ' This is also reached when no row matched node_key.
 next6:

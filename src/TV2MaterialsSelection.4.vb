@@ -311,30 +311,6 @@ dontrun:
 
 
     ''' <summary>
-    ''' Returns the text after the last "~", for example "3_Walls" from "category~3_Walls". The scan
-    ''' stops only when it finds a "~", so the tag must contain one.
-    ''' </summary>
-    Public Sub get_node_key(ByVal nodetag As String)
-        stra = nodetag
-        intx = Len(stra)
-        inta = 1
-        c = 1
-        inty = 0
-        strc = ""
-        Do While c
-            inty = inty + 1
-            strb = Microsoft.VisualBasic.Right(stra, inty)
-            strx = Microsoft.VisualBasic.Left(strb, 1)
-            If strx = "~" Then
-                c = 0
-                strc = Microsoft.VisualBasic.Right(stra, inta - 1)
-            End If
-            inta = inta + 1
-        Loop
-        node_key = strc
-    End Sub
-
-    ''' <summary>
     ''' Splits a key of the form SectionNumber_SectionName_SubsectionNumber_SubsectionName. For
     ''' "3_Walls_2_Framing" it gives 3, Walls, 2 and Framing. The key needs all three underscores,
     ''' and no part may contain "_".

@@ -415,26 +415,6 @@ Partial Friend Class TV2Sections
         section_Name = str1
 
     End Sub
-    Public Sub open_subcategory(ByVal node_tag As String)
-        disect_subcat_tag(node_tag)
-        intx = subsectionNumber
-        inta = Section_Number
-        ' The shared connection is reused and opened only if it is closed.
-        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then
-            dbestconn.Open((dftprovstring) & ("Data Source=") & (datapath), "", "")
-        End If
-
-        ' Calling Open on a recordset that is already open raises an error, so it is closed first.
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then
-            rsest.Close()
-        End If
-        ' Reopens rsest with only the items of one subsection, ordered by Tag and then subtag. The
-        ' numbers are joined straight into the SQL text.
-        rsest.Open("select * from [items] where [SectionNumber] = " _
-                       & CStr(inta) & " and [subSectionNumber] = " & CStr(intx) _
-                       & " Order By   Tag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-
-    End Sub
     ''' <summary>
     ''' Opens every item of the section named by the text before the first "_" in the node key,
     ''' ordered by subsection, Tag and subtag.
@@ -494,24 +474,6 @@ Partial Friend Class TV2Sections
         EstSecForm.MSHFlexGrid2.Focus()
         EstSecForm.MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
         EstSecForm.BringToFront()
-    End Sub
-
-    ''' <summary>
-    ''' Opens the items of one group within a section, ordered by subsection number and then subtag.
-    ''' </summary>
-    Public Sub open_group(ByVal groupnode_tag As String)
-        disect_group_tag(groupnode_tag)
-        intx = GroupNumber
-        inta = Section_Number
-        If dbestconn.State = ADODB.ObjectStateEnum.adStateClosed Then
-
-            dbestconn.Open((dftprovstring) & ("Data Source=") & (datapath), "", "")
-        End If
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
-        rsest.Open("select * from [items] where [SectionNumber] = " _
-                   & CStr(inta) & " and [GroupNumber] = " & CStr(intx) _
-                   & " Order By   subsectionnumber,subtag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-
     End Sub
 
     ''' <summary>

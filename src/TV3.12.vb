@@ -94,51 +94,6 @@ Partial Public Class TV3
         End If
     End Sub
 
-    Private Sub datasource_update()
-
-        'upgrades datasource
-        On Error GoTo LineError
-
-        If dbestconn.State = 1 Then dbestconn.Close()
-        If dbestconn.State = 0 Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
-
-        If rsest.State = 1 Then rsest.Close()
-        rsest.Open("select * from items", dbestconn, 3, 3)
-
-        inta = rsest.Fields.Count
-        ' Sixteen fields is the older layout and gets the three group columns added. Nineteen is
-        ' already upgraded, and any other count is only reported.
-        If inta = 16 Then
-            If rsest.State = 1 Then rsest.Close()
-            rsest.Open("Alter Table items Add Column GroupNumber Integer ", dbestconn, 2, 3)
-
-            If rsest.State = 1 Then rsest.Close()
-            rsest.Open("Alter Table items Add Column GroupName Text(35) ", dbestconn, 2, 3)
-
-            If rsest.State = 1 Then rsest.Close()
-            rsest.Open("Alter Table items Add Column GroupTag Integer ", dbestconn, 2, 3)
-
-        ElseIf inta <> 19 Then
-            MsgBox("Unreconized Data Format")
-        End If
-
-LineContinue:
-        If rsest.State = 1 Then rsest.Close()
-        If dbestconn.State = 1 Then dbestconn.Close()
-
-
-
-        Exit Sub
-
-' The message is shown, then execution resumes at the cleanup, so the recordset and connection are
-' still closed.
-LineError:
-        MsgBox(Err.Description)
-
-        Resume LineContinue
-
-    End Sub
-
     Private Sub txtMarkUp_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMarkUp.TextChanged, txtMatCost.TextChanged
         ' Empty, "0" or "." in the markup box hides the result instead of converting it.
         If txtMarkUp.Text <> "" And txtMarkUp.Text <> "0" And txtMarkUp.Text <> "." Then

@@ -362,7 +362,7 @@ L0:
         rsest.Update()
         close_rsest()
         ' Restores the system window colour after saving.
-        txtCatalogNo.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        txtCatalogNo.BackColor = System.Drawing.SystemColors.Window
     End Sub
     Private Sub txtDescription_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtDescription.Enter
         '--------------------------------------------------------

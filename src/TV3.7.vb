@@ -4,7 +4,7 @@ Partial Public Class TV3
 	Private Sub txtDescription_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtDescription.Leave
 		' Text unchanged from TDTEXT means nothing to save, only the colour is reset.
 		If txtDescription.Text = TDTEXT Then
-			txtDescription.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+			txtDescription.BackColor = System.Drawing.SystemColors.Window
 			Exit Sub
 		End If
 		If TreeView3.SelectedNode Is Nothing Then Exit Sub
@@ -28,7 +28,7 @@ Partial Public Class TV3
 		nodeselected1.Text = txtDescription.Text
 		nodeselected1.EndEdit(True)
 		tv_ale(txtDescription.Text)
-		txtDescription.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtDescription.BackColor = System.Drawing.SystemColors.Window
 	End Sub
 
 
@@ -91,7 +91,7 @@ Partial Public Class TV3
 		rsest.Fields(6).Value = txtLabRate.Text
 		rsest.Update()
 		close_rsest()
-		txtLabRate.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtLabRate.BackColor = System.Drawing.SystemColors.Window
 
 	End Sub
 
@@ -137,7 +137,7 @@ Partial Public Class TV3
 
 	Private Sub txtMarkUp_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMarkUp.Leave
 		' Markup resets its colour before the empty check, unlike the other boxes.
-		txtMarkUp.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtMarkUp.BackColor = System.Drawing.SystemColors.Window
 		If txtMarkUp.Text = "" Then
 			Exit Sub
 		End If
@@ -210,7 +210,7 @@ EventExitSub:
 		rsest.Fields(5).Value = txtMatCost.Text
 		rsest.Update()
 		close_rsest()
-		txtMatCost.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtMatCost.BackColor = System.Drawing.SystemColors.Window
 	End Sub
 
 	Private Sub txtMfr_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtMfr.Enter
@@ -245,7 +245,7 @@ EventExitSub:
 		rsest.Fields(1).Value = txtMfr.Text
 		rsest.Update()
 		close_rsest()
-		txtMfr.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtMfr.BackColor = System.Drawing.SystemColors.Window
 	End Sub
 
 
@@ -294,7 +294,7 @@ EventExitSub:
 		rsest.Fields(7).Value = txtTax.Text
 		rsest.Update()
 		close_rsest()
-		txtTax.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtTax.BackColor = System.Drawing.SystemColors.Window
 	End Sub
 
 
@@ -329,7 +329,7 @@ EventExitSub:
 		rsest.Fields(4).Value = txtUnit.Text
 		rsest.Update()
 		close_rsest()
-		txtUnit.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+		txtUnit.BackColor = System.Drawing.SystemColors.Window
 	End Sub
 
 	''' <summary>

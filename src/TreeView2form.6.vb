@@ -535,7 +535,7 @@ Partial Friend Class TreeView2form
     End Sub
 
     Private Sub txtMfr_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMfr.Leave, txtSectionName.Leave, txtTax.Leave, txtUnit.Leave, txtmarkup.Leave
-        sender.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        sender.BackColor = System.Drawing.SystemColors.Window
         If sender Is txtSectionName(1) Or sender.ReadOnly Or sender.Text = "" Or TreeView3.SelectedNode Is Nothing Then Exit Sub
         If Strings.Left(TreeView3.SelectedNode.Tag, 4) <> "part" Then Exit Sub
         findmatch(CStr(TreeView3.SelectedNode.Tag))

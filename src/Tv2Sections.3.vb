@@ -94,21 +94,4 @@ Partial Friend Class TV2Sections
 		
 	End Sub
 	
-	Public Sub open_group_subcategory(ByVal node_x As System.Windows.Forms.TreeNode)
-		
-		disect_subcat_tag(node_x.Tag)
-		' The group is the parent node of the subcategory.
-		disect_group_tag(node_x.Parent.Tag)
-		intx = subsectionNumber
-		inta = Section_Number
-		If dbestconn.State = 0 Then
-			dbestconn.Open(dftprovstring & "Data Source=" & datapath)
-		End If
-		' The recordset must be closed before it can be opened again.
-		If rsest.State = 1 Then
-			rsest.Close()
-		End If
-		rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [GroupNumber] = " & GroupNumber & " and [subSectionNumber] = " & intx & " Order By   Tag,grouptag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-		
-	End Sub
 End Class

@@ -374,35 +374,6 @@ Partial Friend Class ZalveNex
 		
 	End Sub
 
-    ''' <summary>
-    ''' Returns nothing. The result is left in strFileName, and the shared stra, strb, strc, strx,
-    ''' intx, a, c and X are all overwritten, so callers lose their earlier values.
-    ''' </summary>
-    Public Function get_filename(ByVal fullpath As String)
-        stra = fullpath
-        intx = Len(stra)
-        a = 1 : c = 1 : X = 0 : strc = ""
-        ' Scans from the end of the path toward the start until it meets a backslash or a slash.
-        While c <> 0
-            X = X + 1
-            strb = Microsoft.VisualBasic.Right(stra, X)
-            strx = Microsoft.VisualBasic.Left(strb, 1)
-
-            If strx = ("\") Or strx = "/" Then
-                c = 0
-                ' At this point a equals X, so a - 1 is the number of characters after the
-                ' backslash. For "C:\Est\Job1.est" the loop stops at X = 9 and returns "Job1.est".
-                strc = Microsoft.VisualBasic.Right(stra, a - 1)
-            End If
-            a = a + 1
-        End While
-        'retrieve the opening file name after the following rule
-        If Len(strc) > 30 Then strc = Microsoft.VisualBasic.Right(strc, 30)
-
-        strFileName = strc
-
-    End Function
-
    
 	
 	Private Sub Form_Terminate_Renamed()
