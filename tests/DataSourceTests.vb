@@ -317,13 +317,13 @@ Public Class DataSourceTests
                "INSERT INTO pricelist VALUES ('ACME', 'A1', 'Anchor Bolt', 'ea', 1.25, 0.1, 'Hardware'), ('ACME', 'N2', 'Nail Box', 'bx', 8, 0.05, 'Hardware'), ('ZED', 'G3', 'Grout', 'bag', 14.5, 0.4, 'Masonry')")
     End Sub
 
-    ''' <summary>DataSources > Convert DataSource on the vendor file; map maps target i to source column (DefineDataRelationships), or Nothing to cancel there.</summary>
-    Private Sub Convert(ByVal dir As String, ByVal map() As Integer)
+    ''' <summary>DataSources > Convert DataSource on the vendor file (or the given .xls); map maps target i to source column (DefineDataRelationships), or Nothing to cancel there.</summary>
+    Private Sub Convert(ByVal dir As String, ByVal map() As Integer, Optional ByVal xls As String = Nothing)
         OnUi(Sub()
                  ShowMain()
                  Dim ct = Global.Estimating_Lite.My.MyProject.Forms.ConvertTables
-                 PickFile(ct.OpenFileDialog1, dir & "vendor.mdb")
-                 InputText("pricelist")
+                 PickFile(ct.OpenFileDialog1, If(xls, dir & "vendor.mdb"))
+                 If xls Is Nothing Then InputText("pricelist")
                  OnModal(Of DefineDataRelationships)(Sub(f)
                                                          If map Is Nothing Then f.Command1(1).PerformClick() : Return
                                                          For i = 0 To 8
@@ -356,6 +356,21 @@ Public Class DataSourceTests
             Assert.Equal(1L, Items(est, "Description = 'Grout' and SectionNumber = 1 and SectionName = 'Masonry'"))
             Convert(dir, Nothing)
             Assert.Equal(4L, Items(est, "1"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ConvertDataSourceReadsAnExcelWorksheetWithItsHeaderRow()
+        Dim dir = NewDataFolder()
+        Dim est = dir & "Default.est"
+        Try
+            ' tests/Data/pricelist.xls: Manufacturer, Catalog No, Description, Unit, Cost, Labor, Section and three rows.
+            Convert(dir, New Integer() {0, 1, 2, 3, 4, 5, 7, 6, 8}, IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data", "pricelist.xls"))
+            Assert.Equal(3L, Items(est, "1"))
+            Assert.Equal(1L, Items(est, "Tag = 1 and Mfr = 'ACME' and Catalogno = 'C10' and Description = 'Conduit 1/2in' and Unit = 'ft' and Matcost = 0.75 and Labrate = 0.05 and SectionNumber = 1 and SectionName = 'Conduit'"))
+            Assert.Equal(1L, Items(est, "Description = 'Panel 100A' and Matcost = 120.5 and SectionNumber = 2 and SectionName = 'Panels'"))
         Finally
             CloseAll()
         End Try
