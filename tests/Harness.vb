@@ -134,6 +134,27 @@ Public Module Harness
         t.Start()
     End Sub
 
+    ''' <summary>
+    ''' Types text into the next modal box (InputBox: its text box; file dialogs: the file name
+    ''' box) and presses its button.
+    ''' </summary>
+    Public Sub Fill(ByVal text As String, ByVal button As String)
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms
+                                   If f.Modal Then
+                                       t.Stop()
+                                       Dim box As Control = AllControls(f).FirstOrDefault(Function(x) x.GetType() Is GetType(ComboBox) AndAlso CType(x, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)
+                                       If box Is Nothing Then box = AllControls(f).OfType(Of TextBox)().First(Function(x) x.Visible)
+                                       box.Text = text
+                                       AllControls(f).OfType(Of Button)().First(Function(x) x.Text.Replace("&", "").StartsWith(button)).PerformClick()
+                                       Return
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+    End Sub
+
     Public Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
         Dim list As New List(Of Control)
         For Each child As Control In c.Controls

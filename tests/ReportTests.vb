@@ -75,22 +75,6 @@ Public Class ReportTests
         watch.Start()
     End Sub
 
-    ''' <summary>Types text into the next modal box and presses its button.</summary>
-    Private Sub Fill(ByVal text As String, ByVal button As String)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.Modal Then
-                                       t.Stop()
-                                       AllControls(f).OfType(Of TextBox)().First().Text = text
-                                       AllControls(f).OfType(Of Button)().First(Function(b) b.Text.StartsWith(button)).PerformClick()
-                                       Return
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Sub Finish()
         If watch IsNot Nothing Then OnUi(Sub() watch.Stop())
         CloseAll()

@@ -15,22 +15,6 @@ Public Class SectionAssemblyTests
         c.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(c, New Object() {e})
     End Sub
 
-    ''' <summary>Types text into the next modal box (InputBox) and presses its button.</summary>
-    Private Sub Fill(ByVal text As String, ByVal button As String)
-        Dim t As New System.Windows.Forms.Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.Modal Then
-                                       t.Stop()
-                                       AllControls(f).OfType(Of TextBox)().First(Function(b) b.Visible).Text = text
-                                       AllControls(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "").StartsWith(button)).PerformClick()
-                                       Return
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-    End Sub
-
     Private Function Db(ByVal sql As String, ByVal ParamArray values() As Object) As Object
         Return Scalar(Folder & "estimate.mdb", sql, values)
     End Function
