@@ -179,7 +179,6 @@ Namespace Global.ADODB
     End Class
 
     Public Class Parameter
-        Friend Name As String
         Friend Value As Object
     End Class
 
@@ -198,7 +197,7 @@ Namespace Global.ADODB
         Public ReadOnly Property Parameters As New Parameters
 
         Public Function CreateParameter(Optional ByVal Name As String = "", Optional ByVal Type As DataTypeEnum = 0, Optional ByVal Direction As ParameterDirectionEnum = ParameterDirectionEnum.adParamInput, Optional ByVal Size As Integer = 0, Optional ByVal Value As Object = Nothing) As Parameter
-            Return New Parameter With {.Name = Name, .Value = Value}
+            Return New Parameter With {.Value = Value}
         End Function
     End Class
 

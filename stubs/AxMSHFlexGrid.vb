@@ -8,13 +8,11 @@ Namespace Global.AxMSHierarchicalFlexGridLib
     ''' <summary>Arguments of the grid's MouseUp event (VB6 MouseUp(Button, Shift, x, y)).</summary>
     Public Class DMSHFlexGridEvents_MouseUpEvent
         Public button As Short
-        Public shift As Short
         Public x As Integer
         Public y As Integer
 
         Public Sub New(ByVal button As Short, ByVal shift As Short, ByVal x As Integer, ByVal y As Integer)
             Me.button = button
-            Me.shift = shift
             Me.x = x
             Me.y = y
         End Sub
@@ -49,11 +47,6 @@ Namespace Global.AxMSHierarchicalFlexGridLib
         Private ReadOnly vBar As New GridVScrollBar
         Private ReadOnly hBar As New GridHScrollBar
 
-        ''' <summary>TextMatrix(row, col) in property form, for the callers that write it so.</summary>
-        Public ReadOnly TextMatrix As TextMatrixAccessor
-        ''' <summary>ColWidth(col) in property form (twips), for the callers that write it so.</summary>
-        Public ReadOnly ColWidth As ColWidthAccessor
-
         Public Event Scroll As EventHandler
         Public Event DblClick As EventHandler
         Public Event LeaveCell As EventHandler
@@ -63,8 +56,6 @@ Namespace Global.AxMSHierarchicalFlexGridLib
             SetStyle(ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.Selectable, True)
             BackColor = SystemColors.Window
             TabStop = True
-            TextMatrix = New TextMatrixAccessor(Me)
-            ColWidth = New ColWidthAccessor(Me)
             Cols = 2
             Rows = 2
             vBar.Visible = False
@@ -250,11 +241,6 @@ Namespace Global.AxMSHierarchicalFlexGridLib
             Invalidate()
         End Sub
 
-        Public Function get_ColWidth(ByVal index As Integer) As Integer
-            If index < 0 OrElse index >= Cols Then Err.Raise(30010, , "Invalid Col value")
-            Return widths(index)
-        End Function
-
         Public Sub set_ColWidth(ByVal index As Integer, ByVal value As Integer)
             If index < 0 OrElse index >= Cols Then Err.Raise(30010, , "Invalid Col value")
             widths(index) = Math.Max(0, value)
@@ -379,38 +365,6 @@ Namespace Global.AxMSHierarchicalFlexGridLib
                 Return RowHeight * TwipsPerPixel
             End Get
         End Property
-
-        ' ---- accessors for the property forms ----
-
-        Public NotInheritable Class TextMatrixAccessor
-            Private ReadOnly grid As AxMSHFlexGrid
-            Friend Sub New(ByVal grid As AxMSHFlexGrid)
-                Me.grid = grid
-            End Sub
-            Default Public Property Item(ByVal row As Integer, ByVal col As Integer) As String
-                Get
-                    Return grid.get_TextMatrix(row, col)
-                End Get
-                Set(ByVal value As String)
-                    grid.set_TextMatrix(row, col, value)
-                End Set
-            End Property
-        End Class
-
-        Public NotInheritable Class ColWidthAccessor
-            Private ReadOnly grid As AxMSHFlexGrid
-            Friend Sub New(ByVal grid As AxMSHFlexGrid)
-                Me.grid = grid
-            End Sub
-            Default Public Property Item(ByVal index As Integer) As Integer
-                Get
-                    Return grid.get_ColWidth(index)
-                End Get
-                Set(ByVal value As Integer)
-                    grid.set_ColWidth(index, value)
-                End Set
-            End Property
-        End Class
 
         ' ---- internals ----
         ' The scroll bars never take the focus from the grid.
@@ -772,11 +726,7 @@ Namespace Global.AxMSHierarchicalFlexGridLib
             If (e.Button And MouseButtons.Left) <> 0 Then button = button Or 1S
             If (e.Button And MouseButtons.Right) <> 0 Then button = button Or 2S
             If (e.Button And MouseButtons.Middle) <> 0 Then button = button Or 4S
-            Dim shift As Short = 0
-            If (ModifierKeys And Keys.Shift) <> 0 Then shift = shift Or 1S
-            If (ModifierKeys And Keys.Control) <> 0 Then shift = shift Or 2S
-            If (ModifierKeys And Keys.Alt) <> 0 Then shift = shift Or 4S
-            RaiseEvent MouseUpEvent(Me, New DMSHFlexGridEvents_MouseUpEvent(button, shift, e.X, e.Y))
+            RaiseEvent MouseUpEvent(Me, New DMSHFlexGridEvents_MouseUpEvent(button, 0, e.X, e.Y))
         End Sub
 
         Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)

@@ -5,7 +5,6 @@ Namespace Global.Microsoft.Reporting.WinForms
 
     Public Enum ZoomMode
         FullPage = 0
-        PageWidth = 1
         Percent = 2
     End Enum
 

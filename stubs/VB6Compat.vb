@@ -10,9 +10,6 @@ Namespace Global.Microsoft.VisualBasic.Compatibility.VB6
 
         Private ReadOnly elements As New Dictionary(Of Short, T)
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(ByVal container As System.ComponentModel.IContainer)
             If container IsNot Nothing Then container.Add(Me)
         End Sub
