@@ -563,15 +563,7 @@ Partial Friend Class AsemblyEditForm
 	''' rows whose [job id] is IdNumber, ordered by Tag. The id goes in as a parameter.
 	''' </summary>
 	Sub open_AssemblyDetail()
-		If eddbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
-			eddbconn.Open(dftprovstring & dftopenstring)
-		End If
-		If edrs.State = ADODB.ObjectStateEnum.adStateOpen Then edrs.Close()
-		Dim cmd As New ADODB.Command
-		cmd.ActiveConnection = eddbconn
-		cmd.CommandText = "select * from [AssemblyDetail] where [job id] = ? Order By Tag"
-		cmd.Parameters.Append(cmd.CreateParameter("job id", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(IdNumber)))
-		edrs.Open(cmd, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+		open_key(edrs, eddbconn, "select * from [AssemblyDetail] where [job id] = ? Order By Tag", CDbl(IdNumber))
 	End Sub
 	
 	''' <summary>

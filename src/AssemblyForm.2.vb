@@ -584,15 +584,7 @@ Partial Friend Class AssemblyForm
     ''' is the id in IdNumber, ordered by Tag. The id goes in as a parameter.
     ''' </summary>
     Sub open_AssemblyDetail()
-        If eddbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
-            eddbconn.Open(dftprovstring & dftopenstring)
-        End If
-        If edrs.State = ADODB.ObjectStateEnum.adStateOpen Then edrs.Close()
-        Dim cmd As New ADODB.Command
-        cmd.ActiveConnection = eddbconn
-        cmd.CommandText = "select * from [AssemblyDetail] where [job id] = ? Order By Tag"
-        cmd.Parameters.Append(cmd.CreateParameter("job id", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, Val(IdNumber.Text)))
-        edrs.Open(cmd, , ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
+        open_key(edrs, eddbconn, "select * from [AssemblyDetail] where [job id] = ? Order By Tag", Val(IdNumber.Text))
     End Sub
     ''' <summary>
     ''' The detail records of this form are the assembly's lines, so open_ and findrecord both leave

@@ -132,7 +132,7 @@ Friend Class EstAssemblyDetail
     ''' Opens airs on the assembly's EstAsmInfo row.
     ''' </summary>
     Sub findrecordEA()
-        EstSecForm.open_key(airs, aidbconn, "select * from EstAsmInfo where [ID#] = ?", EAId)
+        open_key(airs, aidbconn, "select * from EstAsmInfo where [ID#] = ?", EAId)
     End Sub
 
     ''' <summary>
@@ -335,14 +335,14 @@ Friend Class EstAssemblyDetail
     Friend Shared Sub insert_assembly(ByVal grid As AxMSHierarchicalFlexGridLib.AxMSHFlexGrid, ByVal name As String)
         Dim asmname As String
         Dim desc, mode, rate As Object
-        EstSecForm.open_key(airs, aidbconn, "select * from AssemblyInfo where Name = ?", name)
+        open_key(airs, aidbconn, "select * from AssemblyInfo where Name = ?", name)
         If airs.BOF Then
             airs.Close()
             aidbconn.Close()
             MsgBox("Assembly " & name & " Not Found!", MsgBoxStyle.OkOnly)
             Exit Sub
         End If
-        EstSecForm.open_key(adrs, addbconn, "select * from AssemblyDetail where [job id] = ? order by tag", airs.Fields(0).Value)
+        open_key(adrs, addbconn, "select * from AssemblyDetail where [job id] = ? order by tag", airs.Fields(0).Value)
         desc = airs.Fields(2).Value
         mode = airs.Fields(9).Value
         rate = airs.Fields(10).Value
@@ -357,7 +357,7 @@ Friend Class EstAssemblyDetail
         asmname = "ASM: " & name
         a = 2
         Do
-            EstSecForm.open_key(airs, aidbconn, "select * from EstAsmInfo where Name = ? and jobid = ?", asmname, jobidnumber)
+            open_key(airs, aidbconn, "select * from EstAsmInfo where Name = ? and jobid = ?", asmname, jobidnumber)
             If airs.BOF Then Exit Do
             asmname = "ASM: " & name & "-#" & CStr(a)
             a = a + 1

@@ -235,26 +235,6 @@ Partial Friend Class EstSecForm
     ' EstAssemblyDetail) whose [job id] is its id, line k on grid row k + 1.
 
     ''' <summary>
-    ''' Opens rs (static, optimistic) on sql through conn (opened if closed), with keys in place of
-    ''' the ? marks in order: strings as text, anything else as a number.
-    ''' </summary>
-    Friend Shared Sub open_key(ByVal rs As ADODB.Recordset, ByVal conn As ADODB.Connection, ByVal sql As String, ByVal ParamArray keys() As Object)
-        Dim cmd As New ADODB.Command
-        If conn.State = ADODB.ObjectStateEnum.adStateClosed Then conn.Open(dftprovstring & dftopenstring)
-        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
-        cmd.ActiveConnection = conn
-        cmd.CommandText = sql
-        For Each key As Object In keys
-            If TypeOf key Is String Then
-                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, key))
-            Else
-                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(key)))
-            End If
-        Next
-        rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
-    End Sub
-
-    ''' <summary>
     ''' Opens edrs, updatable, on the lines of id in table, in Tag order.
     ''' </summary>
     Friend Shared Sub open_lines(ByVal table As String, ByVal id As Integer)

@@ -571,15 +571,7 @@ leaveEstAsmInfofromEstimateDetail:
         TotalTax.Text = FormatCurrency(tottax, 2)
         txtTotal.Text = FormatCurrency(totmat + totlab + tottax, 2)
         If jobidnumber <> 0 Then
-            If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
-                eirsdbconn.Open(dftprovstring & dftopenstring)
-            End If
-            If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
-            Dim cmd As New ADODB.Command
-            cmd.ActiveConnection = eirsdbconn
-            cmd.CommandText = "select * from [EstimateInfo] where [JobId#] = ?"
-            cmd.Parameters.Append(cmd.CreateParameter("JobId", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(jobidnumber)))
-            eirs.Open(cmd, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+            open_key(eirs, eirsdbconn, "select * from [EstimateInfo] where [JobId#] = ?", jobidnumber)
             If Not eirs.BOF Then
                 eirs.Fields(7).Value = totmat + totlab + tottax
                 eirs.Update()
@@ -714,26 +706,6 @@ leaveEstAsmInfofromEstimateDetail:
         Loop
         close_EstimateDetail()
         recaculate_flexgridTotals()
-    End Sub
-
-    ''' <summary>
-    ''' Opens rs (static, optimistic) on sql through conn, with keys in place of the ? marks in
-    ''' order: strings as text, anything else as a number.
-    ''' </summary>
-    Private Sub open_key(ByVal rs As ADODB.Recordset, ByVal conn As ADODB.Connection, ByVal sql As String, ByVal ParamArray keys() As Object)
-        Dim cmd As New ADODB.Command
-        If conn.State = ADODB.ObjectStateEnum.adStateClosed Then conn.Open(dftprovstring & dftopenstring)
-        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
-        cmd.ActiveConnection = conn
-        cmd.CommandText = sql
-        For Each key As Object In keys
-            If TypeOf key Is String Then
-                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, key))
-            Else
-                cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(key)))
-            End If
-        Next
-        rs.Open(cmd, , CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
     End Sub
 
     ''' <summary>

@@ -418,15 +418,7 @@ Err_Renamed:
     ''' it (eirs.Close or close_ei).
     ''' </summary>
     Sub findrecordEI()
-        If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then
-            eirsdbconn.Open(dftprovstring & dftopenstring)
-        End If
-        If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
-        Dim cmd As New ADODB.Command
-        cmd.ActiveConnection = eirsdbconn
-        cmd.CommandText = "select * from [EstimateInfo] where [JobId#] = ?"
-        cmd.Parameters.Append(cmd.CreateParameter("JobId", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(jobidnumber)))
-        eirs.Open(cmd, , CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
+        open_key(eirs, eirsdbconn, "select * from [EstimateInfo] where [JobId#] = ?", jobidnumber)
     End Sub
 
     ''' <summary>

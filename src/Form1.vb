@@ -39,18 +39,9 @@ Friend Module ReportTables
     Friend Function FillReportTable(ByVal ds As DataSet, ByVal tableName As String, ByVal sql As String, ByVal ParamArray values() As Object) As Integer
         Dim conn As New ADODB.Connection
         Dim rs As New ADODB.Recordset
-        Dim cmd As New ADODB.Command
-        Dim adapter As New System.Data.OleDb.OleDbDataAdapter
-        Dim v As Object
         If ds.Tables.Contains(tableName) Then ds.Tables(tableName).Clear()
-        conn.Open(dftprovstring & dftopenstring)
-        cmd.ActiveConnection = conn
-        cmd.CommandText = sql
-        For Each v In values
-            cmd.Parameters.Append(cmd.CreateParameter("", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(v)))
-        Next
-        rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-        FillReportTable = adapter.Fill(ds, rs, tableName)
+        open_key(rs, conn, sql, values)
+        FillReportTable = New System.Data.OleDb.OleDbDataAdapter().Fill(ds, rs, tableName)
         rs.Close()
         conn.Close()
     End Function

@@ -661,7 +661,7 @@ LineError:
     Public Sub findrecordSI()
         If eirsdbconn.State = ADODB.ObjectStateEnum.adStateClosed Then eirsdbconn.Open(dftprovstring & dftopenstring)
         If eirs.State = ADODB.ObjectStateEnum.adStateOpen Then eirs.Close()
-        open_with_values(eirs, eirsdbconn, "select * from SectionInfo Where jobid = ? And [id#] = ?", jobidnumber, SecDetailId)
+        open_key(eirs, eirsdbconn, "select * from SectionInfo Where jobid = ? And [id#] = ?", jobidnumber, SecDetailId)
     End Sub
 
     ''' <summary>
@@ -671,19 +671,22 @@ LineError:
     Public Sub findID()
         If aidbconn.State = ADODB.ObjectStateEnum.adStateClosed Then aidbconn.Open(dftprovstring & dftopenstring)
         If airs.State = ADODB.ObjectStateEnum.adStateOpen Then airs.Close()
-        open_with_values(airs, aidbconn, "select * from AssemblyInfo where Name = ?", stra)
+        open_key(airs, aidbconn, "select * from AssemblyInfo where Name = ?", stra)
         If airs.BOF Then IdNumber = 0 Else IdNumber = airs.Fields(0).Value
         airs.Close()
         aidbconn.Close()
     End Sub
 
     ''' <summary>
-    ''' Opens rs (static, optimistic) on sql through conn, with values taking the place of the ?
-    ''' marks in order: strings as text, anything else as a number.
+    ''' Opens rs (static, optimistic) on sql through conn (opened on the estimate DB if closed),
+    ''' with values taking the place of the ? marks in order: strings as text, anything else as a
+    ''' number.
     ''' </summary>
-    Private Sub open_with_values(ByVal rs As ADODB.Recordset, ByVal conn As ADODB.Connection, ByVal sql As String, ByVal ParamArray values() As Object)
+    Public Sub open_key(ByVal rs As ADODB.Recordset, ByVal conn As ADODB.Connection, ByVal sql As String, ByVal ParamArray values() As Object)
         Dim cmd As New ADODB.Command
         Dim v As Object
+        If conn.State = ADODB.ObjectStateEnum.adStateClosed Then conn.Open(dftprovstring & dftopenstring)
+        If rs.State = ADODB.ObjectStateEnum.adStateOpen Then rs.Close()
         cmd.ActiveConnection = conn
         cmd.CommandText = sql
         For Each v In values
@@ -804,7 +807,7 @@ dun:
         Dim jobid As Integer = Val(InputBox("Job Id# of the estimate to export", "ZalveNex", CStr(jobidnumber)))
         If jobid = 0 Then Exit Sub
         conn.Open(dftprovstring & dftopenstring)
-        open_with_values(rs, conn, "select * from [EstimateInfo] where [JobId#] = ?", jobid)
+        open_key(rs, conn, "select * from [EstimateInfo] where [JobId#] = ?", jobid)
         If rs.BOF Then
             rs.Close()
             conn.Close()
@@ -814,7 +817,7 @@ dun:
         estadapter.Fill(estds, rs, "EstimateInfo")
         rs.Close()
         For i = 0 To 5
-            open_with_values(rs, conn, sqls(i), jobid)
+            open_key(rs, conn, sqls(i), jobid)
             estadapter.Fill(estds, rs, tables(i))
             rs.Close()
         Next
@@ -877,7 +880,7 @@ dun:
         rs.Update()
         jobid = rs.Fields(1).Value
         rs.Close()
-        open_with_values(rs, conn, "select * from [CustomerInfo] where CustomerName = ?", row(0) & "")
+        open_key(rs, conn, "select * from [CustomerInfo] where CustomerName = ?", row(0) & "")
         If rs.BOF Then
             For Each row In estds.Tables("CustomerInfo").Rows
                 rs.AddNew()

@@ -47,29 +47,14 @@ Namespace estimateDataSet1TableAdapters
     Public Class CustomerInfoTableAdapter
         Inherits System.ComponentModel.Component
 
-        Private _clearBeforeFill As Boolean = True
-
-        Public Property ClearBeforeFill() As Boolean
-            Get
-                Return _clearBeforeFill
-            End Get
-            Set(ByVal value As Boolean)
-                _clearBeforeFill = value
-            End Set
-        End Property
+        Public Property ClearBeforeFill As Boolean = True
 
         Public Function Fill(ByVal dataTable As estimateDataSet1.CustomerInfoDataTable, ByVal CustomerName As String) As Integer
             Dim conn As New ADODB.Connection
             Dim rs As New ADODB.Recordset
-            Dim cmd As New ADODB.Command
-            Dim adapter As New System.Data.OleDb.OleDbDataAdapter
             If Me.ClearBeforeFill Then dataTable.Clear()
-            conn.Open(dftprovstring & dftopenstring)
-            cmd.ActiveConnection = conn
-            cmd.CommandText = "select * from [CustomerInfo] where [CustomerName] = ?"
-            cmd.Parameters.Append(cmd.CreateParameter("CustomerName", ADODB.DataTypeEnum.adVarWChar, ADODB.ParameterDirectionEnum.adParamInput, 255, CustomerName))
-            rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-            Fill = adapter.Fill(dataTable.DataSet, rs, dataTable.TableName)
+            open_key(rs, conn, "select * from [CustomerInfo] where [CustomerName] = ?", CustomerName)
+            Fill = New System.Data.OleDb.OleDbDataAdapter().Fill(dataTable.DataSet, rs, dataTable.TableName)
             If rs.State = 1 Then rs.Close()
             If conn.State = 1 Then conn.Close()
         End Function

@@ -57,29 +57,14 @@ Namespace estimateDataSet3TableAdapters
     Public Class EstimateDetailTableAdapter
         Inherits System.ComponentModel.Component
 
-        Private _clearBeforeFill As Boolean = True
-
-        Public Property ClearBeforeFill() As Boolean
-            Get
-                Return _clearBeforeFill
-            End Get
-            Set(ByVal value As Boolean)
-                _clearBeforeFill = value
-            End Set
-        End Property
+        Public Property ClearBeforeFill As Boolean = True
 
         Public Function Fill(ByVal dataTable As estimateDataSet3.EstimateDetailDataTable, ByVal JobID As Integer) As Integer
             Dim conn As New ADODB.Connection
             Dim rs As New ADODB.Recordset
-            Dim cmd As New ADODB.Command
-            Dim adapter As New System.Data.OleDb.OleDbDataAdapter
             If Me.ClearBeforeFill Then dataTable.Clear()
-            conn.Open(dftprovstring & dftopenstring)
-            cmd.ActiveConnection = conn
-            cmd.CommandText = "select * from [EstimateDetail] where [job id] = ? order by Tag"
-            cmd.Parameters.Append(cmd.CreateParameter("JobID", ADODB.DataTypeEnum.adDouble, ADODB.ParameterDirectionEnum.adParamInput, 0, CDbl(JobID)))
-            rs.Open(cmd, , ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockReadOnly)
-            Fill = adapter.Fill(dataTable.DataSet, rs, dataTable.TableName)
+            open_key(rs, conn, "select * from [EstimateDetail] where [job id] = ? order by Tag", CDbl(JobID))
+            Fill = New System.Data.OleDb.OleDbDataAdapter().Fill(dataTable.DataSet, rs, dataTable.TableName)
             If rs.State = 1 Then rs.Close()
             If conn.State = 1 Then conn.Close()
         End Function
