@@ -263,18 +263,18 @@ Partial Friend Class AsemblyEditForm
 	End Sub
 	
 	''' <summary>
-	''' Reports > Assembly Report: the country's assembly report window, as the estimate window opens
-	''' it.
+	''' Reports > Assembly Report: the country's assembly report window, on the assembly in this
+	''' window (its AssemblyInfo row and AssemblyDetail lines).
 	''' </summary>
 	Private Sub PrintAssembly_Click() Handles mnuAssemblyReport.Click
 		If CountryCode = "AU" Then
-			Form7.Show()
+			Form7.ShowAssembly(IdNumber)
 		ElseIf CountryCode = "ZA" Then
-			Form7ZA.Show()
+			Form7ZA.ShowAssembly(IdNumber)
 		ElseIf CountryCode = "USA" Then
-			Form7.Show()
+			Form7.ShowAssembly(IdNumber)
 		ElseIf CountryCode = "UK" Then
-			Form7UK.Show()
+			Form7UK.ShowAssembly(IdNumber)
 		End If
 	End Sub
 	

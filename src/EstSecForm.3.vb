@@ -193,12 +193,20 @@ Partial Friend Class EstSecForm
     ''' on, which saves the description (Leave).
     ''' </summary>
     Private Sub AssemblyDescription_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles AssemblyDescription.KeyPress
-        If eventArgs.KeyChar <> Chr(13) Or crFlag = False Then
-            crFlag = eventArgs.KeyChar = Chr(13)
+        enter_moves_on(eventArgs, MaterialsSelectionButton)
+    End Sub
+
+    ''' <summary>
+    ''' A first Enter in a box starts a new line; a second one in a row is kept out of the box and
+    ''' moves on to nextctl. The estimate window's job name does the same.
+    ''' </summary>
+    Friend Shared Sub enter_moves_on(ByVal e As System.Windows.Forms.KeyPressEventArgs, ByVal nextctl As System.Windows.Forms.Control)
+        If e.KeyChar <> Chr(13) Or crFlag = False Then
+            crFlag = e.KeyChar = Chr(13)
         Else
             crFlag = False
-            eventArgs.Handled = True
-            MaterialsSelectionButton.Focus()
+            e.Handled = True
+            nextctl.Focus()
         End If
     End Sub
 

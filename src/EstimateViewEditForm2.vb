@@ -717,9 +717,10 @@ leaveEstAsmInfofromEstimateDetail:
     End Sub
 
     ''' <summary>
-    ''' Leaving any of the job fields saves all three (an empty one as a space).
+    ''' Leaving any of the job fields saves all three (an empty one as a space). Opening the Reports
+    ''' menu leaves the focus where it is, so it saves them too and the reports read what was typed.
     ''' </summary>
-    Public Sub JobName_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles JobName.LostFocus, JobDescription.LostFocus, AdditionalJobDescription.LostFocus
+    Public Sub JobName_LostFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles JobName.LostFocus, JobDescription.LostFocus, AdditionalJobDescription.LostFocus, mnuReports.Click
         If jobidnumber = 0 Then Exit Sub
         findrecordEI()
         eirs.Fields(3).Value = IIf(JobName.Text = "", " ", JobName.Text)
@@ -896,15 +897,49 @@ leaveEstAsmInfofromEstimateDetail:
         MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFFC0)
     End Sub
 
-    Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.Leave
+    ''' <summary>
+    ''' Leaving the grid, or going to the customer and estimate frame, turns the Edit menu off.
+    ''' </summary>
+    Private Sub MSHFlexGrid2_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.Leave, _MainMainFrame_0.Enter
         menuedit.Enabled = False
     End Sub
 
     ''' <summary>
-    ''' Return/Enter in the customer box picks the customer whose name was typed.
+    ''' A click in the grid marks the cell it lands on and turns the Edit menu on, as entering does.
     ''' </summary>
-    Private Sub CustomerName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CustomerName.KeyPress
-        If eventArgs.KeyChar = Chr(13) Then CustomerName.SelectedIndex = CustomerName.FindStringExact(CustomerName.Text)
+    Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent) Handles MSHFlexGrid2.MouseUpEvent
+        MSHFlexGrid2_Enter(MSHFlexGrid2, New System.EventArgs())
+    End Sub
+
+    ''' <summary>
+    ''' Return/Enter in the customer or assembly box picks the one whose name was typed.
+    ''' </summary>
+    Private Sub CustomerName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles CustomerName.KeyPress, AssemblyCombo.KeyPress
+        Dim box As System.Windows.Forms.ComboBox = eventSender
+        If eventArgs.KeyChar = Chr(13) Then box.SelectedIndex = box.FindStringExact(box.Text)
+    End Sub
+
+    ''' <summary>
+    ''' As in the section window, entering a box or button marks it and leaving unmarks it.
+    ''' </summary>
+    Private Sub MaterialsSelectionButton_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MaterialsSelectionButton.Enter, AddSecButton.Enter, AssemblyButton.Enter, AssemblyCombo.Enter, CellEditor.Enter, CustomerName.Enter, JobName.Enter, List1.Enter
+        eventSender.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+    End Sub
+
+    Private Sub MaterialsSelectionButton_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MaterialsSelectionButton.Leave, AddSecButton.Leave, AssemblyButton.Leave
+        eventSender.BackColor = System.Drawing.SystemColors.Control
+    End Sub
+
+    Private Sub CustomerName_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CustomerName.Leave, AssemblyCombo.Leave, JobName.Leave, List1.Leave
+        eventSender.BackColor = System.Drawing.SystemColors.Window
+    End Sub
+
+    ''' <summary>
+    ''' In the job name a first Enter starts a new line and a second one in a row moves on, which
+    ''' saves the job fields (JobName_LostFocus).
+    ''' </summary>
+    Private Sub JobName_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles JobName.KeyPress
+        EstSecForm.enter_moves_on(eventArgs, MaterialsSelectionButton)
     End Sub
 
     ''' <summary>
@@ -1257,7 +1292,7 @@ leaveEstAsmInfofromEstimateDetail:
         End If
     End Sub
 
-    Public Sub mnuES2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuES2.Click
+    Public Sub mnuES2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuES2.Click, mnuEstSummary.Click
         Cursor = System.Windows.Forms.Cursors.WaitCursor
         ReturnForm = Me
         If CountryCode = "AU" Or CountryCode = "USA" Then

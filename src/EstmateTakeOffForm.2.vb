@@ -53,6 +53,8 @@ Partial Friend Class EstmateTakeOffForm
         Dim strtagasm As String
 		Dim strtagsec As String
 		Dim i As Short
+		' A section's or assembly's own rate converts only its line; the estimate keeps its rate.
+		Dim est_labor_rate As String = labor_rate
 		
 		For i = 0 To MSHFlexGrid2.Rows - 1
 			stra = MSHFlexGrid2.get_TextMatrix(i, 2)
@@ -223,6 +225,7 @@ Partial Friend Class EstmateTakeOffForm
 				End If
 			End If
 		Next i
+		labor_rate = est_labor_rate
 		If airs.State = ADODB.ObjectStateEnum.adStateOpen Then
 			airs.Close()
 		End If

@@ -535,7 +535,7 @@ Err_Renamed:
     ''' Entering the grid turns the Edit menu on once there is an estimate, and marks the current
     ''' cell.
     ''' </summary>
-    Private Sub MSHFlexGrid2_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub MSHFlexGrid2_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MSHFlexGrid2.Enter
         If jobidnumber = 0 Then Exit Sub
         EditMenu.Enabled = True
         MSHFlexGrid2.CellBackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)

@@ -183,6 +183,28 @@ Partial Class EstmateTakeOffForm
     End Sub
 
     ''' <summary>
+    ''' As in the section window, entering a box or button marks it and leaving unmarks it.
+    ''' </summary>
+    Private Sub MaterialsSelectionButton_Enter(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MaterialsSelectionButton.Enter, CellEditor.Enter, CustomerName.Enter
+        eventSender.BackColor = System.Drawing.ColorTranslator.FromOle(&HFFFF80)
+    End Sub
+
+    Private Sub MaterialsSelectionButton_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MaterialsSelectionButton.Leave
+        MaterialsSelectionButton.BackColor = System.Drawing.SystemColors.Control
+    End Sub
+
+    Private Sub CustomerName_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CustomerName.Leave
+        CustomerName.BackColor = System.Drawing.SystemColors.Window
+    End Sub
+
+    ''' <summary>
+    ''' A click in the grid marks the cell it lands on and turns the Edit menu on, as entering does.
+    ''' </summary>
+    Private Sub MSHFlexGrid2_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As AxMSHierarchicalFlexGridLib.DMSHFlexGridEvents_MouseUpEvent) Handles MSHFlexGrid2.MouseUpEvent
+        MSHFlexGrid2_Enter(MSHFlexGrid2, New System.EventArgs())
+    End Sub
+
+    ''' <summary>
     ''' The small scroll bar over the job description switches between it and the additional
     ''' job description, which share one place on the form.
     ''' </summary>

@@ -33,7 +33,7 @@ Friend Class Proposal
         Blocks.Tables.Clear()
         If Not lh Then Blocks.Tables.Add(ReportData.DataTable1.DefaultView.ToTable("Company", False, "CompanyName", "Company Adress", "CompanyAdress2", "CompanyCity", "CompanyState", "CompanyZip", "CompanyPhone", "CompanyPhone1", "LicenseNumber"))
         Blocks.Tables.Add(ReportData.DataTable1.DefaultView.ToTable("Customer", False, "CustomerName", "CustomerAdress", "Customer2ndAdress", "CustomerCity", "CustomerState", "CustomerZip", "CustomerPhone"))
-        Blocks.Tables.Add(ReportData.DataTable1.DefaultView.ToTable("Job", False, "JobID#", "Date", "JobName-Location", "JobDescription", "AdditionalJobDescription"))
+        Blocks.Tables.Add(ReportData.DataTable1.DefaultView.ToTable("Job", False, "JobID#", "Date", "JobName-Location", "JobDescription", "Job Description1"))
         Blocks.Tables.Add(ReportData.DataTable1.DefaultView.ToTable("Total", False, "EstTotal", "nts"))
         Blocks.Tables.Add(ReportData.DataTable1.DefaultView.ToTable("Terms", False, "terms"))
         ShowReportTables(ReportViewer1, Blocks)

@@ -97,6 +97,8 @@ Partial Friend Class TV2Assemblys
     Private Sub TV2Assemblys_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
         TreeView1.HotTracking = True
+        ' No category of this tree is open yet; prevnode1 may still hold one of a closed picker's tree.
+        prevnode1 = Nothing
 
         stra = app_path
 

@@ -159,9 +159,6 @@ Partial Friend Class ZalveNex
 		Else
 			'--country code
 			If IsDbNull(eirs.Fields(10).Value) = False Then
-				' Codes are matched exactly. An unmatched code such as "CA" is kept in
-				' CountryCode, but no country item is checked, and CAToolStripMenuItem is never
-				' set here.
 				CountryCode = eirs.Fields(10).Value
 				If CountryCode = "USA" Then
 					mnuUSA.Checked = True
@@ -197,6 +194,14 @@ Partial Friend Class ZalveNex
                     ZAToolStripMenuItem.Checked = False
                     UKToolStripMenuItem.Checked = False
                     IEToolStripMenuItem.Checked = True
+                End If
+                If CountryCode = "CA" Then
+                    mnuUSA.Checked = False
+                    mnuAU.Checked = False
+                    ZAToolStripMenuItem.Checked = False
+                    UKToolStripMenuItem.Checked = False
+                    IEToolStripMenuItem.Checked = False
+                    CAToolStripMenuItem.Checked = True
                 End If
 			Else
 				CountryCode = "USA"

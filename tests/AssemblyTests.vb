@@ -174,9 +174,37 @@ Public Class AssemblyTests
                      Forms().Form7UK.Close()
                      Forms().ZalveNex.mnuEditAssembly.PerformClick()
                      Forms().AsemblyEditForm.AssemblyName.SelectedItem = "Outlet"
+                     Module1.jobidnumber = 0
                      Forms().AsemblyEditForm.mnuAssemblyReport.PerformClick()
                      Assert.True(Forms().Form7UK.Visible)
+                     Dim lines = Forms().Form7UK.ReportData.DataTable1
+                     Assert.Equal({"Box", "Plate"}, lines.Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Desc1"))).ToArray())
+                     Assert.Equal("Duplex outlet", lines(0)("Description"))
+                     Assert.Equal(5D, lines(1)("ASMTotalMaterial"))
                  End Sub)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    ''' <summary>The picker of a second New Assembly opens its category, though the first picker's tree is gone.</summary>
+    <Fact>
+    Public Sub TheSecondNewAssemblysPickerOpensItsCategory()
+        Dim dir = NewDataFolder()
+        RunSql(dir & "Default.est", Items)
+        Try
+            OnUi(Sub()
+                     For Each name In {"Panel", "Feed"}
+                         Forms().ZalveNex.mnuNewAssembly.PerformClick()
+                         Dim f = Forms().AssemblyForm
+                         f.AssemblyName.Text = name
+                         Raise(f, "AssemblyName_KeyPress", f.AssemblyName, New KeyPressEventArgs(ChrW(13)))
+                         f.MaterialsSelectionButton.PerformClick()
+                         AddParts(Forms().TV2Assemblys, "Box")
+                         f.mnuExit.PerformClick()
+                     Next
+                 End Sub)
+            Assert.Equal(2L, Scalar(dir & "estimate.mdb", "select count(*) from AssemblyDetail where Description = 'Box'"))
         Finally
             CloseAll()
         End Try

@@ -70,6 +70,40 @@ Public Class ExistingEstimateTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A click in the grid turns the Edit menu on again, a second Enter in a row leaves the job name,
+    ''' opening Reports saves the job fields and Enter in the assembly box inserts the typed assembly.
+    ''' </summary>
+    <Fact>
+    Public Sub GridClickJobNameEnterReportsMenuAndAssemblyBoxDoTheirJobs()
+        MakeEstimate()
+        RunSql(dbfile, "INSERT INTO AssemblyInfo (Name, LaborMode) VALUES ('Outlet', 'hrly'); INSERT INTO AssemblyDetail (Tag, Qty, Description, Matcost, [job id]) VALUES (1, 1, 'Box', 3, 1)")
+        Try
+            OnUi(Sub()
+                     Dim f = OpenEstimate()
+                     Raise(f.MSHFlexGrid2, "OnLeave", EventArgs.Empty)
+                     Assert.False(f.menuedit.Enabled)
+                     Raise(f.MSHFlexGrid2, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 30, 0))
+                     Assert.True(f.menuedit.Enabled)
+                     Dim keys = {New KeyPressEventArgs(ChrW(13)), New KeyPressEventArgs(ChrW(13))}
+                     For Each k In keys
+                         Raise(f.JobName, "OnKeyPress", k)
+                     Next
+                     Assert.Equal({False, True}, keys.Select(Function(k) k.Handled).ToArray())
+                     f.AdditionalJobDescription.Text = "Permit by owner"
+                     f.mnuReports.PerformClick()
+                     f.AssemblyButton.PerformClick()
+                     f.AssemblyCombo.Text = "Outlet"
+                     Raise(f.AssemblyCombo, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                     Assert.True(f.AssemblyButton.Visible)
+                 End Sub)
+            Assert.Equal("Permit by owner", Db("SELECT [Job Description1] FROM EstimateInfo WHERE [JobID#] = 636"))
+            Assert.Equal(1L, Db("SELECT COUNT(*) FROM EstAsmInfo WHERE Name = 'ASM: Outlet' AND jobid = 636"))
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub MaterialsSelectionAddsTheDoubleClickedPartAndReturns()
         MakeEstimate()

@@ -128,6 +128,12 @@ Public Class MainWindowTests
             Assert.Equal(1L, Scalar(dir & "sosdft.mdb", "select field1 from sossid"))
             Assert.Equal("TM", Scalar(dir & "estimate.mdb", "select TaxCode from CompanyInfo"))
             Assert.False(Module1.lh)
+            OnUi(Sub()
+                     Click(Main().CAToolStripMenuItem)
+                     Main().CAToolStripMenuItem.Checked = False ' as the window of a new start
+                     ShowMain()
+                     Assert.True(Main().CAToolStripMenuItem.Checked)
+                 End Sub)
         Finally
             CloseAll()
         End Try

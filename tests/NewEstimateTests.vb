@@ -164,6 +164,11 @@ Public Class NewEstimateTests
                      Assert.Equal(FormatCurrency(8, 2), f.TotalLabor.Text)
                      Assert.Equal(FormatCurrency(3.384, 2), f.TotalTax.Text)
                      Assert.Equal(FormatCurrency(67.784, 2), f.txtTotal.Text)
+                     ' Leaving the grid turns the Edit menu off; a click in it turns it on again.
+                     Raise(f.MSHFlexGrid2, "OnLeave", EventArgs.Empty)
+                     Assert.False(f.EditMenu.Enabled)
+                     Raise(f.MSHFlexGrid2, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 30, 0))
+                     Assert.True(f.EditMenu.Enabled)
                  End Sub)
             Assert.Equal(10.0, CDbl(Detail(dir, "Qty", 1)))
             Assert.Equal(30.0, CDbl(Detail(dir, "Totmat", 1)), 6)

@@ -29,7 +29,7 @@ Public Class ReportTests
         RunSql(dir & "estimate.mdb",
             "UPDATE CompanyInfo SET CompanyName = 'Oak Electric', CompanyCity = 'Wichita';" &
             "INSERT INTO CustomerInfo (CustomerName, CustomerAdress, CustomerCity) VALUES ('Bell Farm', '1 Mill Rd', 'Ayr');" &
-            "INSERT INTO EstimateInfo (CustomerName, [JobID#], [Date], [JobName-Location], JobDescription, EstTotal) VALUES ('Bell Farm', 636, '2024-05-01', 'Barn', 'Rewire the barn', 1234.56);" &
+            "INSERT INTO EstimateInfo (CustomerName, [JobID#], [Date], [JobName-Location], JobDescription, [Job Description1], EstTotal) VALUES ('Bell Farm', 636, '2024-05-01', 'Barn', 'Rewire the barn', 'Permit by owner', 1234.56);" &
             "INSERT INTO EstimateDetail (Tag, Mfr, Catalogno, Qty, Description, Unit, Matcost, Totmat, [job id]) VALUES (1, 'ACME', 'C-1', 10, 'Copper Pipe', 'ft', 2.5, 25, 636), (2, '', '', 1, 'ASM: Pump Set', '', 0, 40.5, 636), (3, '', '', 1, 'SEC: Loft', '', 0, 9, 636);" &
             "INSERT INTO EstAsmInfo (Name, Description, jobid, [ID#]) VALUES ('ASM: Pump Set', 'Pump and valve', 636, 7);" &
             "INSERT INTO EstAssemblyDetail (Tag, Mfr, Catalogno, Qty, Description, Unit, Matcost, Totmat, Totlab, Tottax, [job id]) VALUES (1, 'FLO', 'P-9', 1, 'Pump', 'ea', 30, 30, 2, 1.8, 7), (2, 'ACME', 'V-2', 1, 'Ball Valve', 'ea', 10.5, 10.5, 0.5, 0.63, 7);" &
@@ -212,6 +212,7 @@ Public Class ReportTests
                                                 Assert.Equal("Oak Electric", Shown(v, "Company")(0)("CompanyName"))
                                                 Assert.Equal("1 Mill Rd", Shown(v, "Customer")(0)("CustomerAdress"))
                                                 Assert.Equal("Rewire the barn", Shown(v, "Job")(0)("JobDescription"))
+                                                Assert.Equal("Permit by owner", Shown(v, "Job")(0)("Job Description1"))
                                                 Assert.Equal(1234D, Shown(v, "Total")(0)("EstTotal"))
                                                 Assert.Equal("One Thousand Two Hundred Thirty Four Dollars and 56/100", Shown(v, "Total")(0)("nts"))
                                                 Assert.Equal("Net 30", Shown(v, "Terms")(0)("terms"))

@@ -205,6 +205,25 @@ Public Class SectionAssemblyTests
         End Try
     End Sub
 
+    ''' <summary>A section at 30 an hour turns its own labor into units; the estimate keeps pricing units at its 55.</summary>
+    <Fact>
+    Public Sub ASectionsRateLeavesTheEstimatesLaborRate()
+        Dim t = TakeOff()
+        Try
+            OnUi(Sub() NewSection(t, "Loft").Command1.PerformClick())
+            RunSql(Folder & "estimate.mdb", "UPDATE SectionInfo SET LaborMode = 'time', LaborRate = '30', LaborTotal = 60")
+            OnUi(Sub()
+                     Module1.labor_rate = "55"
+                     t.mnul2.PerformClick()
+                     Assert.Equal("2", t.MSHFlexGrid2.get_TextMatrix(2, 5))
+                     Assert.Equal(FormatCurrency(2 * 55, 2), t.TotalLabor.Text)
+                 End Sub)
+            Assert.Equal("55", Module1.labor_rate)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ClosingTheRateBoxWithoutARateKeepsTheSectionHourly()
         Dim t = TakeOff()
