@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Reports > Assembly Report (AU and USA) for the current job: its assemblies' lines with each assembly's totals (the estimateDataSet10 shape).
+''' Reports > Assembly Report (AU and USA) for the current job: its assemblies' lines with each assembly's totals (the estimateDataSet10 shape); from the assembly windows, the same of one stored assembly.
 ''' </summary>
 Friend Class Form7
     Inherits System.Windows.Forms.Form
