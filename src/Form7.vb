@@ -36,12 +36,11 @@ Friend Class Form7
             FillReportTable(ReportData, "DataTable1", "select a.Name, a.Description, d.ItemId, d.[job id], d.Totlab, d.Tottax, d.Labrate, d.Tax, d.Totmat, d.Unit, d.Matcost, d.Qty, a.jobid, a.AssemblyId as [ID#], d.Description as Desc1, " & _
                 "(select sum(Totmat) from AssemblyDetail x where x.[job id] = a.AssemblyId) as ASMTotalMaterial, (select sum(Totlab) from AssemblyDetail x where x.[job id] = a.AssemblyId) as ASMTotalLabor, (select sum(Tottax) from AssemblyDetail x where x.[job id] = a.AssemblyId) as [ASMTotal Tax] " & _
                 "from AssemblyInfo a inner join AssemblyDetail d on d.[job id] = a.AssemblyId where a.AssemblyId = ? order by d.Tag", StoredAssembly)
-            ShowReportTables(ReportViewer1, ReportData)
-            Exit Sub
+        Else
+            FillReportTable(ReportData, "DataTable1", "select e.CustomerName, e.[JobID#], e.[Date], e.[JobName-Location], e.JobDescription, a.Name, a.Description, d.ItemId, d.[job id], d.Totlab, d.Tottax, d.Labrate, d.Tax, d.Totmat, d.Unit, d.Matcost, d.Qty, a.jobid, a.[ID#], d.Description as Desc1, " & _
+                "(select sum(Totmat) from EstAssemblyDetail x where x.[job id] = a.[ID#]) as ASMTotalMaterial, (select sum(Totlab) from EstAssemblyDetail x where x.[job id] = a.[ID#]) as ASMTotalLabor, (select sum(Tottax) from EstAssemblyDetail x where x.[job id] = a.[ID#]) as [ASMTotal Tax] " & _
+                "from EstimateInfo e inner join EstAsmInfo a on a.jobid = e.[JobID#] inner join EstAssemblyDetail d on d.[job id] = a.[ID#] where e.[JobID#] = ? order by a.[ID#], d.Tag", jobidnumber)
         End If
-        FillReportTable(ReportData, "DataTable1", "select e.CustomerName, e.[JobID#], e.[Date], e.[JobName-Location], e.JobDescription, a.Name, a.Description, d.ItemId, d.[job id], d.Totlab, d.Tottax, d.Labrate, d.Tax, d.Totmat, d.Unit, d.Matcost, d.Qty, a.jobid, a.[ID#], d.Description as Desc1, " & _
-            "(select sum(Totmat) from EstAssemblyDetail x where x.[job id] = a.[ID#]) as ASMTotalMaterial, (select sum(Totlab) from EstAssemblyDetail x where x.[job id] = a.[ID#]) as ASMTotalLabor, (select sum(Tottax) from EstAssemblyDetail x where x.[job id] = a.[ID#]) as [ASMTotal Tax] " & _
-            "from EstimateInfo e inner join EstAsmInfo a on a.jobid = e.[JobID#] inner join EstAssemblyDetail d on d.[job id] = a.[ID#] where e.[JobID#] = ? order by a.[ID#], d.Tag", jobidnumber)
         ShowReportTables(ReportViewer1, ReportData)
     End Sub
 
