@@ -435,10 +435,10 @@ Partial Friend Class EstSecForm
     ''' the labor units priced at rate) go to fields 2 to 5 of its info row, open in info (closed
     ''' here), and its line in the estimate (the EstimateDetail line named like the info row, made
     ''' as line SourceRowVariable if there is none) becomes those totals: price the materials, labor
-    ''' in the estimate's terms (money in hourly mode, units at labor_rate in time mode), tax % the
-    ''' tax over the materials, quantity 1 unless it was given. The line is shown in the estimate
-    ''' window it came from: returnflag 2 is the take-off window (as its Insert Assembly sets it),
-    ''' any other value the view/edit window.
+    ''' in the estimate's terms (money in hourly mode; in time mode units at its own rate when it is
+    ''' in time mode too, else at labor_rate), tax % the tax over the materials, quantity 1 unless
+    ''' it was given. The line is shown in the estimate window it came from: returnflag 2 is the
+    ''' take-off window (as its Insert Assembly sets it), any other value the view/edit window.
     ''' </summary>
     Friend Shared Sub carry_totals(ByVal info As ADODB.Recordset, ByVal table As String, ByVal id As Integer, ByVal hrly As Boolean, ByVal rate As String)
         Dim totmat, totlab, tottax As Double
@@ -468,7 +468,13 @@ Partial Friend Class EstSecForm
         End If
         If IsDBNull(edrs.Fields(3).Value) Then edrs.Fields(3).Value = 1
         edrs.Fields(6).Value = totmat
-        If hrlyrate = True Then edrs.Fields(7).Value = totlab Else edrs.Fields(7).Value = totlab / CDbl(labor_rate)
+        If hrlyrate = True Then
+            edrs.Fields(7).Value = totlab
+        ElseIf hrly = False Then
+            edrs.Fields(7).Value = totlab / CDbl(rate)
+        Else
+            edrs.Fields(7).Value = totlab / CDbl(labor_rate)
+        End If
         If totmat = 0 Then edrs.Fields(8).Value = 0 Else edrs.Fields(8).Value = tottax * 100 / totmat
         edrs.Fields(9).Value = edrs.Fields(3).Value * totmat
         edrs.Fields(10).Value = edrs.Fields(3).Value * edrs.Fields(7).Value

@@ -1258,7 +1258,8 @@ leaveEstAsmInfofromEstimateDetail:
 
     ''' <summary>
     ''' Gives each assembly and section line the labor of its EstAsmInfo/SectionInfo row (field 5,
-    ''' LaborTotal): as it is in hourly mode, divided by labor_rate in time mode.
+    ''' LaborTotal): as it is in hourly mode; in time mode divided by the row's own rate (field 10)
+    ''' when the row is in time mode too, else by labor_rate.
     ''' </summary>
     Private Sub update_sec_ASM()
         open_EstimateDetail()
@@ -1270,6 +1271,8 @@ leaveEstAsmInfofromEstimateDetail:
                 If Not airs.BOF Then
                     If hrlyrate = True Then
                         edrs.Fields(7).Value = airs.Fields(5).Value
+                    ElseIf airs.Fields(9).Value & "" = "time" Then
+                        edrs.Fields(7).Value = airs.Fields(5).Value / CDbl(airs.Fields(10).Value)
                     Else
                         edrs.Fields(7).Value = airs.Fields(5).Value / CDbl(labor_rate)
                     End If

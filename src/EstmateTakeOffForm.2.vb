@@ -224,8 +224,8 @@ Partial Friend Class EstmateTakeOffForm
 					
 				End If
 			End If
+			labor_rate = est_labor_rate
 		Next i
-		labor_rate = est_labor_rate
 		If airs.State = ADODB.ObjectStateEnum.adStateOpen Then
 			airs.Close()
 		End If

@@ -205,18 +205,31 @@ Public Class SectionAssemblyTests
         End Try
     End Sub
 
-    ''' <summary>A section at 30 an hour turns its own labor into units; the estimate keeps pricing units at its 55.</summary>
+    ''' <summary>
+    ''' Sections at 30 an hour turn their own labor into units, on Periods Of Time and on Return To
+    ''' Estimate; an hourly one after them goes at the estimate's 55, which the estimate keeps.
+    ''' </summary>
     <Fact>
     Public Sub ASectionsRateLeavesTheEstimatesLaborRate()
         Dim t = TakeOff()
         Try
-            OnUi(Sub() NewSection(t, "Loft").Command1.PerformClick())
-            RunSql(Folder & "estimate.mdb", "UPDATE SectionInfo SET LaborMode = 'time', LaborRate = '30', LaborTotal = 60")
+            OnUi(Sub()
+                     NewSection(t, "Loft").Command1.PerformClick()
+                     NewSection(t, "Porch").Command1.PerformClick()
+                 End Sub)
+            RunSql(Folder & "estimate.mdb", "UPDATE SectionInfo SET LaborMode = 'time', LaborRate = '30', LaborTotal = 60 WHERE Name = 'SEC: Loft'; UPDATE SectionInfo SET LaborTotal = 30 WHERE Name = 'SEC: Porch'")
             OnUi(Sub()
                      Module1.labor_rate = "55"
                      t.mnul2.PerformClick()
                      Assert.Equal("2", t.MSHFlexGrid2.get_TextMatrix(2, 5))
-                     Assert.Equal(FormatCurrency(2 * 55, 2), t.TotalLabor.Text)
+                     Assert.Equal(30 / 55, CDbl(t.MSHFlexGrid2.get_TextMatrix(3, 5)), 6)
+                     Assert.Equal(FormatCurrency(2 * 55 + 30, 2), t.TotalLabor.Text)
+                     Dim s = NewSection(t, "Attic")
+                     Module1.sec_labor_rate = "30"
+                     s.mnul2.PerformClick()
+                     EditCell(s, 2, "4")
+                     s.Command1.PerformClick()
+                     Assert.Equal("2", t.MSHFlexGrid2.get_TextMatrix(4, 5))
                  End Sub)
             Assert.Equal("55", Module1.labor_rate)
         Finally
