@@ -27,7 +27,7 @@ Partial Friend Class AsemblyEditForm
 		
 		X = rsest.RecordCount
 		
-		edrs.MoveFirst()
+		If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
 		Do Until edrs.EOF
 			' Lines with no value to match on keep their current price, labour and tax.
 			If Not IsDbNull(edrs.Fields(4).Value) Then
@@ -87,7 +87,7 @@ Partial Friend Class AsemblyEditForm
 		End If
 		set_cols() 'sets up flexgrid2 OK
 		open_AssemblyDetail()
-		edrs.MoveFirst()
+		If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
 		inta = 2
 		
 		Do Until edrs.EOF
@@ -190,7 +190,7 @@ Partial Friend Class AsemblyEditForm
 		
 		X = rsest.RecordCount
 		
-		edrs.MoveFirst()
+		If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
 		Do Until edrs.EOF
 			If Not IsDbNull(edrs.Fields(4).Value) Then
 				rsest.MoveFirst()
@@ -249,7 +249,7 @@ Partial Friend Class AsemblyEditForm
 		End If
 		set_cols() 'sets up flexgrid2 OK
 		open_AssemblyDetail()
-		edrs.MoveFirst()
+		If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
 		inta = 2
 		
 		Do Until edrs.EOF
