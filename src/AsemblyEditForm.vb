@@ -26,6 +26,7 @@ Partial Friend Class AsemblyEditForm
         ' Row 0 is the header and row 1 holds no record, so a selection that starts there does
         ' nothing.
         If varmmin < 2 Then
+            cutvar = False
             Exit Sub
         End If
         ZalveNex.Visible = False
@@ -94,12 +95,13 @@ Partial Friend Class AsemblyEditForm
             Loop
         Next
         ' Reopen so the deleted records are gone before renumbering. If none remain, the grid is
-        ' cleared and nothing is redrawn.
+        ' cut back to the header and blank row and the totals are recalculated.
         close_AssemblyDetail()
         open_AssemblyDetail()
         If edrs.BOF Then
-            MSHFlexGrid2.Clear()
+            MSHFlexGrid2.Rows = 2
             close_AssemblyDetail()
+            recaculate_flexgridTotals()
             Exit Sub
         End If
         'renumber the list records
