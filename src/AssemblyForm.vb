@@ -33,7 +33,10 @@ Partial Friend Class AssemblyForm
             stb = MSHFlexGrid2.Row
         End If
         ' Rows 0 and 1 hold no record, so a selection that starts there deletes nothing.
-        If sta < 2 Then Exit Sub
+        If sta < 2 Then
+            cutvar = False
+            Exit Sub
+        End If
         ' EditCut_Click sets cutvar just before calling here. It is reset before the answer is
         ' checked, so a No still clears it.
         If cutvar Then
@@ -98,11 +101,12 @@ Partial Friend Class AssemblyForm
         Call close_()
 
         Call open_()
-        ' If the estimate now has no records, the grid is cleared and the renumbering and rebuild
-        ' are skipped.
+        ' If the assembly now has no records, the grid is cut back to the header and blank row, the
+        ' totals are recalculated, and the renumbering and rebuild are skipped.
         If edrs.BOF Then
-            MSHFlexGrid2.Clear()
+            MSHFlexGrid2.Rows = 2
             Call close_()
+            Call recaculate_flexgridTotals()
             Exit Sub
         End If
         ' Gaps are closed in recordset order. For example, deleting 2 and 3 from 1..5 turns 1, 4,
