@@ -91,10 +91,10 @@ Friend Class DefineDataRelationships
                 End If
             Next
         End If
-        ' Sample data always starts at the second record, whatever the source, so the first record
-        ' never shows as data.
+        ' For .xls sources, sample data starts at the second record, since the first holds the
+        ' column names. Other sources start at the first record.
         rsest.MoveFirst()
-        rsest.MoveNext()
+        If InStr(strc, ".xls") Then rsest.MoveNext()
         For a1 = 0 To intx - 1
             If Not IsDBNull(rsest.Fields(a1).Value) Then
                 hdrone(a1) = rsest.Fields(a1).Value
@@ -128,7 +128,7 @@ Friend Class DefineDataRelationships
         intx = rsest.Fields.Count
         intb = 0
         rsest.MoveFirst()
-        rsest.MoveNext()
+        If InStr(strc, ".xls") Then rsest.MoveNext()
         Do While Not rsest.EOF
             b1 = b1 + 1
             MSHFlexGrid1.AddItem(CStr(inta - 1))
