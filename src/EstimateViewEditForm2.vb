@@ -37,6 +37,7 @@ Partial Friend Class EstimateViewEditForm2
 
         ' Rows 0 and 1 hold no estimate line.
         If startrow < 2 Then
+            cutvar = False
             Exit Sub
         End If
 
@@ -86,6 +87,8 @@ Partial Friend Class EstimateViewEditForm2
                             airs.Open("select * from EstAsmInfo Where Name = '" & Replace(stra, "'", "''") & "' and jobid = " & CStr(jobidnumber), aidbconn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                             ' With no matching info row, only the detail line is deleted.
                             If airs.BOF = True Then
+                                airs.Close()
+                                aidbconn.Close()
                                 GoTo leaveEstAsmInfofromEstimateDetail
                             End If
                             stra = airs.Fields(0).Value
@@ -100,6 +103,8 @@ Partial Friend Class EstimateViewEditForm2
                             If airs.State = 1 Then airs.Close()
                             airs.Open("select * from SectionInfo Where Name = '" & Replace(stra, "'", "''") & "' and jobid = " & CStr(jobidnumber), aidbconn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
                             If airs.BOF = True Then
+                                airs.Close()
+                                aidbconn.Close()
                                 GoTo leaveEstAsmInfofromEstimateDetail
                             End If
                             stra = airs.Fields(0).Value
@@ -123,11 +128,12 @@ leaveEstAsmInfofromEstimateDetail:
         'update rows
         open_EstimateDetail()
 
-        ' With every line deleted, the grid is cleared and the method ends before totals or
-        ' selection are restored.
+        ' With every line deleted, the grid is cut back to the header and blank row, the totals are
+        ' recalculated, and the method ends.
         If edrs.BOF = True Then
-            MSHFlexGrid2.Clear()
+            MSHFlexGrid2.Rows = 2
             close_EstimateDetail()
+            recaculate_flexgridTotals()
             Exit Sub
         End If
         d = 1
