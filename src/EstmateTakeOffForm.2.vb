@@ -69,6 +69,7 @@ Partial Friend Class EstmateTakeOffForm
 				End If
 				airs.Open("select * from EstAsmInfo Where jobid =" & jobidnumber, aidbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 				intx = airs.RecordCount
+				strtagasm = ""
 				airs.MoveFirst()
 				Do Until airs.EOF
 					X = airs.RecordCount
@@ -82,9 +83,9 @@ Partial Friend Class EstmateTakeOffForm
 					airs.MoveNext()
 				Loop 
 				airs.Close()
-				' A name with no match leaves strtagasm unassigned, and this ends the whole pass,
+				' A name with no match leaves strtagasm empty, and this ends the whole pass,
 				' including later lines.
-				If IsDbNull(strtagasm) Then Exit Sub
+				If strtagasm = "" Then Exit Sub
 				airs.Open("select * from EstAsmInfo Where [jobid] = " & jobidnumber & " and [ID#] = " & strtagasm, aidbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 				If Not IsDBNull(airs.Fields(9).Value) Then
 					If airs.Fields(9).Value = "hrly" Then
@@ -155,6 +156,7 @@ Partial Friend Class EstmateTakeOffForm
 					airs.Close()
 				End If
 				airs.Open("select * from sectionInfo Where jobid =" & jobidnumber, aidbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
+				strtagsec = ""
 				If Not airs.BOF Then
 					found_match = False
 					airs.MoveFirst()
@@ -169,6 +171,7 @@ Partial Friend Class EstmateTakeOffForm
 					Loop 
 				End If
 				airs.Close()
+				If strtagsec = "" Then Continue For
 				airs.Open("select * from sectionInfo Where [jobid] = " & jobidnumber & " and [ID#] = " & strtagsec, aidbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 				
 				If airs.Fields(9).Value = "hrly" Then
