@@ -290,7 +290,7 @@ L0:
             If strx = airs.Fields(0).Value Then
                 strb = stra
                 If Len(strb) > 45 Then
-                    stra = Microsoft.VisualBasic.Left(strb, 45)
+                    strb = Microsoft.VisualBasic.Left(strb, 45)
                 End If
                 strb = strb & "-#" & CStr(a)
                 a = a + 1
@@ -330,9 +330,16 @@ SOM:
             adrs.Close()
             addbconn.Close()
             MsgBox("Assembly Not Complete! Unable to process.", MsgBoxStyle.OkOnly, "Northwind Desk Tools")
+            open_key(airs, aidbconn, "select * from EstAsmInfo where [ID#] = ?", EAId)
+            If Not airs.BOF Then airs.Delete()
+            airs.Close()
+            aidbconn.Close()
             AssemblyButton.Visible = True
             AddSecButton.Visible = True
             Frame2(1).Visible = False
+            Frame7.Visible = False
+            AssemblyCombo.Enabled = True
+            AssemblyCombo.Visible = True
             AssemblyCombo.Text = ""
             Exit Sub
         End If
@@ -475,7 +482,12 @@ SOM:
             If cancelled = True Then
                 CustomerName.Text = ""
                 CustomerName.Enabled = True
+                CustomerName.Visible = True
+                TextBox1.Visible = False
                 CustomerName.Focus()
+                Me.Cursor = Cursors.Arrow
+                Frame2(0).Cursor = Cursors.Arrow
+                Exit Sub
             End If
             NewCustomerButton.Enabled = False
             EditCustomerButton.Enabled = True
