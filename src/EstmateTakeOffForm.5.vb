@@ -12,6 +12,7 @@ Partial Class EstmateTakeOffForm
         If CheckBox1.Checked = True Then
 
             findrecord(TextBox1.Text)
+            If cirs.BOF = True Then Exit Sub
 
             ' Null fields are skipped, so only present parts appear; fields 1 to 3 each end a
             ' line, while 4 and 5 share the last line, two spaces apart.
@@ -81,7 +82,7 @@ Partial Class EstmateTakeOffForm
 
         ' Single quotes are doubled so a name with an apostrophe stays one SQL string literal,
         ' e.g. Jo's Bakery becomes 'Jo''s Bakery'.
-        strsel = "select * from [CustomerInfo]" & " where CustomerName = '" + Replace(CNS, "'", "''") + "'"
+        strsel = "select * from [CustomerInfo]" & " where CustomerName = '" + Replace(_name, "'", "''") + "'"
         'Open the Recordset with the SQL statement. The
         'Recordset is written to use the Connection to the
         'database.
