@@ -33,6 +33,7 @@ Inherits System.Windows.Forms.Form
         End If
         ' Row 0 is the fixed header and row 1 holds no line, so data starts at grid row 2.
         If first < 2 Then
+            cutvar = False
             Exit Sub
         Else
         End If
