@@ -10,6 +10,11 @@ Friend Class Form2
 
         ' The stored rate is parsed from the reformatted text, so it is rounded to two places. In
         ' a US culture, "42.567" becomes "$42.57", which is stored as 42.57.
+        If Not IsNumeric(txtHrlyRate.Text) Then
+            Beep()
+            txtHrlyRate.Focus()
+            Exit Sub
+        End If
         txtHrlyRate.Text = FormatCurrency(txtHrlyRate.Text, 2)
         ' The rate is also left in stra, where Specify A Tax Rate reads it.
         stra = CStr(CDbl(txtHrlyRate.Text))
