@@ -18,7 +18,7 @@ Partial Friend Class TV2Assembly2
         ' Only a node tagged "category" installs the error handler and collapses the previously
         ' opened category, so one category stays open at a time. Other tags go straight to custom1
         ' and leave prevnode unchanged.
-        If Node.Tag = "category" Then
+        If Microsoft.VisualBasic.Left(Node.Tag, 8) = "category" Then
 
             On Error GoTo custom1Error
             ' When no category has been clicked yet, prevnode is Nothing, so reading its Text
@@ -98,8 +98,9 @@ custom1:
 
         End If
 
-        If nodex.Tag = "category" Then
-            strx = nodex.Name
+        If Microsoft.VisualBasic.Left(nodex.Tag, 8) = "category" Then
+            get_node_key(nodex.Tag)
+            strx = node_key
             stry = nodex.Text
 
 
@@ -227,7 +228,7 @@ custom3:
 custom1Error:
         Select Case Err.Number
             Case 91
-                GoTo custom2
+                Resume custom2
             Case 35601
                 Resume Next
             Case Else
