@@ -150,6 +150,7 @@ setnode:
             End If
             nodex1.Nodes.Clear()
             Call open_category(nodex1.Tag)
+            If rsest.BOF = True Then Call close_rsest() : GoTo finish
             rsest.MoveFirst()
 
             Do Until rsest.EOF
@@ -289,10 +290,10 @@ finish:
 ErrorHandler:
         Select Case Err.Number
             ' Error 91 comes from prevnode1 being Nothing on the first category expansion, because
-            ' IsDBNull(Nothing) is False. Jumping to setnode records the current node as the open
+            ' IsDBNull(Nothing) is False. Resuming at setnode records the current node as the open
             ' category.
             Case 91
-                GoTo setnode
+                Resume setnode
             Case 35601
                 Resume Next
             Case Else
