@@ -214,7 +214,7 @@ RouteError:
 
         stra = app_path ''<---application path dir location
         ' From here to the end of the procedure, any error is skipped silently, including in the
-        ' font and recordset steps.
+        ' font step. Only a data source that fails to open is shown, and the load stops there.
         On Error Resume Next
         ' app_path is joined directly to the file name, so it must end with a path separator.
         openstring = "data Source=" & app_path & "sosdft.mdb"   ''IS STORED IN APP_PATH VARIABLE
@@ -258,7 +258,12 @@ RouteError:
 
         cleartext()
 
+        Err.Clear()
         open_rsest_2() ''backup old open way
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description & "  " & CStr(Err.Number), MsgBoxStyle.OkOnly, "Harborline Apps")
+            Exit Sub
+        End If
 
         ' BOF on a freshly opened recordset means it has no rows. One seed row is added so the
         ' tree always has a category.
