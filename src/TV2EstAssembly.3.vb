@@ -188,6 +188,10 @@ GOON:
             End If
 
             open_category(nodex1.Tag)
+            If rsest.BOF Then
+                close_rsest()
+                GoTo ENDEXPAND
+            End If
 
 
             rsest.MoveFirst()
@@ -336,11 +340,11 @@ ENDEXPAND:
 
 NBSS:
         Select Case Err.Number
-            ' This is reached when prevnode1 holds no node yet. GoTo FIRSTEXPAND carries on with
+            ' This is reached when prevnode1 holds no node yet. Resume FIRSTEXPAND carries on with
             ' the expand instead of ending it.
             Case 91 'object variable not set, first time expand
 
-                GoTo FIRSTEXPAND
+                Resume FIRSTEXPAND
 
 
             ' Error 35601 skips only the failing statement, and the expand goes on.
