@@ -138,6 +138,9 @@ Partial Friend Class TV2EstAssembly
 				End If
 				rsest.MoveNext()
 			Loop 
+			edrs.Close()
+			eddbconn.Close()
+			rsest.Close() : dbestconn.Close()
 		End If
 		
 		' A non-part node shows datasrcstr as last filled. A part with no match shows the array as
