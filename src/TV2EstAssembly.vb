@@ -267,13 +267,13 @@ L1:
         ' Cursor type 2 is adOpenDynamic. Only the first row of fonts is overwritten, and Load
         ' reads that same row back at the next start.
         dftrs.Open("select * from [fonts]", dftdbconn, 2, 3)
-        dftrs(0).Value = "MS Sana Serif"
+        dftrs(0).Value = "MS Sans Serif"
         dftrs(1).Value = 8
         dftrs.Update()
         dftrs.Close()
         dftdbconn.Close()
 
-        Me.TreeView1.Font = VB6.FontChangeName(Me.TreeView1.Font, "MS Sana Serif")
+        Me.TreeView1.Font = VB6.FontChangeName(Me.TreeView1.Font, "MS Sans Serif")
         Me.TreeView1.Font = VB6.FontChangeSize(Me.TreeView1.Font, 8)
 
     End Sub
