@@ -156,6 +156,7 @@ L1:
             get_node_key(nodex1.Tag)
 
             open_category(nodex1.Tag)
+            ReDim datasrcstr(rsest.Fields.Count)
             rsest.MoveFirst()
             While rsest.EOF = False
                 ' Rows with a null field 3 can never match a part node and are skipped.
@@ -236,6 +237,10 @@ L1:
                                 ' Cost plus cost times markup percent. For example, a cost of 10
                                 ' with a markup of 25 gives 10 + 10 * 0.25 = 12.5.
                                 TextBox2.Text = CDbl(txtMatcost.Item(1).Text) + CDbl(txtMatcost.Item(1).Text) * (CDbl(txtmarkup.Item(1).Text) / 100)
+                            Else
+                                TextBox2.Text = ""
+                                TextBox2.Visible = False
+                                Label22.Visible = False
                             End If
                         Else
                             TextBox2.Text = ""
@@ -252,22 +257,25 @@ L1:
                 End If
                 rsest.MoveNext()
             End While
+            close_rsest()
 
         End If
 L2:
         Exit Sub
 
-' Error 91 jumps to L0 and reloads the current node as a category. Error 35601 resumes at the next
+' Error 91 raised in the category branch before L0 resumes at L0 and reloads the current node as a
+' category. Error 35601 resumes at the next
 ' statement. Any other error shows its description and ends the handler.
 AfterSelectError:
         Me.Cursor = Cursors.Default
 
         Select Case Err.Number
             Case 91
-                GoTo L0
+                If Strings.Left(nodex1.Tag, 8) = "category" And Not prevnode1 Is nodex1 Then Resume L0
             Case 35601
                 Resume Next
         End Select
+        If Strings.Left(nodex1.Tag, 4) = "part" Then close_rsest()
         MsgBox(Err.Description)
 
         Resume L2
