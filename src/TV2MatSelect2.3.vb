@@ -252,7 +252,7 @@ done_expand:
 errorhandler: 
 		Select Case Err.Number
 			Case 91
-				GoTo category_retry
+				Resume category_retry
 			' Error 35601 skips only the failing statement.
 			Case 35601
 				Resume Next
