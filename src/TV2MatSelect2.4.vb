@@ -44,7 +44,7 @@ nextz:
 				If Not IsDBNull(rsest.Fields(16).Value) Then
 					' Rows belonging to a different group are skipped. Rows with a null group
 					' number are kept.
-					If rsest.Fields(16).Value <> GroupNumber Then
+					If Microsoft.VisualBasic.Left(p_node.Tag, 8) = "category" OrElse rsest.Fields(16).Value <> GroupNumber Then
 						rsest.MoveNext()
 						' This re-enters the loop after MoveNext, so no fields of the skipped row
 						' are read.
@@ -431,6 +431,8 @@ NEXTX:
 
 		Loop
 
+		edrs.Close()
+		eddbconn.Close()
 		rsest.Close()
 		dbestconn.Close()
 
