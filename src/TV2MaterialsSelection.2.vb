@@ -45,11 +45,11 @@ Partial Friend Class TV2MaterialsSelection
 
             On Error GoTo VBErrorHandler
 
-            If IsDBNull(prevnode1) Then
+            If prevnode1 Is Nothing Then
                 prevnode1 = e.Node
             End If
-            ' On the first category expansion prevnode1 is Nothing, so Collapse raises error 91.
-            ' The handler then jumps to VB6Cleanup, which records this node as prevnode1.
+            ' On the first category expansion prevnode1 is Nothing, so this node is recorded as
+            ' prevnode1 and nothing is collapsed.
             If Not prevnode1 Is e.Node Then
                 prevnode1.Collapse()
             End If
