@@ -182,11 +182,17 @@ error_check_subcat:
 					End If
 					If Not IsDBNull(rsest.Fields(16).Value) Then
 						stre = rsest.Fields(16).Value
-						strg = rsest.Fields(17).Value
-						strf = rsest.Fields(18).Value
 					Else
 						stre = "_"
+					End If
+					If Not IsDBNull(rsest.Fields(17).Value) Then
+						strg = rsest.Fields(17).Value
+					Else
 						strg = "_"
+					End If
+					If Not IsDBNull(rsest.Fields(18).Value) Then
+						strf = rsest.Fields(18).Value
+					Else
 						strf = "_"
 					End If
 					' This key uses the same field order and "_" placeholders as the node tag
