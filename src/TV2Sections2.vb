@@ -257,7 +257,7 @@ Continue_3:
 Null_1:
         Select Case Err.Number
             Case 91
-                GoTo Null_Renamed_Renamed
+                Resume Null_Renamed_Renamed
             Case 35601
                 Resume Next
         End Select
