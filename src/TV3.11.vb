@@ -248,7 +248,7 @@ eee1:
         Dim intu As Short
         Dim int1 As Short
 
-        ' int1 ends as the largest field 0 value, and the moved item is given that value.
+        ' int1 ends as the largest field 0 value, and the moved item is given the next value.
         int1 = rsest.Fields(0).Value
         rsest.MoveFirst()
         Do Until rsest.EOF
@@ -282,7 +282,7 @@ eee1:
             ' Same ten-part key as the node tag, with "_" wherever a field is null.
             nodestr = rsest.Fields(8).Value & "_" & rsest.Fields(0).Value & "_" & str3 & "_" & rsest.Fields(9).Value & "_" & strx & "_" & stry & "_" & str4 & "_" & stre & "_" & strg & "_" & strf
             If node_key = nodestr Then
-                rsest.Fields(0).Value = int1
+                rsest.Fields(0).Value = int1 + 1
                 rsest.Fields(13).Value = System.DBNull.Value
                 rsest.Fields(14).Value = System.DBNull.Value
                 rsest.Fields(15).Value = System.DBNull.Value
@@ -318,6 +318,10 @@ found1:
 
             nd1a = nd1a.NextNode
         Loop
+        If nd1a Is Nothing Then
+            nd1b.Nodes.Add(nd3)
+            nd3.Tag = "part~" & partKey
+        End If
 
         sourcenode1 = nd3
 
