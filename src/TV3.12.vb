@@ -103,7 +103,7 @@ Partial Public Class TV3
                 Label22.Visible = True
                 ' Cost plus a percentage markup. For example, a cost of 200 with a markup of 15
                 ' gives 200 + 200 × 0.15 = 230.
-                TextBox2.Text = CDbl(txtMatCost.Text) + (CDbl(txtMatCost.Text) * (CDbl(txtMarkUp.Text) / 100))
+                If IsNumeric(txtMatCost.Text) And IsNumeric(txtMarkUp.Text) Then TextBox2.Text = CDbl(txtMatCost.Text) + (CDbl(txtMatCost.Text) * (CDbl(txtMarkUp.Text) / 100))
             End If
         Else : TextBox2.Text = ""
             TextBox2.Visible = False
