@@ -594,7 +594,9 @@ Partial Public Class TV3
         ' Val turns non-numeric text into 0 and reads leading digits only, so "3a" queries section
         ' 3.
         rsest.Open("select * from items where SectionNumber = " & VB.Val(strc) & " Order By  SectionNumber, Tag, SubSectionNumber, subtag", dbestconn, CursorTypeEnum.adOpenDynamic, LockTypeEnum.adLockOptimistic)
-        rsest.MoveFirst()
+        If rsest.EOF = False Then
+            rsest.MoveFirst()
+        End If
         While rsest.EOF = False
             get_string()
             ' Stops at the first record for which str1, as left by get_string, equals the full
