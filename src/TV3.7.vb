@@ -87,6 +87,7 @@ Partial Public Class TV3
 		End If
 		' Each field box writes one column of the matched record: 1 manufacturer, 4 unit, 5
 		' material cost, 6 labour rate, 7 tax, 12 markup. The record is closed after each write.
+		If TreeView3.SelectedNode Is Nothing Then Exit Sub
 		findmatch(CStr(TreeView3.SelectedNode.Tag))
 		rsest.Fields(6).Value = txtLabRate.Text
 		rsest.Update()
@@ -142,6 +143,7 @@ Partial Public Class TV3
 			Exit Sub
 		End If
 
+		If TreeView3.SelectedNode Is Nothing Then Exit Sub
 		findmatch(CStr(TreeView3.SelectedNode.Tag))
 		rsest.Fields(12).Value = txtMarkUp.Text
 		rsest.Update()
@@ -241,6 +243,7 @@ EventExitSub:
 		If txtMfr.Text = "" Then
 			Exit Sub
 		End If
+		If TreeView3.SelectedNode Is Nothing Then Exit Sub
 		findmatch(CStr(TreeView3.SelectedNode.Tag))
 		rsest.Fields(1).Value = txtMfr.Text
 		rsest.Update()
@@ -290,6 +293,7 @@ EventExitSub:
 		If txtTax.Text = "" Then
 			Exit Sub
 		End If
+		If TreeView3.SelectedNode Is Nothing Then Exit Sub
 		findmatch(CStr(TreeView3.SelectedNode.Tag))
 		rsest.Fields(7).Value = txtTax.Text
 		rsest.Update()
@@ -325,6 +329,7 @@ EventExitSub:
 		If txtUnit.Text = "" Then
 			Exit Sub
 		End If
+		If TreeView3.SelectedNode Is Nothing Then Exit Sub
 		findmatch(CStr(TreeView3.SelectedNode.Tag))
 		rsest.Fields(4).Value = txtUnit.Text
 		rsest.Update()
@@ -375,7 +380,7 @@ EventExitSub:
 		Label6.Text = CStr(intx) + " Items In DataSource"
 
 		stra = CStr(rsest.Fields(9).Value)
-		nodex1 = TreeView3.TopNode.Nodes.Add(stra)
+		nodex1 = TreeView3.Nodes(0).Nodes.Add(stra)
 		stra = rsest.Fields(8).Value & "_" & rsest.Fields(9).Value
 		nodex1.Tag = "category~" & stra
 		NewNode = nodex1.Nodes.Add("Item" & +1)
