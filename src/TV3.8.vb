@@ -8,8 +8,8 @@ Partial Public Class TV3
     ''' stands for; the tag prefix picks the branch.
     ''' </summary>
     Private Sub tv_ale(ByVal ns As String)
-        ' Errors jump to err_label, which shows the message and resumes at the statement after the
-        ' failing one, so the remaining steps still run.
+        ' Errors jump to err_label, which shows the message and leaves the sub, so no later step
+        ' runs.
         On Error GoTo err_label
         Dim textstr As String
         Dim intb As Integer
@@ -296,7 +296,7 @@ Partial Public Class TV3
                 ' There is no explicit Update here; ADO saves the pending edit when MoveNext
                 ' leaves the row.
                 rsest.Fields(14).Value = textstr
-                stra = rsest.Fields(8).Value & "_" & rsest.Fields(0).Value & "_" & rsest.Fields(3).Value & "_" & rsest.Fields(9).Value & "_" & rsest.Fields(13).Value & "_" & textstr & "_" & rsest.Fields(15).Value & "_" & stre & "_" & strg & "_" & strf
+                stra = rsest.Fields(8).Value & "_" & rsest.Fields(0).Value & "_" & IIf(IsDBNull(rsest.Fields(3).Value), " ", rsest.Fields(3).Value) & "_" & rsest.Fields(9).Value & "_" & IIf(IsDBNull(rsest.Fields(13).Value), "_", rsest.Fields(13).Value) & "_" & textstr & "_" & IIf(IsDBNull(rsest.Fields(15).Value), "_", rsest.Fields(15).Value) & "_" & stre & "_" & strg & "_" & strf
 
                 If Strings.Left(nd1a.Tag, 5) = "space" Then
                     nd1a.Tag = "space~" & stra
@@ -406,7 +406,7 @@ Partial Public Class TV3
             Loop
             rsest.Close()
             nodeselected1.Collapse()
-            TextBox1.Text = GroupName
+            TextBox1.Text = textstr
 
             ' The old children carry the old group name in their tags, so they are replaced by a
             ' placeholder.
@@ -422,6 +422,6 @@ Partial Public Class TV3
         Exit Sub
 err_label:
         MsgBox("The Following Error Occured While Processing Requested Operation " & Chr(13) & Err.Description & "  " & Err.Number)
-        Resume Next
+        Exit Sub
     End Sub
 End Class
