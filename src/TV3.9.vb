@@ -57,7 +57,7 @@ Partial Public Class TV3
         If Strings.Left(sourcenode1.Tag, 5) = "group" And Strings.Left(nd1a.Tag, 5) <> "group" Then
             N_A = True
         End If
-        If Strings.Left(sourcenode1.Tag, 8) = "group" And nd1a.Parent IsNot sourcenode1.Parent Then
+        If Strings.Left(sourcenode1.Tag, 5) = "group" And nd1a.Parent IsNot sourcenode1.Parent Then
             N_A = True
         End If
         If Strings.Left(nd1a.Tag, 11) = "subcategory" And Strings.Left(sourcenode1.Tag, 5) = "group" Or Strings.Left(nd1a.Tag, 11) = "subcategory" And Strings.Left(sourcenode1.Tag, 8) = "category" Then
@@ -159,6 +159,7 @@ Partial Public Class TV3
         ' The target is found again from the drop point instead of trusting the last DragOver. N_A
         ' is not reset here, so a rejection from DragOver still blocks the drop.
         nd1a = myTargetTV.GetNodeAt(myTargetTV.PointToClient(TargetLocation))
+        If nd1a Is Nothing Then Exit Sub
 
 
         nodex1 = sourcenode1
