@@ -77,7 +77,7 @@ Partial Friend Class TreeView2form
         Section_Number = CShort(strc)
         'find section_name
         strx = VB.Right(stra, intx - a)
-        section_Name = strx
+        section_Name = VB.Left(strx, InStr(strx, "_") - 1)
     End Sub
 	
 	
