@@ -321,10 +321,10 @@ Partial Friend Class TreeView2form
         ' The query reads Section_Number and subsectionNumber, so findnumbers has to run before
         ' it.
         rsest.Open("select * from items where SectionNumber = " & Section_Number & "  And SubSectionNumber = " & subsectionNumber & " Order By  subtag ", dbestconn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-        rsest.MoveFirst()
+        If rsest.EOF = False Then rsest.MoveFirst()
         Do While rsest.EOF = False
             'is this a subtotal
-            If IsDbNull(rsest.Fields(3).Value) = False Then
+            If IsDbNull(rsest.Fields(3).Value) = False AndAlso IsDbNull(rsest.Fields(5).Value) = False Then
                 If MathOp = "ADD" Then
                     stra = rsest.Fields(8).Value & rsest.Fields(9).Value
                     rsest.Fields(5).Value = rsest.Fields(5).Value + (rsest.Fields(5).Value * (txtMCvaluee / 100))
@@ -432,7 +432,7 @@ Partial Friend Class TreeView2form
         If rsest.State = 1 Then rsest.Close()
         findnumbers()
         rsest.Open("select * from items where SectionNumber = " & Section_Number & "  And SubSectionNumber = " & subsectionNumber & " Order By  subtag ", dbestconn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
-        rsest.MoveFirst()
+        If rsest.EOF = False Then rsest.MoveFirst()
         Do While rsest.EOF = False
             'is this a subtotal
             If IsDbNull(rsest.Fields(3).Value) = False Then
