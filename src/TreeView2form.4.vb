@@ -27,10 +27,12 @@ Partial Friend Class TreeView2form
         End If
 
         Dim labelText As String
+        Dim previousText As String = e.Node.Text
 
         ' Labels are cut to 35 characters before being written to the node and the records.
         If Len(e.Label) > 35 Then
             labelText = Strings.Left(e.Label, 35)
+            e.CancelEdit = True
         Else
             labelText = e.Label
         End If
@@ -38,9 +40,11 @@ Partial Friend Class TreeView2form
         nodeselected1 = e.Node
         nodeselected1.Text = labelText
 
-        ' The node text was already changed above, so a "space" node shows the new label though no
+        ' The node text was changed above, so a "space" node gets its previous label back, since no
         ' record is written.
         If Strings.Left(nodeselected1.Tag, 5) = "space" Then
+            nodeselected1.Text = previousText
+            e.CancelEdit = True
             Beep()
             Beep()
             Beep()
@@ -71,8 +75,7 @@ Partial Friend Class TreeView2form
             If dbestconn.State = 0 Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
 
             If rsest.State = 1 Then rsest.Close()
-            ' A non-numeric prefix makes CShort fail; errhandler reports it and resumes at the
-            ' next line.
+            ' A non-numeric prefix makes CShort fail; errhandler reports it and the handler ends.
             rsest.Open("select * from items where SectionNumber = " & CShort(strc) &
                                                 " Order By SectionNumber,subsectionnumber,Tag,subtag", dbestconn, CursorTypeEnum.adOpenStatic, LockTypeEnum.adLockOptimistic)
             rsest.MoveFirst()
@@ -336,7 +339,7 @@ Partial Friend Class TreeView2form
 
             Do While rsest.EOF = False
                 rsest.Fields(14).Value = labelText
-                stra = rsest.Fields(8).Value & "_" & rsest.Fields(0).Value & "_" & rsest.Fields(3).Value & "_" & rsest.Fields(9).Value & "_" & rsest.Fields(13).Value & "_" & labelText & "_" & rsest.Fields(15).Value
+                stra = rsest.Fields(8).Value & "_" & rsest.Fields(0).Value & "_" & IIf(IsDBNull(rsest.Fields(3).Value), " ", rsest.Fields(3).Value) & "_" & rsest.Fields(9).Value & "_" & rsest.Fields(13).Value & "_" & labelText & "_" & IIf(IsDBNull(rsest.Fields(15).Value), "_", rsest.Fields(15).Value)
                 If Strings.Left(nd1a.Tag, 5) = "space" Then
                     nd1a.Tag = "space~" & stra
                 Else
@@ -357,9 +360,8 @@ errhandler:
 
         MsgBox("The Following Error Occured While Processing Requested Operation " & vbCr & Err.Description & "  " & Err.Number)
 
-        ' Execution continues at the statement after the failing one, so later steps still run on
-        ' whatever state was left.
-        Resume Next
+        ' Processing stops after the error is reported; later steps do not run.
+        Exit Sub
 
     End Sub
 
