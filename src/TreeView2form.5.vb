@@ -31,8 +31,7 @@ Partial Friend Class TreeView2form
         Timer1.Enabled = False
         draging = False
 
-        ' Any runtime error jumps to RESUME4, which shows the error and resumes at the next
-        ' statement.
+        ' Any runtime error jumps to RESUME4, which shows the error and reloads the tree.
         On Error GoTo RESUME4
 
         sourceTV = sender
@@ -41,6 +40,7 @@ Partial Friend Class TreeView2form
         ' Drop coordinates arrive in screen space and are converted to client coordinates before
         ' hit testing.
         nd1a = CType(sender, System.Windows.Forms.TreeView).GetNodeAt(Pt.X, Pt.Y)
+        If nd1a Is Nothing Then Exit Sub
         nodex1 = sourcenode1
 
         ' And binds tighter than Or, so each line is a separate refusal rule. Refused: a
@@ -81,7 +81,7 @@ Partial Friend Class TreeView2form
             If a = 0 Then Exit Sub
 
             ' MoveLast seeds the maximum so the scan only has to raise it. Example: field 0 values
-            ' 3, 7, 5 give iy = 7. The moved part is given this value.
+            ' 3, 7, 5 give iy = 7. The moved part is given one more than this value.
             rsest.MoveLast()
             iy = rsest.Fields(0).Value
             rsest.MoveFirst()
@@ -122,7 +122,7 @@ Partial Friend Class TreeView2form
                 ' never meets DBNull.
                 nodestr = rsest.Fields(8).Value & "_" & rsest.Fields(0).Value & "_" & str3 & "_" & rsest.Fields(9).Value & "_" & strx & "_" & stry & "_" & str4
                 If node_key = nodestr Then
-                    rsest.Fields(0).Value = iy
+                    rsest.Fields(0).Value = iy + 1
                     ' Clearing fields 13 to 15 takes the part out of its subcategory and its order
                     ' within it.
                     rsest.Fields(13).Value = System.DBNull.Value
@@ -239,6 +239,7 @@ FOUNDPART:
 ' shifting until the source key is found.
 ENDRS2:
                 rsest.MoveFirst()
+                nd1a = nd1a.Parent.FirstNode
                 Do Until Not IsDBNull(rsest.Fields(13).Value)
                     rsest.MoveNext()
                     If Not nd1a.NextNode Is Nothing Then
@@ -520,7 +521,7 @@ RENUMBER:
             If Strings.Left(nd1a.Tag, 11) = "subcategory" Then
                 nd1a.Collapse()
                 nd1a.Nodes.Clear()
-                nd1a = nd1a.Nodes.Add("item")
+                nd1a.Nodes.Add("item")
             End If
             rsest.MoveNext()
             If Not nd1a.NextNode Is Nothing Then
@@ -839,7 +840,7 @@ RESUME12:
         GoTo SHOWNODE
 RESUME4:
         MsgBox(Err.Description & "  " & Err.Number)
-        Resume Next
+        Err.Clear()
         TreeView3.Nodes.Clear()
         load_categorys()
         TreeView3.Focus()
