@@ -68,7 +68,7 @@ Partial Friend Class TreeView2form
             Do While Not (nd1a Is Nothing)
 
                 If VB.Left(nd1a.Tag, 11) = "subcategory" Then
-                    If VB.Left(nd1a.PrevNode.Tag, 5) = "space" Then
+                    If Not (nd1a.PrevNode Is Nothing) AndAlso VB.Left(nd1a.PrevNode.Tag, 5) = "space" Then
 
                         Beep()
                         Beep()
@@ -93,6 +93,7 @@ Partial Friend Class TreeView2form
             'check for no matching records
             '---------------------------------
             If a = 0 Then
+                close_rsest()
                 Exit Sub
             End If
 
@@ -166,7 +167,8 @@ Partial Friend Class TreeView2form
 
         ElseIf VB.Left(str1, 11) = "subcategory" Then
 
-            If VB.Left(nd1a.LastNode.Tag, 5) = "space" Then
+            nd1a = nodex1
+            If Not (nd1a.LastNode Is Nothing) AndAlso VB.Left(nd1a.LastNode.Tag, 5) = "space" Then
 
                 Beep()
                 Beep()
@@ -188,6 +190,7 @@ Partial Friend Class TreeView2form
             'check for no matching records
             '---------------------------------
             If a = 0 Then
+                close_rsest()
                 Exit Sub
             End If
 
@@ -297,6 +300,12 @@ Partial Friend Class TreeView2form
 
 
             subsectionName = strt
+            ' The subsection's own key (section_name_number_name) gives its number and name,
+            ' whichever node inside it is selected.
+            stra = VB.Mid(nodex1.Tag, VB.InStrRev(nodex1.Tag, "~") + 1)
+            subsectionName = VB.Mid(stra, VB.InStrRev(stra, "_") + 1)
+            stra = VB.Left(stra, VB.InStrRev(stra, "_") - 1)
+            subsectionNumber = VB.Mid(stra, VB.InStrRev(stra, "_") + 1)
 
 
             inta = rsest.Fields.Count
