@@ -368,11 +368,11 @@ Partial Friend Class ZalveNex
 		strc = dftrs.Fields(2).Value
 		get_filename(strc)
 		' strb is the stored path minus the file name, which is the folder including its trailing
-		' backslash.
-		strb = Microsoft.VisualBasic.Left(dftrs.Fields(2).Value, Len(dftrs.Fields(2).Value) - Len(strFileName))
+		' backslash or slash, as get_filename splits it.
+		strb = Microsoft.VisualBasic.Left(dftrs.Fields(2).Value, Math.Max(InStrRev(dftrs.Fields(2).Value, "\"), InStrRev(dftrs.Fields(2).Value, "/")))
 		
 		If strb <> app_path Then
-			dftrs.Fields(2).Value = app_path & strFileName
+			dftrs.Fields(2).Value = app_path & Mid(dftrs.Fields(2).Value, Len(strb) + 1)
 			dftrs.Fields(0).Value = strFileName
 			dftrs.Update()
 		End If
