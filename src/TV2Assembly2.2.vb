@@ -300,7 +300,12 @@ custom1Error:
         cleartext()
 
 
+        Err.Clear()
         open_rsest_2()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description & "  " & CStr(Err.Number), , "ZalveNex")
+            Exit Sub
+        End If
 
         ' An empty table gets one seed row (section 1, "Item1"), so the tree always has at least
         ' one category.

@@ -232,7 +232,7 @@ Error_handler:
 
         stra = app_path
         ' Resume Next stays in effect for the rest of this routine, so later failures here do not
-        ' stop it.
+        ' stop it. Only a data source that fails to open is shown, and the load stops there.
         On Error Resume Next
         openstring = "data Source=" & app_path & "sosdft.mdb"
         dftprovstring = "provider=microsoft.jet.oledb.4.0;"
@@ -267,7 +267,12 @@ Error_handler:
         txtCatalogno.Item(1).Enabled = False
         cleartext()
 
+        Err.Clear()
         open_rsest_2()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description & "  " & CStr(Err.Number), MsgBoxStyle.OkOnly, "Northwind Business Tools")
+            Exit Sub
+        End If
         ' BOF right after opening means the items table is empty. One row is seeded so the tree
         ' has at least one category.
         If rsest.BOF Then

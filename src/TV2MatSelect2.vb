@@ -356,7 +356,7 @@ Partial Friend Class TV2MatSelect2
         TreeView1.HotTracking = True
         stra = app_path
         ' This stays in force for the rest of the sub, so a failed font read is skipped and the
-        ' tree still loads.
+        ' tree still loads. Only a data source that fails to open is shown, and the load stops there.
         On Error Resume Next
         openstring = "data Source=" & app_path & "sosdft.mdb"
         dftprovstring = "provider=microsoft.jet.oledb.4.0;"
@@ -394,7 +394,12 @@ dontrun:
 
         Call cleartext()
 
+        Err.Clear()
         open_rsest_2()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description & "  " & CStr(Err.Number), MsgBoxStyle.OkOnly, "Contoso Suite")
+            Exit Sub
+        End If
 
         ' An empty items table gets one record saved to it, so the tree always has at least one
         ' category.

@@ -231,7 +231,7 @@ Partial Friend Class TV2Sections
         Dim a As Integer
         stra = app_path
         ' Errors are ignored for the whole method. Only the connection open result is checked, and
-        ' a failure there ends the program.
+        ' a failure there ends the program; a data source that fails to open is shown and ends the load.
         On Error Resume Next
 
         openstring = "data Source=" & app_path & "sosdft.mdb"
@@ -264,7 +264,12 @@ Partial Friend Class TV2Sections
         txtMfr(1).Enabled = False
         txtCatalogno(1).Enabled = False
         cleartext()
+        Err.Clear()
         open_rsest_2()
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description & "  " & CStr(Err.Number), , "Example Vendor Ltd")
+            Exit Sub
+        End If
         ' On an empty table a seed row is written, so the tree always has at least one section.
         If (rsest.BOF) Then
             rsest.AddNew()
