@@ -485,12 +485,12 @@ Partial Friend Class TreeView2form
     Private Sub mnuLargeFnt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuLargeFnt.Click, mnuLargeFnt.Popup
         dftdbconn.Open(dftprovstring & "data Source=" & app_path & "sosdft.mdb")
         dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
-        dftrs.Fields(0).Value = "MS Sana Serif"
+        dftrs.Fields(0).Value = "MS Sans Serif"
         dftrs.Fields(1).Value = 8
         dftrs.Update()
         dftrs.Close()
         dftdbconn.Close()
-        TreeView3.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeName(TreeView3.Font, "MS Sana Serif")
+        TreeView3.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeName(TreeView3.Font, "MS Sans Serif")
         TreeView3.Font = Microsoft.VisualBasic.Compatibility.VB6.FontChangeSize(TreeView3.Font, 8)
     End Sub
 
