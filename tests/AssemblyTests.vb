@@ -124,6 +124,22 @@ Public Class AssemblyTests
                  End Sub)
             Assert.Equal("1:Wire:10:0.25:2.5 2:Box:1:3:3", Lines(dir, 1))
             Assert.Equal("1:Toggle:1:4:4", Lines(dir, 2))
+            ' Deleting the last line leaves the header, the blank row and no total; updated prices
+            ' then find no line to change.
+            OnUi(Sub()
+                     Forms().ZalveNex.mnuEditAssembly.PerformClick()
+                     Dim f = Forms().AsemblyEditForm
+                     f.AssemblyName.SelectedItem = "Switch"
+                     f.MSHFlexGrid2.Row = 2
+                     Answer("Yes")
+                     f.EditDelete.PerformClick()
+                     Assert.Equal(2, f.MSHFlexGrid2.Rows)
+                     Assert.Equal("Description", f.MSHFlexGrid2.get_TextMatrix(0, 2))
+                     Assert.Equal(FormatCurrency(0, 2), f.txtTotal.Text)
+                     f.mnuUpdateCost.PerformClick()
+                     f.mnuUpdateResale.PerformClick()
+                 End Sub)
+            Assert.Equal(0L, Scalar(dir & "estimate.mdb", "select count(*) from AssemblyDetail where [job id] = 2"))
         Finally
             CloseAll()
         End Try

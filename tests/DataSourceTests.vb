@@ -131,6 +131,12 @@ Public Class DataSourceTests
             Assert.Equal(1L, Items(dir & "Electric 2024.est", "Description = 'Item1' and SectionNumber = 1"))
             Assert.Equal(19L, Scalar(dir & "Electric 2024.est", "select count(*) from pragma_table_info('items')"))
             Assert.Equal(dir & "Electric 2024.est", Scalar(dir & "estimate.mdb", "select Path from defaults"))
+            ' A default whose file name is longer than 30 characters stays the default at the next start.
+            Dim longName = dir & "Commercial Electrical Price List 2024.est"
+            IO.File.Copy(dir & "Electric 2024.est", longName)
+            RunSql(dir & "estimate.mdb", "update defaults set Path = ?", longName)
+            OnUi(Sub() ShowMain())
+            Assert.Equal(longName, Scalar(dir & "estimate.mdb", "select Path from defaults"))
         Finally
             CloseAll()
         End Try
@@ -252,6 +258,10 @@ Public Class DataSourceTests
             OnUi(Sub() Drop(Node("Plumbing"), Node("Electrical")))
             Assert.Equal(1L, Scalar(est, "select SectionNumber from items where Description = 'Copper Pipe'"))
             Assert.Equal(2L, Scalar(est, "select SectionNumber from items where Description = 'Troffer'"))
+            ' An item moved out of its subsection gets a number of its own in the section.
+            OnUi(Sub() Drop(Node("Electrical", "Boxes", "Box 2in"), Node("Electrical")))
+            Assert.Null(Scalar(est, "select SubSectionNumber from items where Description = 'Box 2in'"))
+            Assert.Equal(0L, Scalar(est, "select count(*) from items a join items b on a.SectionNumber = b.SectionNumber and a.Tag = b.Tag and a.rowid < b.rowid"))
         Finally
             CloseAll()
         End Try

@@ -151,6 +151,23 @@ Public Class NewEstimateTests
     End Sub
 
     <Fact>
+    Public Sub SameAsBillingBeforeACustomerIsChosenOnlySaysThereIsNone()
+        Dim dir = NewDataFolder()
+        RunSql(dir & "estimate.mdb", "INSERT INTO CustomerInfo (CustomerName, CustomerAdress) VALUES ('Bell Farm', '1 Mill Rd')")
+        Try
+            OnUi(Sub()
+                     ShowMain()
+                     Main()._NewEstimateControl_2.PerformClick()
+                     Answer("OK")
+                     TakeOff().CheckBox1.Checked = True
+                     Assert.Equal("", TakeOff().JobName.Text)
+                 End Sub)
+        Finally
+            CloseAll()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub EditedQuantitiesPriceTheLinesAndTheTotals()
         Dim dir = StartEstimate()
         Try
