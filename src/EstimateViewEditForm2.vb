@@ -1354,7 +1354,7 @@ leaveEstAsmInfofromEstimateDetail:
     Public Sub mnuProposal_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuProposal.Click
         If txtTotal.Text = "" Then Exit Sub
         matselect_close()
-        On Error GoTo Err_Renamed
+        On Error GoTo close_record
         If PaymentTerms.Visible Then PaymentTerms.Close()
         PaymentTerms.ShowDialog()
         Cursor = System.Windows.Forms.Cursors.WaitCursor
@@ -1366,7 +1366,7 @@ leaveEstAsmInfofromEstimateDetail:
         stra = Number2String(tempdata)
         If Trim(stra) = "" Or Trim(strc) = "" Then
             MsgBox("Error During Operation - Aborting Operation.", MsgBoxStyle.OkOnly, "Contoso Tools")
-            GoTo Err_Renamed
+            GoTo close_record
         End If
         eirs.Fields(7).Value = strb
         eirs.Fields(8).Value = stra
@@ -1389,7 +1389,7 @@ leaveEstAsmInfofromEstimateDetail:
         findrecordEI()
         eirs.Fields(7).Value = d1
         eirs.Update()
-Err_Renamed:
+close_record:
         Err.Clear()
         If eirs.State = 1 Then eirs.Close()
         close_ei()

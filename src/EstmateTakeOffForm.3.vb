@@ -27,9 +27,9 @@ Partial Friend Class EstmateTakeOffForm
         'abort if no records
         If txtTotal.Text = "" Then Exit Sub
         matselect_close()
-        ' Any runtime error from here on jumps to Err_Renamed, which closes the record and
+        ' Any runtime error from here on jumps to close_record, which closes the record and
         ' connection only if they are open (State 1 is adStateOpen).
-        On Error GoTo Err_Renamed
+        On Error GoTo close_record
         ' ShowDialog cannot be called on a form that is already shown modelessly, so any open
         ' PaymentTerms is closed first.
         If PaymentTerms.Visible Then PaymentTerms.Close()
@@ -96,7 +96,7 @@ Partial Friend Class EstmateTakeOffForm
         BringToFront()
         Cursor = System.Windows.Forms.Cursors.Default
         Exit Sub
-Err_Renamed:
+close_record:
         Err.Clear()
         If eirs.State = 1 Then eirs.Close()
         If eirsdbconn.State = 1 Then eirsdbconn.Close()

@@ -38,12 +38,12 @@ Partial Friend Class TV2Sections
 			End If
 		Else
 			' Nodes that are not categories skip the collapse logic and do not change prevnode1.
-			GoTo Continue_Renamed
+			GoTo fillnode
 		End If
-Null_Renamed_Renamed:
+setnode:
         nodex1 = e.Node
         prevnode1 = e.Node
-Continue_Renamed:
+fillnode:
         '*****************************************************************************************
         '*****************************************************************************************
         If Strings.Left(CStr(nodex1.Tag), 5) = "group" Then
@@ -257,7 +257,7 @@ Continue_3:
 Null_1:
         Select Case Err.Number
             Case 91
-                Resume Null_Renamed_Renamed
+                Resume setnode
             Case 35601
                 Resume Next
         End Select

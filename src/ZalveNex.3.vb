@@ -381,7 +381,7 @@ Partial Friend Class ZalveNex
 
    
 	
-	Private Sub Form_Terminate_Renamed()
+	Private Sub Form_Terminate()
 		End
 	End Sub
 	
