@@ -468,7 +468,7 @@ L4:
 		' next start.
 		dftrs.Open("select * from [fonts]", dftdbconn, 2, 3)
 		' This name must match the one applied below, so the saved font and the shown font agree.
-		dftrs.Fields(0).Value = CStr("MS Sans Serif")
+		dftrs.Fields(0).Value = "MS Sans Serif"
 		dftrs.Fields(1).Value = 8
 		dftrs.Update()
 
