@@ -428,20 +428,20 @@ Module Module1
         If dbestconn.State = 0 Then dbestconn.Open(dftprovstring & "Data Source=" & datapath)
 
         If rsest.State = 1 Then rsest.Close()
-        rsest.Open("select * from items", dbestconn, 3, 3)
+        rsest.Open("select * from items", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         inta = rsest.Fields.Count
         ' Sixteen fields is the older layout and gets the three group columns added. Nineteen is
         ' already upgraded, and any other count is only reported.
         If inta = 16 Then
             If rsest.State = 1 Then rsest.Close()
-            rsest.Open("Alter Table items Add Column GroupNumber Integer ", dbestconn, 2, 3)
+            rsest.Open("Alter Table items Add Column GroupNumber Integer ", dbestconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
             If rsest.State = 1 Then rsest.Close()
-            rsest.Open("Alter Table items Add Column GroupName Text(35) ", dbestconn, 2, 3)
+            rsest.Open("Alter Table items Add Column GroupName Text(35) ", dbestconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
             If rsest.State = 1 Then rsest.Close()
-            rsest.Open("Alter Table items Add Column GroupTag Integer ", dbestconn, 2, 3)
+            rsest.Open("Alter Table items Add Column GroupTag Integer ", dbestconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ElseIf inta <> 19 Then
             MsgBox("Unreconized Data Format")

@@ -266,7 +266,7 @@ custom1Error:
         End If
 
 
-        dftrs.Open("select * from [fonts]", dftdbconn, 3, 3)
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
         ' The first row of [fonts] holds the font name in field 0 and the size in field 1 for the
         ' tree.
@@ -508,7 +508,7 @@ nextcategory: Loop
 
         ' The section and subsection numbers have passed through CShort, so only numbers are
         ' placed in the query text.
-        rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [subSectionNumber] = " & intx & " Order By   Tag, subtag ", dbestconn, 3, 3)
+        rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [subSectionNumber] = " & intx & " Order By   Tag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
     End Sub
 
@@ -556,9 +556,8 @@ nextcategory: Loop
             rsest.Close()
         End If
 
-        ' Rows come back grouped by subsection, then Tag and subtag. The arguments 3, 3 are ADO's
-        ' static cursor and optimistic locking.
-        rsest.Open("select * from items where SectionNumber = " & intx & " Order By   SubSectionNumber, Tag, subtag ", dbestconn, 3, 3)
+        ' Rows come back grouped by subsection, then Tag and subtag.
+        rsest.Open("select * from items where SectionNumber = " & intx & " Order By   SubSectionNumber, Tag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
     End Sub
 

@@ -92,19 +92,18 @@ Partial Friend Class TV2EstAssembly
         intx = CShort(strx)
 
         If rsest.State = 1 Then rsest.Close()
-        ' Cursor type 3 is adOpenStatic and lock type 3 is adLockOptimistic, so RecordCount is
-        ' available and rows can be updated.
-        rsest.Open("select * from items where SectionNumber = " & intx & " Order By SectionNumber,GroupNumber,  SubSectionNumber,GroupTag, Tag,subtag ", dbestconn, 3, 3)
+        ' A static cursor makes RecordCount available, and the rows can be updated.
+        rsest.Open("select * from items where SectionNumber = " & intx & " Order By SectionNumber,GroupNumber,  SubSectionNumber,GroupTag, Tag,subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
     Private Sub open_rsest_2()
         If dbestconn.State = 0 Then dbestconn.Open(dftprovstring + "Data Source=" & est_asm_datapath)
         If rsest.State = 1 Then rsest.Close()
-        rsest.Open("select * from items Order By SectionNumber,GroupNumber,  SubSectionNumber,GroupTag, Tag,  subtag ", dbestconn, 3, 3)
+        rsest.Open("select * from items Order By SectionNumber,GroupNumber,  SubSectionNumber,GroupTag, Tag,  subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
     Private Sub open_rsest()
         If dbestconn.State = 0 Then dbestconn.Open(dftprovstring + "Data Source=" & est_asm_datapath)
         If rsest.State = 1 Then rsest.Close()
-        rsest.Open("select * from items Order By SectionNumber,GroupNumber,  SubSectionNumber,GroupTag, Tag,  subtag ", dbestconn, 3, 3)
+        rsest.Open("select * from items Order By SectionNumber,GroupNumber,  SubSectionNumber,GroupTag, Tag,  subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
     ''' <summary>
     ''' Closes the recordset before the connection that it uses.
@@ -174,7 +173,7 @@ Partial Friend Class TV2EstAssembly
 
         ' The first row of the fonts table holds the font name in column 0 and the size in column
         ' 1.
-        dftrs.Open("select * from [fonts]", dftdbconn, 3, 3)
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         stra = dftrs(0).Value
         x = dftrs(1).Value
 
@@ -264,9 +263,9 @@ L1:
             End
         End If
 
-        ' Cursor type 2 is adOpenDynamic. Only the first row of fonts is overwritten, and Load
-        ' reads that same row back at the next start.
-        dftrs.Open("select * from [fonts]", dftdbconn, 2, 3)
+        ' Only the first row of fonts is overwritten, and Load reads that same row back at the
+        ' next start.
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         dftrs(0).Value = "MS Sans Serif"
         dftrs(1).Value = 8
         dftrs.Update()
@@ -296,7 +295,7 @@ L1:
             End
         End If
 
-        dftrs.Open("select * from [fonts]", dftdbconn, 2, 3)
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         dftrs(0).Value = "Small Fonts"
         dftrs(1).Value = 7
         dftrs.Update()
@@ -326,7 +325,7 @@ L1:
             End
         End If
 
-        dftrs.Open("select * from [fonts]", dftdbconn, 2, 3)
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
         dftrs(0).Value = "Small Fonts"
         dftrs(1).Value = 6
         dftrs.Update()

@@ -368,7 +368,7 @@ Partial Friend Class TV2MatSelect2
             End
         End If
         ' The first row of [fonts] gives the tree's font name in field 0 and its size in field 1.
-        dftrs.Open("select * from [fonts]", dftdbconn, 3, 3)
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         stra = dftrs.Fields(0).Value
         X = dftrs.Fields(1).Value
 

@@ -230,7 +230,7 @@ hell:
             End
         End If
         ' The first row of [fonts] gives the tree's font name in field 0 and its size in field 1.
-        dftrs.Open("select * from [fonts]", dftdbconn, 3, 3)
+        dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         stra = dftrs.Fields(0).Value
         X = dftrs.Fields(1).Value
 
@@ -408,7 +408,7 @@ dontrun:
         If rsest.State = 1 Then rsest.Close()
         ' The numbers are placed into the SQL text without quotes, so they must be numeric. Cursor
         ' 3 is static and lock 3 is optimistic.
-        rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [subSectionNumber] = " & intx & " Order By   Tag, subtag ", dbestconn, 3, 3)
+        rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [subSectionNumber] = " & intx & " Order By   Tag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
     End Sub
 
     Public Sub open_category(ByVal node_tag As String)
@@ -439,7 +439,7 @@ dontrun:
         intx = strx
 
         If rsest.State Then rsest.Close()
-        rsest.Open("select * from items where SectionNumber = " & intx & " Order By   SubSectionNumber, Tag, subtag ", dbestconn, 3, 3)
+        rsest.Open("select * from items where SectionNumber = " & intx & " Order By   SubSectionNumber, Tag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
     End Sub
 

@@ -74,8 +74,7 @@ Partial Class TV2MaterialsSelection
         If rsest.State = 1 Then
             rsest.Close()
         End If
-        ' The arguments 3, 3 are adOpenStatic and adLockOptimistic.
-        rsest.Open("select * from items where SectionNumber = " & CLng(strc) & " Order By  SectionNumber, Tag, SubSectionNumber, subtag", dbestconn, 3, 3)
+        rsest.Open("select * from items where SectionNumber = " & CLng(strc) & " Order By  SectionNumber, Tag, SubSectionNumber, subtag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rsest.MoveFirst()
         Do While rsest.EOF = False
 
@@ -165,7 +164,7 @@ Partial Class TV2MaterialsSelection
         If rsest.State = 1 Then
             rsest.Close()
         End If
-        rsest.Open("select * from items where SectionNumber = " & intx & " Order By  SectionNumber, SubSectionNumber, subtag", dbestconn, 3, 3)
+        rsest.Open("select * from items where SectionNumber = " & intx & " Order By  SectionNumber, SubSectionNumber, subtag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         rsest.MoveFirst()
         Do While rsest.EOF = False
 

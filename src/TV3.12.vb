@@ -44,7 +44,7 @@ Partial Public Class TV3
             If rsest.State = 1 Then rsest.Close()
             rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [GroupNumber] = " & _
           Val(GroupNumber) & " and [subSectionNumber] = " & intx & _
-                       " Order By   Tag,grouptag, subtag ", dbestconn, 3, 3)
+                       " Order By   Tag,grouptag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             rsest.MoveFirst()
             Do Until rsest.EOF
                 ' Fields 16, 17 and 18 are the GroupNumber, GroupName and GroupTag columns that
@@ -145,7 +145,7 @@ Partial Public Class TV3
             If rsest.State = 1 Then rsest.Close()
             rsest.Open("select * from [items] where [SectionNumber] = " & inta & " and [GroupNumber] = " & _
           Val(GroupNumber) & " and [subSectionNumber] = " & intx & _
-                       " Order By   Tag,grouptag, subtag ", dbestconn, 3, 3)
+                       " Order By   Tag,grouptag, subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
             rsest.MoveFirst()
             Do Until rsest.EOF
                 rsest.Fields(16).Value = Nothing

@@ -40,9 +40,8 @@ Partial Public Class TV3
 			End
 		End If
 
-		' Cursor type 3 is a static cursor and lock type 3 is optimistic locking. Field 0 holds
-		' the font name and field 1 the size.
-		dftrs.Open("select * from [fonts]", dftdbconn, 3, 3)
+		' Field 0 holds the font name and field 1 the size.
+		dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 		stra = CStr(dftrs.Fields(0).Value)
 		' CShort rounds a fractional stored size to a whole number.
 		x = CShort(dftrs.Fields(1).Value)
@@ -466,7 +465,7 @@ L4:
 
 		' Only the first row of the fonts table is overwritten. The form load reads it back on the
 		' next start.
-		dftrs.Open("select * from [fonts]", dftdbconn, 2, 3)
+		dftrs.Open("select * from [fonts]", dftdbconn, ADODB.CursorTypeEnum.adOpenDynamic, ADODB.LockTypeEnum.adLockOptimistic)
 		' This name must match the one applied below, so the saved font and the shown font agree.
 		dftrs.Fields(0).Value = "MS Sans Serif"
 		dftrs.Fields(1).Value = 8

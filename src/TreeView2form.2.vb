@@ -437,9 +437,8 @@ Partial Friend Class TreeView2form
             rsest.Close()
         End If
 
-        ' Cursor type 3 is adOpenStatic and lock type 3 is adLockOptimistic. A static cursor makes
-        ' RecordCount return the row count rather than -1.
-        rsest.Open("select * from items where SectionNumber = " & intx & "  And SubSectionNumber = " & inty & " Order By  Tag ", dbestconn, 3, 3)
+        ' A static cursor makes RecordCount return the row count rather than -1.
+        rsest.Open("select * from items where SectionNumber = " & intx & "  And SubSectionNumber = " & inty & " Order By  Tag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         stra = rsest.RecordCount
     End Sub
 
@@ -530,7 +529,7 @@ Partial Friend Class TreeView2form
             rsest.Close()
         End If
         ' Within one subsection, rows come back ordered by Tag, then subtag.
-        rsest.Open("select * from items where SectionNumber = " & Section_Number & "  And SubSectionNumber = " & subsectionNumber & " Order By  SectionNumber,  SubSectionNumber,Tag,  subtag ", dbestconn, 3, 3)
+        rsest.Open("select * from items where SectionNumber = " & Section_Number & "  And SubSectionNumber = " & subsectionNumber & " Order By  SectionNumber,  SubSectionNumber,Tag,  subtag ", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
 
 
     End Sub
