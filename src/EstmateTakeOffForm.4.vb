@@ -338,8 +338,6 @@ SOM:
             AddSecButton.Visible = True
             Frame2(1).Visible = False
             Frame7.Visible = False
-            AssemblyCombo.Enabled = True
-            AssemblyCombo.Visible = True
             AssemblyCombo.Text = ""
             Exit Sub
         End If

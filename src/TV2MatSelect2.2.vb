@@ -264,8 +264,8 @@ L2:
         Exit Sub
 
 ' Error 91 raised in the category branch before L0 resumes at L0 and reloads the current node as a
-' category. Error 35601 resumes at the next
-' statement. Any other error shows its description and ends the handler.
+' category. Error 35601 resumes at the next statement. Any other error shows its description and
+' ends the handler.
 AfterSelectError:
         Me.Cursor = Cursors.Default
 

@@ -250,56 +250,6 @@ Partial Friend Class TreeView2form
                 End If
             Loop
 
-            subsectionNumber = strc
-
-            'get subsection name
-            stra = node_key
-
-            intx = Len(stra)
-            c = 1
-            inty = 0
-            strt = ""
-            ' This first scan from the right only measures the last segment; its text is thrown
-            ' away once strt is reset below.
-            Do While c
-
-                inty = inty + 1
-                strb = VB.Right(stra, inty)
-                strx = VB.Left(strb, 1)
-
-                If strx = "_" Then
-                    c = 0
-                Else
-                    strt = strt & strx
-                End If
-            Loop
-
-
-            ' With the last segment and its underscore cut off, the next scan reads the segment
-            ' before it. For example, "2_Wiring_3_Outlets_4" gives "Outlets".
-            stra = VB.Left(stra, intx - inty)
-
-            intx = Len(stra)
-            c = 1
-            inty = 0
-            strt = ""
-            Do While c
-
-                inty = inty + 1
-                strb = VB.Right(stra, inty)
-                strx = VB.Left(strb, 1)
-
-                If strx = "_" Then
-                    c = 0
-                Else
-                    ' The scan runs right to left, so each character is put in front to keep the
-                    ' name in order.
-                    strt = strx & strt
-                End If
-            Loop
-
-
-            subsectionName = strt
             ' The subsection's own key (section_name_number_name) gives its number and name,
             ' whichever node inside it is selected.
             stra = VB.Mid(nodex1.Tag, VB.InStrRev(nodex1.Tag, "~") + 1)
