@@ -165,12 +165,11 @@ Partial Friend Class EstSecForm
         dbestconn.Open(dftprovstring & "Data Source=" & sec_datapath)
         If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then
             rsest.Close()
-        Else
-            rsest.Open("select * from items" & " Order By SectionNumber, Tag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic,
-            ADODB.LockTypeEnum.adLockPessimistic)
         End If
+        rsest.Open("select * from items" & " Order By SectionNumber, Tag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic,
+        ADODB.LockTypeEnum.adLockPessimistic)
         X = rsest.RecordCount
-        edrs.MoveFirst()
+        If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
 
         ' Every line is compared with every price item, so the time taken grows with lines times
         ' items. Lines with no tag are skipped. If several items share a tag, the last one in
@@ -221,7 +220,7 @@ Partial Friend Class EstSecForm
         set_cols()
         ' edrs was closed above, so the lines are read again to show the new values.
         Call open_SectionDetail()
-        edrs.MoveFirst()
+        If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
         'Now time to read Estimate table into MSHFlexGrid2
         inta = 2
         Do While Not edrs.EOF  'Set estimate grid values

@@ -232,11 +232,10 @@ close_record:
         dbestconn.Open(dftprovstring & "Data Source=" & datapath)
         If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then
             rsest.Close()
-        Else
-            rsest.Open("select * from items Order By SectionNumber, Tag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         End If
+        rsest.Open("select * from items Order By SectionNumber, Tag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         X = rsest.RecordCount
-        edrs.MoveFirst()
+        If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
 
         ' For every detail row with a non-null field 4, the whole catalog is scanned, so the work
         ' is detail rows times catalog rows. The match is on the text that fills the grid's
@@ -291,7 +290,7 @@ close_record:
         End If
         set_cols()
         open_EstimateDetail()
-        edrs.MoveFirst()
+        If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
         inta = 2
         Do Until edrs.EOF
             MSHFlexGrid2.AddItem(CStr(inta - 1))

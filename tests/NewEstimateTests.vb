@@ -281,11 +281,22 @@ Public Class NewEstimateTests
             AddMaterials("Copper Pipe")
             OnUi(Sub() EditCell(2, 1, "10"))
             RunSql(dir & "Default.est", "UPDATE items SET Matcost = 4 WHERE Description = 'Copper Pipe'")
+            RunSql(dir & "estimate.mdb", "UPDATE EstimateInfo SET DataSourceId = 0")
             OnUi(Sub() TakeOff().mnuUpdateCost.PerformClick())
             Assert.Equal(40.0, CDbl(Detail(dir, "Totmat", 1)), 6)
+            Assert.Equal(CLng(Module1.DefaultDSId), Info(dir, "DataSourceId"))
             OnUi(Sub() TakeOff().mnuUpdateResale.PerformClick())
             Assert.Equal(4.8, CDbl(Detail(dir, "Matcost", 1)), 6)
             OnUi(Sub() Assert.Equal(FormatCurrency(48, 2), TakeOff().TotalMaterials.Text))
+            ' With its last line deleted, the estimate updates to no lines.
+            OnUi(Sub()
+                     Dim f = TakeOff()
+                     f.MSHFlexGrid2.Row = 2
+                     Answer("Yes")
+                     f.ToolStripMenuItem7.PerformClick()
+                     f.mnuUpdateCost.PerformClick()
+                     Assert.Equal(2, f.MSHFlexGrid2.Rows)
+                 End Sub)
         Finally
             CloseAll()
         End Try

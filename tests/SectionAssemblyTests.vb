@@ -80,6 +80,11 @@ Public Class SectionAssemblyTests
                      Assert.False(s.Visible)
                      Assert.Equal("SEC: Kitchen", t.MSHFlexGrid2.get_TextMatrix(2, 2))
                      Assert.Equal(FormatCurrency(86.864, 2), t.txtTotal.Text)
+                     ' A section with no lines yet updates to no lines.
+                     Fill("Yard", "OK")
+                     t.AddSecButton.PerformClick()
+                     Forms.EstSecForm.mnuUpdateCost.PerformClick()
+                     Assert.Equal(2, Forms.EstSecForm.MSHFlexGrid2.Rows)
                  End Sub)
             Dim id = Db("select [id#] from SectionInfo where Name = 'SEC: Kitchen' and jobid = 636 and LaborMode = 'hrly'")
             Assert.Equal(2L, Db("select count(*) from SectionDetail where [job id] = ?", id))
