@@ -231,7 +231,7 @@ L0:
 						Exit Do
 					End If
 
-					nd1a = nd1a.Parent
+					If nd1a.Parent IsNot Nothing Then nd1a = nd1a.Parent
 
 				Else
 					Exit Do

@@ -131,6 +131,14 @@ Public Class DataSourceTests
             Assert.Equal(1L, Items(dir & "Electric 2024.est", "Description = 'Item1' and SectionNumber = 1"))
             Assert.Equal(19L, Scalar(dir & "Electric 2024.est", "select count(*) from pragma_table_info('items')"))
             Assert.Equal(dir & "Electric 2024.est", Scalar(dir & "estimate.mdb", "select Path from defaults"))
+            ' Deleting the only item of the only section takes the section node with it.
+            OnUi(Sub()
+                     TV().TreeView3.SelectedNode = Node("Section/Catagory1", "Item1")
+                     Answer("Yes")
+                     TV().mnuDeleteHighlight.PerformClick()
+                     Assert.Equal(0, TV().TreeView3.Nodes(0).Nodes.Count)
+                 End Sub)
+            Assert.Equal(0L, Items(dir & "Electric 2024.est", "1"))
             ' A default whose file name is longer than 30 characters stays the default at the next start.
             Dim longName = dir & "Commercial Electrical Price List 2024.est"
             IO.File.Copy(dir & "Electric 2024.est", longName)
