@@ -36,7 +36,7 @@ Partial Friend Class ZalveNex
     ''' rather than leaving the sub.
     ''' </summary>
     Sub set_default_paths()
-        On Error GoTo dun
+        On Error Resume Next
         openstring = "data SOURCE=" & app_path & "sosdft.mdb"
         provstring = "provider=microsoft.jet.oledb.4.0;"
         If dftdbconn.State = ADODB.ObjectStateEnum.adStateOpen Then dftdbconn.Close()
@@ -66,10 +66,6 @@ Partial Friend Class ZalveNex
         End While
         dftrs.Close()
         dftdbconn.Close()
-        Exit Sub
-
-dun:
-        Resume Next
     End Sub
 
 
