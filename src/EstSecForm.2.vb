@@ -163,9 +163,7 @@ Partial Friend Class EstSecForm
             dbestconn.Close()
         End If
         dbestconn.Open(dftprovstring & "Data Source=" & sec_datapath)
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then
-            rsest.Close()
-        End If
+        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
         rsest.Open("select * from items" & " Order By SectionNumber, Tag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic,
         ADODB.LockTypeEnum.adLockPessimistic)
         X = rsest.RecordCount

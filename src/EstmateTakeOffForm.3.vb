@@ -230,9 +230,7 @@ close_record:
         ProgressBar1.Value = 0
         If dbestconn.State = ADODB.ObjectStateEnum.adStateOpen Then dbestconn.Close()
         dbestconn.Open(dftprovstring & "Data Source=" & datapath)
-        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then
-            rsest.Close()
-        End If
+        If rsest.State = ADODB.ObjectStateEnum.adStateOpen Then rsest.Close()
         rsest.Open("select * from items Order By SectionNumber, Tag", dbestconn, ADODB.CursorTypeEnum.adOpenStatic, ADODB.LockTypeEnum.adLockOptimistic)
         X = rsest.RecordCount
         If Not (edrs.BOF And edrs.EOF) Then edrs.MoveFirst()
